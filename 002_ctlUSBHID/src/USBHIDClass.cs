@@ -11,6 +11,9 @@ namespace ctlUSBHID
     [ComImport, ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ctlUSBHID.__USBHID\0\0"), TypeLibType(TypeLibTypeFlags.FControl), Guid("22571E97-956A-4CDD-AF8D-AE9C26597683")]
     public class USBHIDClass : _USBHID, ctlUSBHID.USBHID, __USBHID_Event
     {
+        // Events
+        public virtual extern event __USBHID_CardDataChangedEventHandler CardDataChanged;
+
         // Methods
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030009)]
         [return: MarshalAs(UnmanagedType.BStr)]

@@ -1,5 +1,5 @@
 using System;
-using Interop.QBFC7;
+using Interop.QBFC8;
 using System.Data;
 using System.Xml.Serialization;
 

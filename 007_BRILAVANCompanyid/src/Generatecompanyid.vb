@@ -1,7 +1,7 @@
 Imports System.Security.Cryptography
 Imports BRILAVAN.CommonClasses.Enumerations
 Public Class Generatecompanyid
-    Private sessionMgr As Interop.QBFC7.QBSessionManager
+    Private sessionMgr As Interop.QBFC8.QBSessionManager
     Private _Qbmanager As CommonClasses.ERPDataManager
     Private _servicemanger As CommonClasses.Servicemanager
     Const BRILAVAN As String = "BRILAVAN"
@@ -21,7 +21,7 @@ Public Class Generatecompanyid
         Dim companyName As String
         Try
 
-            Dim Companyfecth As Interop.QBFC7.ICompanyRet
+            Dim Companyfecth As Interop.QBFC8.ICompanyRet
             ' A failed company lookup is logged and returns Nothing before any sequence number is
             ' fetched.
             Try

@@ -1,4 +1,6 @@
 Public Class CryptorEngine
+    ' The project's one encryption key (Encryption.key).
+    Private Shared ReadOnly key As String = New Encryption().key
 #Region "Public Methods "
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports System.Runtime.InteropServices
-Imports Interop.QBFC7
-Imports QBFC = Interop.QBFC7
+Imports Interop.QBFC8
+Imports QBFC = Interop.QBFC8
 Imports BRILAVAN.CommonClasses.Enumerations
 
 

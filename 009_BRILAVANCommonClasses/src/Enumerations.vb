@@ -1,7 +1,28 @@
 Public Class Enumerations
     Public Enum LogType
-        [ERROR]
-        INFO
+        [Error]
+        Info
+        Debug
+        ApplicationLog
+        Desktop_Log
+        ErrorLog
+        ERROR_LOG
+        Err
+        Err_Log
+        Errors
+        EventLog
+        Exception
+        Exceptions
+        ExceptionLog
+        EXCEPTION_LOG
+        General
+        Information
+        INFO_LOG
+        QBVBEX
+        QB_Log
+        SQLExceptionLog
+        SystemLog
+        Trace
     End Enum
     Public Enum TransactionTypes
         Invoice
@@ -12,11 +33,23 @@ Public Class Enumerations
         BatchProcess
         Reconciliation
         UnKnown
+        Authorization
+        Charge
+        CreditCard
+        Invoicing
+        Payment
+        Recurring
+        RecurringBilling
+        RecurringSale
+        Sale
+        Sales
     End Enum
     Public Enum Actions
         Insert
         Update
         Delete
+        Credited
+        faxout
     End Enum
     Public Enum MessageTypes
         ErrorMsg
@@ -33,6 +66,17 @@ Public Class Enumerations
         MasterCard
         Visa
         OtherCreditCard
+        AMEX
+        APAY
+        AmExCard
+        DebitcardJCBCardBlanche
+        DinersCard
+        DiscoverCard
+        Giftcard
+        JCBCard
+        Others
+        PayGuardCard
+        VisaCard
     End Enum
     Public Enum IPCommerceCardTypes
         AmericanExpress
@@ -45,17 +89,63 @@ Public Class Enumerations
         Privatelabel
         RevolutionCard
         Visa
+        AMCard
+        AMEX
+        APAY
+        AVP
+        CARTE_BLANCHE
+        CARTE_BLEUE
+        CKBlanche
+        CLSCONLINE
+        ChaseManagedACH
+        CreditCard
+        DCCard
+        DINERCLUB
+        DINERS
+        DINERS_CLUB
+        DISCOV
+        DSCard
+        EBT
+        Enroute
+        FLEET
+        IPCommerceAmericanExpress
+        IPCommerceBMW
+        IPCommerceCarteBlanche
+        IPCommerceDeltaOrVisaElectron
+        IPCommerceDinersClubInternational
+        IPCommerceDiscover
+        IPCommerceGoldCarte
+        IPCommerceMasterCard
+        IPCommerceVisa
+        JAL
+        JBCard
+        MC
+        MCCard
+        NC
+        OTHERNC
+        OTHERV
+        PAYPAL
+        PIN_Debit
+        UPCard
+        VSCard
     End Enum
 
     Public Enum GatewayTxnType
         Sale
         [Void]
         Refund
+        Charge
+        Credit
     End Enum
 
     Public Enum GatewayName
         usaEpay
         IPCommerce
+        ePay
+        TSYS
+        Qualcomm
+        BillTrust
+        Payguard
     End Enum
 
     Public Enum PaymentMode
@@ -63,6 +153,14 @@ Public Class Enumerations
         ECheck
         TRC
         ACH
+        Check
+        CorPPayment
+        Credit
+        EFT
+        NotAvailable
+        PayGuard
+        PayGuardToken
+        payPal
     End Enum
 
     Public Enum ChargeResult
@@ -70,6 +168,10 @@ Public Class Enumerations
         Approved
         Declined
         Posted
+        [Error]
+        Failed
+        Success
+        CheckErrorResult
     End Enum
 
     Public Enum CountryCodeTypes
@@ -496,6 +598,7 @@ Public Class Enumerations
         YUM
         ZMK
         ZWD
+        USDollar
     End Enum
     Public Enum TransactionType
         SalesReceipt
@@ -509,5 +612,13 @@ Public Class Enumerations
         InvoiceNo
         Amount
         Status
+    End Enum
+    Public Enum ParseTRCValue
+        Prefix
+        Suffix
+        TRCValue
+    End Enum
+    Public Enum QBPaymentMethod
+        CreditCard
     End Enum
 End Class

@@ -18,5 +18,26 @@ namespace Interop.QBFC8
     [return: MarshalAs(UnmanagedType.Interface)]
     [MethodImpl(MethodImplOptions.InternalCall)]
     IHostQuery AppendHostQueryRq();
+
+    // Added by the stand-in (stubs/QuickBooks): members that the add-on calls.
+    IAttributes Attributes { get; }
+    ICompanyQuery AppendCompanyQueryRq();
+    ICustomerQuery AppendCustomerQueryRq();
+    ICustomerMod AppendCustomerModRq();
+    IPaymentMethodQuery AppendPaymentMethodQueryRq();
+    IPaymentMethodAdd AppendPaymentMethodAddRq();
+    IInvoiceQuery AppendInvoiceQueryRq();
+    IInvoiceMod AppendInvoiceModRq();
+    ISalesReceiptQuery AppendSalesReceiptQueryRq();
+    ISalesReceiptMod AppendSalesReceiptModRq();
+    IReceivePaymentQuery AppendReceivePaymentQueryRq();
+    IReceivePaymentMod AppendReceivePaymentModRq();
+    IReceivePaymentToDepositQuery AppendReceivePaymentToDepositQueryRq();
+    ITransactionQuery AppendTransactionQueryRq();
+    IDataExtMod AppendDataExtModRq();
+    IDataExtDefDel AppendDataExtDefDelRq();
+    IDepositAdd AppendDepositAddRq();
+    ITxnDel AppendTxnDelRq();
+    ITxnVoid AppendTxnVoidRq();
   }
 }

@@ -12,5 +12,8 @@ namespace Interop.QBFC8
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(5)]
     void SetValue([In] bool val);
+
+    // Added by the stand-in (stubs/QuickBooks).
+    bool GetValue();
   }
 }

@@ -12,5 +12,8 @@ namespace Interop.QBFC8
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(5)]
     void SetValue([In,MarshalAs(UnmanagedType.BStr)] string val);
+
+    // Added by the stand-in (stubs/QuickBooks).
+    string GetValue();
   }
 }

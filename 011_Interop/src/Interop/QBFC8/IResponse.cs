@@ -39,5 +39,8 @@ namespace Interop.QBFC8
       [DispId(4)]
       [return: MarshalAs(UnmanagedType.Interface)] get;
     }
+
+    // Added by the stand-in (stubs/QuickBooks).
+    IQBENResponseTypeType Type { get; }
   }
 }

@@ -15,7 +15,7 @@ Namespace Fisoftonlineservice
         Public Sub New()
             MyBase.New
             ' This goes through the shadowed Url setter below, not straight to the base property.
-            Me.Url = My.MySettings.Default.BRILAVAN_CCApplication_Fisoftonlineservice_Service
+            Me.Url = My.MySettings.Default.BRILAVAN_CommonClasses_fisoftonlineservice_Service
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
                 ' A service on the local file system gets the current user's credentials
                 ' automatically. The flag stays false so a later switch to a remote URL can undo
