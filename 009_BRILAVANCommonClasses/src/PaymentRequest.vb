@@ -3,8 +3,9 @@ Imports BRILAVAN.CommonClasses.Enumerations
 ''' <summary>
 ''' What a form asks the gateway to charge, refund or void: the amount, the QuickBooks
 ''' transaction it belongs to, the company and the customer (with the PayGuard token's parts).
+''' A Structure: the forms fill one without New.
 ''' </summary>
-Public Class PaymentRequest
+Public Structure PaymentRequest
     Public Amount As Decimal
     Public SaleTaxAmount As Double
     Public Currency As CurrencyCodeTypes
@@ -19,4 +20,4 @@ Public Class PaymentRequest
     Public TRCUpdationindex As String
     Public PoNum As String
     Public TxnMode As String
-End Class
+End Structure
