@@ -196,6 +196,12 @@ namespace Interop.QBFC8
                 List<string> wanted = entity.Descendants().Where(e => !e.HasElements).Select(e => e.Value).ToList();
                 found = found.Where(r => r.Element("CustomerRef") != null && r.Element("CustomerRef").Elements().Any(e => wanted.Contains(e.Value, StringComparer.OrdinalIgnoreCase)));
             }
+            XElement account = request.Descendants("AccountFilter").FirstOrDefault();
+            if (account != null)
+            {
+                List<string> wanted = account.Descendants().Where(e => !e.HasElements).Select(e => e.Value).ToList();
+                found = found.Where(r => r.Elements().Any(e => e.Name.LocalName.EndsWith("AccountRef") && e.Elements().Any(f => wanted.Contains(f.Value, StringComparer.OrdinalIgnoreCase))));
+            }
             List<string> accountTypes = Items(request, "AccountTypeList");
             string accountType = Text(request, "AccountType");
             if (accountType != null) accountTypes.Add(accountType);
@@ -254,7 +260,8 @@ namespace Interop.QBFC8
         private static readonly Dictionary<string, string> RefLists = new Dictionary<string, string>
         {
             { "CustomerRef", "Customer" }, { "EntityRef", "Customer" }, { "PaymentMethodRef", "PaymentMethod" },
-            { "ARAccountRef", "Account" }, { "DepositToAccountRef", "Account" }, { "AccountRef", "Account" }, { "ListObjRef", "Customer" }
+            { "ARAccountRef", "Account" }, { "DepositToAccountRef", "Account" }, { "RefundFromAccountRef", "Account" }, { "AccountRef", "Account" },
+            { "ListObjRef", "Customer" }
         };
 
         /// <summary>Fills a reference's ListID and FullName from the list it names.</summary>

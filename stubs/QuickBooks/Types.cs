@@ -22,7 +22,7 @@ namespace Interop.QBFC8
     public interface IQBENTxnVoidTypeType : IBasicPropertyType { void SetValue(ENTxnVoidType val); }
     public interface IQBENTxnTypeType : IBasicPropertyType { ENTxnType GetValue(); }
     public interface IQBENResponseTypeType : IBasicPropertyType { ENResponseType GetValue(); }
-    public interface IQBENAccountTypeType : IBasicPropertyType { ENAccountType GetValue(); }
+    public interface IQBENAccountTypeType : IBasicPropertyType { ENAccountType GetValue(); void SetValue(ENAccountType val); }
     public interface IQBBaseRef : IQBBase { IQBIDType ListID { get; } IQBStringType FullName { get; } }
     public interface IBSTRList : IQBBase { int Count { get; } string GetAt(int index); void Add(string val); }
 
@@ -99,18 +99,35 @@ namespace Interop.QBFC8
     public interface ITxnDateRangeFilter : IQBBase { IORTxnDateRangeFilter ORTxnDateRangeFilter { get; } }
     public interface IORDateRangeFilter : IQBBase { ITxnDateRangeFilter TxnDateRangeFilter { get; } }
     public interface IRefNumberRangeFilter : IQBBase { IQBStringType FromRefNumber { get; } IQBStringType ToRefNumber { get; } }
-    public interface IORRefNumberFilter : IQBBase { IRefNumberRangeFilter RefNumberRangeFilter { get; } }
+    public interface IORRefNumberFilter : IQBBase { IRefNumberRangeFilter RefNumberRangeFilter { get; } IRefNumberFilter RefNumberFilter { get; } }
+    public interface IRefNumberFilter : IQBBase { IQBENMatchCriterionType MatchCriterion { get; } IQBStringType RefNumber { get; } }
+    public interface IOREntityFilter : IQBBase { IBSTRList FullNameList { get; } IBSTRList ListIDList { get; } }
+    public interface IEntityFilter : IQBBase { IOREntityFilter OREntityFilter { get; } }
+    public interface IORAccountFilter : IQBBase { IBSTRList FullNameList { get; } }
+    public interface IAccountFilter : IQBBase { IORAccountFilter ORAccountFilter { get; } }
+    public interface ITxnFilter : IQBBase
+    {
+        IORDateRangeFilter ORDateRangeFilter { get; }
+        IEntityFilter EntityFilter { get; }
+        IAccountFilter AccountFilter { get; }
+        IORRefNumberFilter ORRefNumberFilter { get; }
+    }
     public interface IInvoiceFilter : IQBBase
     {
         IORDateRangeFilter ORDateRangeFilter { get; }
         IORRefNumberFilter ORRefNumberFilter { get; }
         IQBENPaidStatusType PaidStatus { get; }
+        IEntityFilter EntityFilter { get; }
     }
     public interface IORInvoiceQuery : IQBBase { IInvoiceFilter InvoiceFilter { get; } IBSTRList RefNumberList { get; } IBSTRList TxnIDList { get; } }
     public interface IInvoiceQuery : IQBBase { IQBBoolType IncludeLinkedTxns { get; } IORInvoiceQuery ORInvoiceQuery { get; } IBSTRList OwnerIDList { get; } }
-    public interface IORTxnQuery : IQBBase { IBSTRList RefNumberList { get; } IBSTRList TxnIDList { get; } }
+    public interface IORTxnQuery : IQBBase { IBSTRList RefNumberList { get; } IBSTRList TxnIDList { get; } ITxnFilter TxnFilter { get; } }
     public interface IReceivePaymentQuery : IQBBase { IQBBoolType IncludeLineItems { get; } IORTxnQuery ORTxnQuery { get; } }
     public interface ISalesReceiptQuery : IQBBase { IORTxnQuery ORTxnQuery { get; } }
+    public interface ICreditMemoQuery : IQBBase { IORTxnQuery ORTxnQuery { get; } IQBBoolType IncludeLinkedTxns { get; } }
+    public interface IAccountListFilter : IQBBase { IQBENAccountTypeType AccountType { get; } }
+    public interface IORAccountListQuery : IQBBase { IBSTRList FullNameList { get; } IAccountListFilter AccountListFilter { get; } }
+    public interface IAccountQuery : IQBBase { IORAccountListQuery ORAccountListQuery { get; } }
     public interface IReceivePaymentToDepositQuery : IQBBase { }
     public interface IORTransactionQuery : IQBBase { IBSTRList TxnIDList { get; } }
     public interface ITransactionQuery : IQBBase { IORTransactionQuery ORTransactionQuery { get; } }
@@ -130,11 +147,38 @@ namespace Interop.QBFC8
     public interface IDepositLineAdd : IQBBase { IORDepositLineAdd ORDepositLineAdd { get; } }
     public interface IDepositLineAddList : IQBBase { IDepositLineAdd Append(); }
     public interface IDepositAdd : IQBBase { IQBDateType TxnDate { get; } IQBBaseRef DepositToAccountRef { get; } IQBStringType Memo { get; } IDepositLineAddList DepositLineAddList { get; } }
+    public interface IAppliedToTxnAdd : IQBBase { IQBIDType TxnID { get; } IQBAmountType PaymentAmount { get; } }
+    public interface IAppliedToTxnAddList : IQBBase { IAppliedToTxnAdd Append(); }
+    public interface IORApplyPayment : IQBBase { IAppliedToTxnAddList AppliedToTxnAddList { get; } }
+    public interface IReceivePaymentAdd : IQBBase
+    {
+        IQBBaseRef CustomerRef { get; }
+        IQBBaseRef ARAccountRef { get; }
+        IQBDateType TxnDate { get; }
+        IQBStringType RefNumber { get; }
+        IQBAmountType TotalAmount { get; }
+        IQBBaseRef PaymentMethodRef { get; }
+        IQBStringType Memo { get; }
+        IORApplyPayment ORApplyPayment { get; }
+    }
+    public interface IRefundAppliedToTxnAdd : IQBBase { IQBIDType TxnID { get; } IQBAmountType RefundAmount { get; } }
+    public interface IRefundAppliedToTxnAddList : IQBBase { IRefundAppliedToTxnAdd Append(); }
+    public interface IARRefundCreditCardAdd : IQBBase
+    {
+        IQBBaseRef CustomerRef { get; }
+        IQBBaseRef RefundFromAccountRef { get; }
+        IQBDateType TxnDate { get; }
+        IQBStringType RefNumber { get; }
+        IQBBaseRef PaymentMethodRef { get; }
+        IQBStringType Memo { get; }
+        IRefundAppliedToTxnAddList RefundAppliedToTxnAddList { get; }
+    }
+    public interface ICreditMemoMod : IQBBase { IQBIDType TxnID { get; } IQBStringType EditSequence { get; } IQBBaseRef CustomerRef { get; } IQBStringType Memo { get; } }
     public interface ITxnDel : IQBBase { IQBENTxnDelTypeType TxnDelType { get; } IQBIDType TxnID { get; } }
     public interface ITxnVoid : IQBBase { IQBENTxnVoidTypeType TxnVoidType { get; } IQBIDType TxnID { get; } }
 
     // Returned records
-    public interface ICompanyRet : IQBBase { IQBStringType CompanyName { get; } }
+    public interface ICompanyRet : IQBBase { IQBStringType CompanyName { get; } IAddress Address { get; } IQBStringType Phone { get; } IQBStringType Email { get; } }
     public interface IAddress : IQBBase { IQBStringType Addr1 { get; } IQBStringType Addr2 { get; } IQBStringType City { get; } IQBStringType State { get; } IQBStringType PostalCode { get; } IQBStringType Country { get; } }
     public interface ICreditCardInfo : IQBBase
     {
@@ -218,6 +262,10 @@ namespace Interop.QBFC8
     public interface ICreditMemoRet : IQBBase
     {
         IQBIDType TxnID { get; }
+        IQBStringType EditSequence { get; }
+        IQBBaseRef CustomerRef { get; }
+        IQBDateType TxnDate { get; }
+        IQBStringType Memo { get; }
         IQBStringType RefNumber { get; }
         IQBBaseRef ARAccountRef { get; }
         IQBBaseRef TemplateRef { get; }
@@ -230,7 +278,7 @@ namespace Interop.QBFC8
     public interface ICreditMemoRetList : IQBBase { int Count { get; } ICreditMemoRet GetAt(int index); }
     public interface IPaymentMethodRet : IQBBase { IQBStringType Name { get; } IQBENPaymentMethodTypeType PaymentMethodType { get; } }
     public interface IPaymentMethodRetList : IQBBase { int Count { get; } IPaymentMethodRet GetAt(int index); }
-    public interface IAccountRet : IQBBase { IQBStringType FullName { get; } }
+    public interface IAccountRet : IQBBase { IQBIDType ListID { get; } IQBStringType FullName { get; } IQBENAccountTypeType AccountType { get; } }
     public interface IAccountRetList : IQBBase { int Count { get; } IAccountRet GetAt(int index); }
     public interface ITransactionRet : IQBBase { IQBAmountType Amount { get; } IQBStringType Memo { get; } }
     public interface ITransactionRetList : IQBBase { int Count { get; } ITransactionRet GetAt(int index); }

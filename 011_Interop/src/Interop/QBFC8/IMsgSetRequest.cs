@@ -39,5 +39,10 @@ namespace Interop.QBFC8
     IDepositAdd AppendDepositAddRq();
     ITxnDel AppendTxnDelRq();
     ITxnVoid AppendTxnVoidRq();
+    ICreditMemoQuery AppendCreditMemoQueryRq();
+    ICreditMemoMod AppendCreditMemoModRq();
+    IAccountQuery AppendAccountQueryRq();
+    IReceivePaymentAdd AppendReceivePaymentAddRq();
+    IARRefundCreditCardAdd AppendARRefundCreditCardAddRq();
   }
 }
