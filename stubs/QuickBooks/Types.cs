@@ -48,6 +48,8 @@ namespace Interop.QBFC8
     public interface IAttributes { ENRqOnError OnError { get; set; } }
     public interface IHostQuery : IQBBase { }
     public interface IEventsMsgSet : IQBBase { string ToXMLString(); }
+    // The callback an add-on registers for its subscriptions; QuickBooks calls it with the event XML.
+    public interface IQBEventCallback { void inform(string eventXML); }
     public interface ISubscriptionMsgSetRequest
     {
         string ToXMLString();

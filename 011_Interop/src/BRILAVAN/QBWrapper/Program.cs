@@ -6,7 +6,7 @@ using BRILAVAN.QBWrapper.Subscription_Framework.UI;
 using BRILAVAN.QBWrapper.Subscription_Framework.Data;
 using BRILAVAN.QBWrapper.Session_Framework;
 using BRILAVAN.CommonClasses;
-using BRILAVAN.CommonClasses.Enumerations;
+using static BRILAVAN.CommonClasses.Enumerations;
 using COMEventHandler;
 
 namespace BRILAVAN.QBWrapper

@@ -10,7 +10,6 @@ namespace Interop.QBFC8;
 /// </summary>
 [Guid("93020406-3363-4A4E-A137-A59D5CACF5C4")]
 [ComImport]
-[TypeIdentifier]
 public interface IUIExtensionSubscriptionQuery : IQBBase
 {
 	[DispId(4)]

@@ -24,10 +24,13 @@ static class Defaults
     public const int DEFAULT_LOG_FILESIZE = 51200;
     public const ENLogLevel DEFAULT_LOG_LEVEL = ENLogLevel.CRITICAL;
 
-    public static readonly Guid SUBSCRIBER_ID = new Guid("{00000000-0000-0000-0000-000000000000}");
     /// <summary>
-    /// Derived from EventHandlerObj's type identity, so it changes if that type is renamed or
-    /// moved.
+    /// The add-on's own subscriber ID, under which QuickBooks files its menu, data and UI
+    /// subscriptions; the managers refuse the empty GUID.
+    /// </summary>
+    public static readonly Guid SUBSCRIBER_ID = new Guid("{cdefbaf3-16d2-42b9-8da6-afec08dc93cf}");
+    /// <summary>
+    /// Taken from EventHandlerObj's Guid attribute, the CLSID that -regserver registers.
     /// </summary>
     public static readonly Guid CLASS_ID = Marshal.GenerateGuidForType(typeof(EventHandlerObj));
     public const string APPNAME = "Contoso Merchant Edition SP";

@@ -1,3 +1,4 @@
+using Interop.QBFC8;
 namespace BRILAVAN.QBWrapper.Session_Framework
 {
 internal static class QBEdition
