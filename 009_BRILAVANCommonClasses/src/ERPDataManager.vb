@@ -50,6 +50,7 @@ Partial Public Class ERPDataManager
         Me.MajorVersion = MajorVer
         Me.MinorVersion = MinorVer
         Me.Country = Country
+        servicemanger = New Servicemanager
         ApplicationID = String.Empty
     End Sub
     Public Shared Sub GetInstance1()
@@ -657,7 +658,7 @@ Partial Public Class ERPDataManager
     ''' <remarks>
     ''' If you skip the refernce number of date, then gets all transactions after specific ref no. 
     ''' </remarks>
-    Public Function GetOpenInvoices(RefNumber As String) As QBFC.IInvoiceRet
+    Public Function GetOpenInvoices(RefNumber As String) As QBFC.IInvoiceRetList
         Try
             Dim invoiceRetList As IInvoiceRetList = Nothing
             Dim requestMsg As IMsgSetRequest = Me.SessionManager.CreateMsgSetRequest("US", 5, 0)
@@ -818,7 +819,8 @@ Partial Public Class ERPDataManager
         End Try
     End Function
     ''' <summary>
-    ''' The request carries only the TxnID, customer, IsPending and EditSequence.
+    ''' The request carries the TxnID, customer, the authorization code in the memo, IsPending and
+    ''' EditSequence.
     ''' </summary>
     Public Function UpdateAuthCodeToInvoice(invoiceRet As QBFC.IInvoiceRet, authCode As String, ByRef errorMsg As String) As Boolean
         Try
@@ -827,6 +829,7 @@ Partial Public Class ERPDataManager
                 Dim invoiceMod As IInvoiceMod = requestMsg.AppendInvoiceModRq()
                 invoiceMod.TxnID.SetValue(invoiceRet.TxnID.GetValue)
                 invoiceMod.CustomerRef.FullName.SetValue(invoiceRet.CustomerRef.FullName.GetValue)
+                invoiceMod.Memo.SetValue("Authcode:" & authCode)
                 ' Clears the pending flag. VoidSalesReceipt sets the same flag back to True.
                 invoiceMod.IsPending.SetValue(False)
                 ' EditSequence must equal QuickBooks' current value. If the invoice changed after

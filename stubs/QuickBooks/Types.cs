@@ -169,6 +169,7 @@ namespace Interop.QBFC8
     {
         IQBBaseRef CustomerRef { get; }
         IQBBaseRef RefundFromAccountRef { get; }
+        IQBBaseRef ARAccountRef { get; }
         IQBDateType TxnDate { get; }
         IQBStringType RefNumber { get; }
         IQBBaseRef PaymentMethodRef { get; }
