@@ -841,7 +841,7 @@ Public Class UsaepayComponents
             request.PoNum = ""
             If (Not Me.InvoiceNumber Is Nothing And Not String.IsNullOrEmpty(Me.InvoiceNumber)) Then
                 If transactionType.ToUpper().Trim() = "SALE" Then
-                    Dim salesReceipt As Interop.QBFC7.ISalesReceiptRet = erpDataMgr.GetSalesReceipt(Me.InvoiceNumber)
+                    Dim salesReceipt As Interop.QBFC8.ISalesReceiptRet = erpDataMgr.GetSalesReceipt(Me.InvoiceNumber)
                     If salesReceipt IsNot Nothing Then
                         If Not salesReceipt.Other Is Nothing Then
                             request.PoNum = salesReceipt.Other.GetValue().ToString()
@@ -851,7 +851,7 @@ Public Class UsaepayComponents
                             request.SaleTaxAmount = CDbl(CDec(salesReceipt.SalesTaxTotal.GetValue()).ToString("N2"))
                         End If
                     Else
-                        Dim invoice As Interop.QBFC7.IInvoiceRet = erpDataMgr.GetINvoiceForGivenRefNo(Me.InvoiceNumber)
+                        Dim invoice As Interop.QBFC8.IInvoiceRet = erpDataMgr.GetINvoiceForGivenRefNo(Me.InvoiceNumber)
                         If invoice IsNot Nothing Then
                             If Not invoice.PONumber Is Nothing Then
                                 request.PoNum = invoice.PONumber.GetValue().ToString()
@@ -863,7 +863,7 @@ Public Class UsaepayComponents
                         End If
                     End If
                 Else
-                    Dim invoice As Interop.QBFC7.IInvoiceRet = erpDataMgr.GetINvoiceForGivenRefNo(Me.InvoiceNumber)
+                    Dim invoice As Interop.QBFC8.IInvoiceRet = erpDataMgr.GetINvoiceForGivenRefNo(Me.InvoiceNumber)
                     If invoice IsNot Nothing Then
                         If Not invoice.PONumber Is Nothing Then
                             request.PoNum = invoice.PONumber.GetValue().ToString()
@@ -1425,7 +1425,7 @@ Public Class UsaepayComponents
         If request.PoNum Is Nothing Then
             request.PoNum = ""
             If (Not Me.InvoiceNumber Is Nothing And Not String.IsNullOrEmpty(Me.InvoiceNumber)) Then
-                Dim creditMemo As Interop.QBFC7.ICreditMemoRet = erpDataMgr.GetCreditMemoGivenRefNo(Me.InvoiceNumber)
+                Dim creditMemo As Interop.QBFC8.ICreditMemoRet = erpDataMgr.GetCreditMemoGivenRefNo(Me.InvoiceNumber)
                 If creditMemo IsNot Nothing Then
                     If Not creditMemo.PONumber Is Nothing Then
                         request.PoNum = creditMemo.PONumber.GetValue().ToString()
@@ -2035,7 +2035,7 @@ Public Class UsaepayComponents
 #End Region
     Public Function FetchTRCvalue(customerlist As Object, customfieldname As String, companyid As String, dbname As String) As String Implements IPayment.FetchTRCvalue
         Try
-            Dim customerinfo As Interop.QBFC7.ICustomerRet = Nothing
+            Dim customerinfo As Interop.QBFC8.ICustomerRet = Nothing
             Dim customfieldValue As String = Nothing
             customerinfo = customerlist
             If Not customerinfo Is Nothing Then

@@ -621,4 +621,7 @@ Public Class Enumerations
     Public Enum QBPaymentMethod
         CreditCard
     End Enum
+    Public Enum TransactionTypeEnums
+        Credit
+    End Enum
 End Class

@@ -11,7 +11,7 @@ Namespace UsaepaySoap
         ''' Parameters is sent as one array of FieldValue entries, in the order given. What the
         ''' gateway does with each name is decided on the server.
         ''' </summary>
-        Public Sub runTransactionAPIAsync(ByVal Token As ueSecurityToken, ByVal Parameters() As FieldValue, ByVal userState As Object)
+        Public Overloads Sub runTransactionAPIAsync(ByVal Token As ueSecurityToken, ByVal Parameters() As FieldValue, ByVal userState As Object)
             ' The completion delegate is created on the first async call and reused for every
             ' later one. Clearing this field forces a new delegate on the next call, and calls
             ' already in flight are unaffected.
