@@ -1,49 +1,53 @@
 ' The USAePay plug-in as the program loads it (PaymentFactory with the company's USAePay settings),
-' against the gateway stand-in: sales, refunds and voids, the open batch and the settled ones.
+' against the gateway stand-in: sales, refunds and voids, the open batch and the settled ones, the
+' customer's stored token, and the settings form the company's keys come from.
 Public Class UsaepayComponentsTests
-    Implements IClassFixture(Of GatewayHost)
+    Implements IClassFixture(Of UsaepayCompany)
 
-    Private Const OnlineService As String = "needs the online-service stand-in (issue 5) for the approved transaction's sales record"
+    Private ReadOnly company As UsaepayCompany
+    Private ReadOnly settings As PaymentComponent
 
-    Private Shared Function Gateway() As IPayment
-        Dim company As New PaymentComponent With {.GatewayName = "USAePay", .AssemblyName = "BRILAVAN.USAePay", .ClassName = "BRILAVAN.USAePay.UsaepayComponents",
-            .SettingsFormClassName = "BRILAVAN.USAePay.frmSettings", .KeyName = "Front desk", .LoginID = "_Test_SourceKey_1", .PasswordID = "1234",
-            .CompanyID = "Sa1001", .Databasename = "Sa1001"}
-        Return New PaymentFactory().CreatePaymentComponent(company)
+    Public Sub New(company As UsaepayCompany)
+        Me.company = company
+        settings = company.Settings()
+    End Sub
+
+    Private Function Gateway() As IPayment
+        Return New PaymentFactory().CreatePaymentComponent(settings)
     End Function
 
-    Private Shared Function Request(Optional transactionId As String = Nothing) As PaymentRequest
-        Return New PaymentRequest With {.Amount = 25.5D, .PoNum = "PO-7", .dbName = "Sa1001", .companyid = "Sa1001", .customername = "John Doe",
-            .prefix = "U", .suffix = "V111", .TransactionId = transactionId}
+    Private Function Request(Optional transactionId As String = Nothing) As PaymentRequest
+        Return New PaymentRequest With {.Amount = 25.5D, .PoNum = "PO-7", .dbName = settings.Databasename, .companyid = settings.CompanyID,
+            .customername = "Adams Hardware", .prefix = "U", .suffix = "V111", .TransactionId = transactionId}
     End Function
 
-    Private Shared Function Card(expYear As Integer) As IPayment
+    Private Function Card(expYear As Integer) As IPayment
         Dim g = Gateway()
         g.PaymentMode = PaymentMode.Credit
         g.CreditCardNumber = "4111111111111111"
         g.ExpMonth = "12"
         g.ExpYear = expYear.ToString()
-        g.CardHolderName = "John Doe"
+        g.CardHolderName = "Jane Adams"
         g.InvoiceNumber = "1001"
         Return g
     End Function
 
-    Private Shared Function Token(mode As PaymentMode, transactionId As String) As IPayment
+    Private Function Token(transactionId As String) As IPayment
         Dim g = Gateway()
-        g.PaymentMode = mode
+        g.PaymentMode = PaymentMode.Credit
         g.TRCValue = True
         g.TRC = transactionId
         g.InvoiceNumber = "1002"
         Return g
     End Function
 
-    Private Shared Function ApprovedSale() As PaymentResponse
+    Private Function ApprovedSale() As PaymentResponse
         Dim response = Card(Date.Today.Year + 2).Sale(Request(), Nothing)
         Assert.Equal(ChargeResult.Approved, response.ChargeResult)
         Return response
     End Function
 
-    <Fact(Skip:=OnlineService)>
+    <Fact>
     Public Sub CardSale_IsApprovedAndListedInTheOpenBatch()
         Dim sale = ApprovedSale()
         Dim openBatch = Gateway().GetCurrentOpenBatchDT("CC")
@@ -57,7 +61,7 @@ Public Class UsaepayComponentsTests
         Assert.Equal("Card expired", response.ErrorMsg)
     End Sub
 
-    <Fact(Skip:=OnlineService)>
+    <Fact>
     Public Sub ECheckSale_WithAValidRoutingNumberIsApproved()
         Dim g = Gateway()
         g.PaymentMode = PaymentMode.ECheck
@@ -65,23 +69,21 @@ Public Class UsaepayComponentsTests
         g.BankAccountNumber = "123456789"
         g.RecordType = "8"
         g.InvoiceNumber = "1003"
-        Dim response = g.Sale(Request(), Nothing)
-        Assert.Equal(ChargeResult.Approved, response.ChargeResult)
+        Assert.Equal(ChargeResult.Approved, g.Sale(Request(), Nothing).ChargeResult)
     End Sub
 
-    <Fact(Skip:=OnlineService)>
+    <Fact>
     Public Sub TokenSale_OnAnEarlierSaleIsApprovedAsANewTransaction()
         Dim first = ApprovedSale()
-        Dim response = Token(PaymentMode.Credit, first.TransactionId).Sale(Request(), Nothing)
+        Dim response = Token(first.TransactionId).Sale(Request(), Nothing)
         Assert.Equal(ChargeResult.Approved, response.ChargeResult)
         Assert.NotEqual(first.TransactionId, response.TransactionId)
     End Sub
 
-    <Fact(Skip:=OnlineService)>
+    <Fact>
     Public Sub Refund_OnTheTokenOfASaleIsApproved()
         Dim sale = ApprovedSale()
-        Dim response = Token(PaymentMode.Credit, sale.TransactionId).Refund(Request(), Nothing)
-        Assert.Equal(ChargeResult.Approved, response.ChargeResult)
+        Assert.Equal(ChargeResult.Approved, Token(sale.TransactionId).Refund(Request(), Nothing).ChargeResult)
     End Sub
 
     <Fact>
@@ -93,18 +95,43 @@ Public Class UsaepayComponentsTests
         Assert.Equal("No recorded sale on this card", response.ErrorMsg)
     End Sub
 
-    <Fact(Skip:=OnlineService)>
+    <Fact>
     Public Sub Void_OfASaleIsApprovedOnce()
         Dim sale = ApprovedSale()
         Assert.Equal(ChargeResult.Approved, Gateway().VoidTransaction(Request(sale.TransactionId)).ChargeResult)
         Assert.Equal(ChargeResult.Declined, Gateway().VoidTransaction(Request(sale.TransactionId)).ChargeResult)
     End Sub
 
-    <Fact(Skip:=OnlineService)>
+    <Fact>
     Public Sub SettledTransactions_AfterTheBatchIsClosedAreFoundByDate()
         Dim sale = ApprovedSale()
         Gateway().CloseBatch()
         Dim settled = Gateway().GetSettledTransactionsDataTable(Date.Today.AddDays(-1), Date.Today.AddDays(1), "0", "100000")
         Assert.Contains(settled.Rows.Cast(Of DataRow)(), Function(r) r("TransactionID").ToString() = sale.TransactionId AndAlso r("Status").ToString() = "S")
+    End Sub
+
+    <Fact>
+    Public Sub FetchTRCvalue_GivesTheTokenStoredForTheQuickBooksCustomer()
+        Dim qb As New Interop.QBFC8.QBSessionManagerClass()
+        qb.OpenConnection("", "USAePay tests")
+        qb.BeginSession("", Interop.QBFC8.ENOpenMode.omDontCare)
+        Dim query = qb.CreateMsgSetRequest("US", 7, 0)
+        query.AppendCustomerQueryRq()
+        Dim customer = DirectCast(qb.DoRequests(query).ResponseList.GetAt(0).Detail, Interop.QBFC8.ICustomerRetList).GetAt(0)
+        qb.EndSession()
+        qb.CloseConnection()
+        Dim stored = "U" & ApprovedSale().TransactionId & " V111"
+        Call New Servicemanager().UpdateETRC(settings.Databasename, settings.CompanyID, customer.FullName.GetValue(), stored)
+        Assert.Equal(stored, Gateway().FetchTRCvalue(customer, "ETRC", settings.CompanyID, settings.Databasename))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsForm_ShowsTheSavedKeysAndSavesAChangedPin()
+        Using form = UsaepayCompany.SettingsForm()
+            Assert.Equal("_Test_SourceKey_1", form.Controls("txtSourceKey").Text)
+            Assert.Equal("Front desk", form.Controls("txtKeyName").Text)
+        End Using
+        Assert.Equal("Records updated successfully.", UsaepayCompany.SaveSettings("Front desk", "_Test_SourceKey_1", "5678"))
+        Assert.Equal("5678", company.Settings().PasswordID)
     End Sub
 End Class
