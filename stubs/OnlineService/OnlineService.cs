@@ -185,7 +185,10 @@ namespace OnlineService
             return Store.Write(d =>
             {
                 foreach (DataRow sent in dataset.Tables[0].Rows)
+                {
                     Store.Add(d.Tables["Gateways"], NextKey(d), Store.Cell(sent, 4), Store.Cell(sent, 0), Store.Cell(sent, 1), Store.Cell(sent, 2), Store.Cell(sent, 3));
+                    Keys(d, sent);
+                }
                 return dataset.Tables[0].Rows.Count > 0;
             });
         }
@@ -204,9 +207,20 @@ namespace OnlineService
                     row["AssemblyName"] = Store.Cell(sent, 1);
                     row["ClassName"] = Store.Cell(sent, 2);
                     row["SettingsFormClassName"] = Store.Cell(sent, 3);
+                    Keys(d, sent);
                 }
                 return found;
             });
+        }
+
+        // A gateway's key name, key and PIN (columns 5-7), read back by GetAssemblyFiledetails.
+        private static void Keys(DataSet d, DataRow sent)
+        {
+            if (sent.Table.Columns.Count < 8) return;
+            DataRow row = Store.Upsert(d.Tables["IPCommerceSettings"], "CompanyID", Store.Cell(sent, 4));
+            row["keyvalue"] = Store.Cell(sent, 5);
+            row["username"] = Store.Cell(sent, 6);
+            row["password"] = Store.Cell(sent, 7);
         }
 
         [WebMethod]
