@@ -1,7 +1,7 @@
 #Region "Imports"
 Option Explicit On
 Imports System.Windows.Forms
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports vb = Microsoft.VisualBasic
 Imports System.Runtime.InteropServices
 Imports BRILAVAN.CommonClasses
@@ -25,7 +25,7 @@ Public Class frmDownloadInvoices
 
     Public Shared obj As frmDownloadInvoices
     Private erpDataManager As ERPDataManager
-    Private emailDownloadService As CCApplication.BrilaVanEmailInvoiceWebsite.ChargingService
+    Private emailDownloadService As CommonClasses.fisoftonlinepayment.ChargingService
     Private CompName As String = String.Empty
     Private Shared DownloadedInvoicesDateset As DataSet
     Private Shared DownloadedInvoicesDataTable As DataTable
@@ -67,7 +67,7 @@ Public Class frmDownloadInvoices
         erpDataManager = erpDataMgr
         If (emailDownloadService Is Nothing) Then
 
-            emailDownloadService = New CCApplication.BrilaVanEmailInvoiceWebsite.ChargingService()
+            emailDownloadService = New CommonClasses.fisoftonlinepayment.ChargingService()
         End If
 
         ' The popup's buttons and list live inside the user control, so they are wired here. An

@@ -102,7 +102,7 @@ Public Class IPCommerceComponents
     Dim posentrymodevalue As Integer = 2
     Dim pin_cap As Integer = 3
     Dim txn_no As String
-    Private fisoftonlinepayment As New Global.BRILAVAN.IPCommerce.fisoftonlinepayment.ChargingService
+    Private fisoftonlinepayment As New Global.BRILAVAN.CommonClasses.fisoftonlinepayment.ChargingService
     Private cardreaderstatus As String
     Private applicationname As String = "Acme"
     Private version As String = "1.0.0.4"

@@ -50,7 +50,7 @@ Namespace fisoftonlinepayment
             MyBase.New
             ' The endpoint is read from application settings, so it can change through
             ' configuration without rebuilding.
-            Me.Url = My.MySettings.Default.BRILAVAN_IPCommerce_fisoftonlinepayment_ChargingService
+            Me.Url = My.MySettings.Default.BRILAVAN_CommonClasses_fisoftonlinepayment_ChargingService
             ' A local endpoint gets the current Windows user's credentials by default. This is
             ' only a default, so the flag stays false and a later Url change can undo it.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
