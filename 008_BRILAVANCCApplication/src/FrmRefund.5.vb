@@ -289,7 +289,7 @@ Partial Public Class frmRefund
 
                     Try
 
-                        If Not (Me.erpDataManager.DeleteTransactionForGivenTxnID(checkVoidSelection.SubItems(6).Text.ToString(), QBFC7.ENTxnDelType.tdtReceivePayment, "")) Then
+                        If Not (Me.erpDataManager.DeleteTransactionForGivenTxnID(checkVoidSelection.SubItems(6).Text.ToString(), QBFC8.ENTxnDelType.tdtReceivePayment, "")) Then
                             checkVoidSelection.SubItems(5).Text = "Error while deleting ReceivedPayment Record. " + errorMessage
                             checkVoidSelection.BackColor = Color.LightSalmon
                         End If
@@ -442,7 +442,7 @@ Partial Public Class frmRefund
 
     Private Function ValidateAndGetCreditCardType(ByVal cardType As String) As String
 
-        Dim singleCustomer As QBFC7.ICustomerRet = Nothing
+        Dim singleCustomer As QBFC8.ICustomerRet = Nothing
         Dim customerPayMeThodString As String = String.Empty
 
         ' In Visual Basic a cardType of Nothing equals String.Empty here. When the type is empty
@@ -482,7 +482,7 @@ Partial Public Class frmRefund
 
     Public Function GetCreditCardInfoFromList(ByVal customerListIndex As Integer) As CreditCardInformation
 
-        Dim _iCustomerRet As QBFC7.ICustomerRet = Nothing
+        Dim _iCustomerRet As QBFC8.ICustomerRet = Nothing
 
         Dim creditCardInfo As CreditCardInformation = Nothing
 

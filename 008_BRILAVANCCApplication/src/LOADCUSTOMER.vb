@@ -3,7 +3,7 @@ Imports BRILAVAN.CommonClasses
 Public Class LOADCUSTOMER
     Public myCustomerComboBox As ComboBox
     Public myErpDataManager As ERPDataManager
-    Public myCustomerList As Interop.QBFC7.ICustomerRetList
+    Public myCustomerList As Interop.QBFC8.ICustomerRetList
 
     Public Sub SetMyCustomerCombo(ByRef cmb As ComboBox)
         Try
@@ -18,7 +18,7 @@ Public Class LOADCUSTOMER
         Catch
         End Try
     End Sub
-    Public Sub SetMyCustomerList(ByRef customerList As Interop.QBFC7.ICustomerRetList)
+    Public Sub SetMyCustomerList(ByRef customerList As Interop.QBFC8.ICustomerRetList)
         Try
             myCustomerList = customerList
         Catch ex As Exception
@@ -28,7 +28,7 @@ Public Class LOADCUSTOMER
     Private Sub btnLoad_Click(sender As Object, e As EventArgs) Handles btnLoad.Click
         Dim blnSkipUserValidation As Boolean = True
         Try
-            Dim criterion As Interop.QBFC7.ENMatchCriterion
+            Dim criterion As Interop.QBFC8.ENMatchCriterion
             Dim criterionValue As String = String.Empty
             Dim totalCustomercount As Integer = 0
             Dim i As Integer = 0

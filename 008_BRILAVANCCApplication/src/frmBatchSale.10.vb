@@ -2,14 +2,14 @@ Option Explicit On
 Imports BRILAVAN.CommonClasses
 Imports BRILAVAN.CommonClasses.FuncHelper
 Imports BRILAVAN.QBWrapper
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports System.Drawing.Printing
 Imports System.Threading
 Imports System.Linq
 Partial Public Class frmBatchSale
     Inherits System.Windows.Forms.Form
 
-    Private Sub UpdateAuthCodetoInvoiceMemoField(ByVal invoiceRet As Interop.QBFC7.IInvoiceRet, ByVal TransactionId As String, ByVal AuthCode As String)
+    Private Sub UpdateAuthCodetoInvoiceMemoField(ByVal invoiceRet As Interop.QBFC8.IInvoiceRet, ByVal TransactionId As String, ByVal AuthCode As String)
         Dim memoValue As String = String.Empty
         ' With no approval code, the invoice is left unchanged.
         If Not AuthCode Is Nothing Then

@@ -1,7 +1,7 @@
 Imports System
 Imports System.Collections.Generic
 Imports System.Data
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports System.Drawing.Printing
 Imports System.Xml.Serialization
 Imports System.Data.SqlClient

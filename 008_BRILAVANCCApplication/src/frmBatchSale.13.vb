@@ -1,5 +1,5 @@
 Imports BRILAVAN.CommonClasses
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports System.Net
 Imports BRILAVAN.QBLayer
 Imports System.IO.Ports

@@ -26,8 +26,8 @@ Partial Public Class frmBatchSale
 
         Dim i As Integer
         Dim checkedIndices As ListView.CheckedIndexCollection
-        Dim invoiceRet As Interop.QBFC7.IInvoiceRet
-        Dim salesReceiptRet As Interop.QBFC7.ISalesReceiptRet
+        Dim invoiceRet As Interop.QBFC8.IInvoiceRet
+        Dim salesReceiptRet As Interop.QBFC8.ISalesReceiptRet
         Dim groupedInvoices As Hashtable
         Dim groupedSalesReceipts As Hashtable
         Dim chargeResponse As PaymentResponse
@@ -201,9 +201,9 @@ Partial Public Class frmBatchSale
         dt.Columns.Add("Text", GetType(String))
         dt.Columns.Add("Value", GetType(String))
         GetccdatAvb1.cmbPayMethod.Items.Clear()
-        Dim paymentList As Interop.QBFC7.IPaymentMethodRetList = erpDataManager.GetPaymentMethods
+        Dim paymentList As Interop.QBFC8.IPaymentMethodRetList = erpDataManager.GetPaymentMethods
         If paymentList IsNot Nothing Then
-            Dim paymentMethod As Interop.QBFC7.IPaymentMethodRet
+            Dim paymentMethod As Interop.QBFC8.IPaymentMethodRet
             For i As Integer = 0 To paymentList.Count - 1
                 paymentMethod = paymentList.GetAt(i)
                 ' Card, check, gift and debit methods are left out by their QuickBooks name here,
@@ -278,7 +278,7 @@ Partial Public Class frmBatchSale
     End Sub
 
     Private Function AssignCustomerCreditCardInfo()
-        Dim customerRet As Interop.QBFC7.ICustomerRet = Nothing
+        Dim customerRet As Interop.QBFC8.ICustomerRet = Nothing
         Dim ccInfo As CreditCardInformation
         ' With an empty customer list, ccInfo stays Nothing and the fields are reset below.
         If cmbCustomerJob.Items.Count > 0 Then
@@ -378,7 +378,7 @@ Partial Public Class frmBatchSale
     End Function
 
     Public Function GetCreditCardInfoFromList(ByVal customerListIndex As Integer) As CommonClasses.CreditCardInformation
-        Dim customerRet As Interop.QBFC7.ICustomerRet = Nothing
+        Dim customerRet As Interop.QBFC8.ICustomerRet = Nothing
         Dim ccInfo As CreditCardInformation = Nothing
         Try
             customerRet = _iCustomerRetList.GetAt(customerListIndex)

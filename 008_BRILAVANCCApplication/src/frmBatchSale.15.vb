@@ -19,7 +19,7 @@ Imports System.IO.Stream '1.1.0.12--9688
 Imports System.IO.MemoryStream '1.1.0.12--9688
 Imports BRILAVAN.QBLayer
 Imports BRILAVAN.QBWrapper
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 
 
 Partial Public Class frmBatchSale

@@ -154,7 +154,7 @@ Partial Public Class frmBatchSale
             ' MailMessage rejects an empty or malformed address with an exception, which ends in
             ' the Catch and returns False.
             Dim MessageObj As New MailMessage(_fromAddress, _toAddress)
-            Dim Client As New SmtpClient()
+            Dim Client As New Mail.SmtpClient()
             mcredentials.UserName = _Username
             mcredentials.Password = _Password
             MessageObj.IsBodyHtml = True

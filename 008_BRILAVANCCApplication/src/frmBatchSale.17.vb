@@ -11,7 +11,7 @@ Partial Public Class frmBatchSale
 
     Private Class SelectedCustomerSalesReceiptClass
         Public salesReceiptListItem As System.Windows.Forms.ListViewItem
-        Public salesReceiptItem As Interop.QBFC7.ISalesReceiptRet
+        Public salesReceiptItem As Interop.QBFC8.ISalesReceiptRet
     End Class
 
     Private Class CustomerTRCDetail
@@ -33,7 +33,7 @@ Partial Public Class frmBatchSale
 
     Private Delegate Sub CheckAndGetTRCForCustomerDelegate(ByRef customerTable As Hashtable, ByVal customerName As String)
     Private Delegate Sub ListItemAddDelegate(ByVal lstViewItem As System.Windows.Forms.ListViewItem, ByRef lstView As System.Windows.Forms.ListView, ByVal customerName As String, ByVal selectedPaymentMethod As String)
-    Private Delegate Sub LoadCustomerValDelegate(ByVal _iCustomerRetList As Interop.QBFC7.ICustomerRetList)
+    Private Delegate Sub LoadCustomerValDelegate(ByVal _iCustomerRetList As Interop.QBFC8.ICustomerRetList)
     Private Delegate Sub SearchAndLoadInvoiceTransDelegate()
     Private Delegate Sub SearchAndLoadSalesReceiptTransDelegate()
     Private Delegate Sub SelectDeselectLVItemsDelegate(ByRef listView As System.Windows.Forms.ListView, ByVal isSelect As Boolean)
@@ -43,8 +43,6 @@ Partial Public Class frmBatchSale
 
 #Region "Variables declarations"
 
-    Private Const CHECK_DATE_RANGE As String = "Please check the date range. " + vbCrLf + "[Note. 'From date' must be less than or equal to 'To Date']."
-    Private Const CHECK_REFNO_RANGE As String = "Please check the reference numbers." + vbCrLf + "[Note. 'From Ref. No.' must be less than or equal to 'To Ref. No.']"
 
 #End Region
 

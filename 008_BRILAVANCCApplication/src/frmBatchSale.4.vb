@@ -72,10 +72,10 @@ Partial Public Class frmBatchSale
     End Sub
 
     Private Sub AddCreditCardTypes()
-        Dim paymentMethdlst As Interop.QBFC7.IPaymentMethodRetList
+        Dim paymentMethdlst As Interop.QBFC8.IPaymentMethodRetList
         paymentMethdlst = erpDataManager.GetPaymentMethods()
         If Not paymentMethdlst Is Nothing Then
-            Dim tempPaymentMethodRet As Interop.QBFC7.IPaymentMethodRet
+            Dim tempPaymentMethodRet As Interop.QBFC8.IPaymentMethodRet
             For i As Integer = 0 To paymentMethdlst.Count - 1
                 tempPaymentMethodRet = paymentMethdlst.GetAt(i)
                 If Not tempPaymentMethodRet Is Nothing Then
@@ -99,7 +99,7 @@ Partial Public Class frmBatchSale
         ' call, because SyncLock on Nothing throws.
         SyncLock syncLockObject
             If Not customerTable Is Nothing And Not customerName Is Nothing Then
-                Dim tempCustomer As Interop.QBFC7.ICustomerRet = erpDataManager.GetCustomerGivenCustomerName(customerName)
+                Dim tempCustomer As Interop.QBFC8.ICustomerRet = erpDataManager.GetCustomerGivenCustomerName(customerName)
                 If Not tempCustomer.CreditCardInfo Is Nothing Then
                     ' An entry is stored only when the customer has card info, and it replaces any
                     ' earlier entry for the same name. A customer without card info leaves the
@@ -205,7 +205,7 @@ Partial Public Class frmBatchSale
     ''' VSCard only if the input is "VSCARD". Unmatched input returns Nothing. A Nothing cardtype
     ''' throws at ToUpper.
     ''' </summary>
-    Function getcardtype(ByVal cardtype As String, ByVal gatewayName As String) As String
+    Shared Function getcardtype(ByVal cardtype As String, ByVal gatewayName As String) As String
         Select Case cardtype.ToUpper
             Case Enumerations.IPCommerceCardTypes.AMCard.ToString().ToUpper()
                 getcardtype = Enumerations.IPCommerceCardTypes.AMCard.ToString()
@@ -236,7 +236,7 @@ Partial Public Class frmBatchSale
     ''' Matching ignores case. Unmatched input returns the enum's zero value. A Nothing argument
     ''' throws at ToUpper.
     ''' </summary>
-    Public Function cardtype(ByVal _cardtype As String) As Enumerations.CreditCardTypes
+    Public Shared Function cardtype(ByVal _cardtype As String) As Enumerations.CreditCardTypes
         Select Case _cardtype.ToUpper
             Case Enumerations.CreditCardTypes.AmExCard.ToString().ToUpper()
                 cardtype = Enumerations.CreditCardTypes.AmExCard
@@ -425,7 +425,7 @@ Partial Public Class frmBatchSale
         If Not _iCustomerRetList Is Nothing Then
             ' Combo index i is read as item i of Loadcustomer1.myCustomerList, so both must hold
             ' customers in the same order.
-            Dim _iCustomerRet As Interop.QBFC7.ICustomerRet = Me._iCustomerRetList.GetAt(selectedIndex)
+            Dim _iCustomerRet As Interop.QBFC8.ICustomerRet = Me._iCustomerRetList.GetAt(selectedIndex)
             If Not _iCustomerRet.PreferredPaymentMethodRef Is Nothing Then
                 If Not _iCustomerRet.PreferredPaymentMethodRef.FullName Is Nothing Then
                     selCustomerPayMethod = _iCustomerRet.PreferredPaymentMethodRef.FullName.GetValue()

@@ -79,13 +79,13 @@ Partial Public Class frmBatchSale
             countValue -= 1
 
             For i As Integer = 0 To countValue
-                Dim QbInvoiceList As QBFC7.IInvoiceRet
+                Dim QbInvoiceList As QBFC8.IInvoiceRet
                 Dim Validateninvoices As Boolean
                 Dim newpayterm As String = String.Empty
                 Dim newpayterm1 As String = String.Empty
                 QbInvoiceList = invoiceList.GetAt(i)
 
-                Dim IsSatifyRecurringInvoices As QBFC7.IInvoiceRet = invoiceList.GetAt(i)
+                Dim IsSatifyRecurringInvoices As QBFC8.IInvoiceRet = invoiceList.GetAt(i)
 
                 ' With Read All checked, the customer's preferred payment method decides
                 ' eligibility: a method mapped to "Check" is excluded, and others get a marker for
@@ -551,7 +551,7 @@ Partial Public Class frmBatchSale
     ''' Otherwise PaymentMethod comes back as the normalised card or e-check name, or empty, and the
     ''' result is True only for the listed types.
     ''' </summary>
-    Private Function ValidateRecurringInvoices(ByVal invoiceRet As QBFC7.IInvoiceRet, ByVal customFieldName As String, ByRef PaymentMethod As String) As Boolean
+    Private Function ValidateRecurringInvoices(ByVal invoiceRet As QBFC8.IInvoiceRet, ByVal customFieldName As String, ByRef PaymentMethod As String) As Boolean
         If Me.chkReallAll.Checked = True Then
             Dim newPayMethod As String = "2"
             Dim value As String = String.Empty

@@ -80,7 +80,7 @@ Partial Public Class frmBatchSale
                 'Get the ListViewItem Object
                 If salesReceiptList.GetAt(saleReceiptCount).TotalAmount IsNot Nothing Then
                     If salesReceiptList.GetAt(saleReceiptCount).TotalAmount.GetValue() > 0 Then
-                        Dim salesReceipt As Interop.QBFC7.ISalesReceiptRet = salesReceiptList.GetAt(saleReceiptCount)
+                        Dim salesReceipt As Interop.QBFC8.ISalesReceiptRet = salesReceiptList.GetAt(saleReceiptCount)
 
                         ' Only pending receipts with a positive total become list items.
                         If salesReceipt.IsPending.GetValue() Then
@@ -204,7 +204,7 @@ Partial Public Class frmBatchSale
 
 
         Dim ArrCustomerGroups As New ArrayList()
-        Dim InvoiceIDList As List(Of Interop.QBFC7.IInvoiceRet)
+        Dim InvoiceIDList As List(Of Interop.QBFC8.IInvoiceRet)
 
         Dim customerName As String = String.Empty
         Dim paymentMode As String = String.Empty
@@ -216,7 +216,7 @@ Partial Public Class frmBatchSale
         pbSearchTransactions.Value = 5
         HashTableValues = New Hashtable
 
-        InvoiceIDList = New List(Of Interop.QBFC7.IInvoiceRet)
+        InvoiceIDList = New List(Of Interop.QBFC8.IInvoiceRet)
 
         ' This local list hides the shared distinctCustomerList field, so grouping here does not
         ' change the field.
@@ -226,8 +226,8 @@ Partial Public Class frmBatchSale
         Dim argGroups As New ArrayList()
 
         Dim invoiceId As String
-        Dim invoiceRet As Interop.QBFC7.IInvoiceRetList
-        Dim invoices As Interop.QBFC7.IInvoiceRet = Nothing
+        Dim invoiceRet As Interop.QBFC8.IInvoiceRetList
+        Dim invoices As Interop.QBFC8.IInvoiceRet = Nothing
 
         For rowIndex As Integer = 0 To (invoiceresultdataTable.Rows.Count - 1)
             TransactionType = String.Empty
@@ -261,7 +261,7 @@ Partial Public Class frmBatchSale
                     ' further down the table, so each group is built once, from its first selected
                     ' row.
                     Dim invoiceSelected As DataRow() = invoiceresultdataTable.Select((String.Format("Customer='{0}' and TRCValue='{1}' and ARAccount='{2}' and [Transaction Type]='{3}'", BRILAVAN.CommonClasses.ValidationProcess.FormatText(customerName), trcValue, arAccount, TransactionType)))
-                    InvoiceIDList = New List(Of Interop.QBFC7.IInvoiceRet)
+                    InvoiceIDList = New List(Of Interop.QBFC8.IInvoiceRet)
 
                     For counter As Integer = 0 To invoiceSelected.Length - 1 Step 1
                         ' The filter does not test Select, so unselected rows with the same key
@@ -557,7 +557,7 @@ Partial Public Class frmBatchSale
     Public Function GetCreditCardInfoFromQB(ByVal customerName As String) As CreditCardInformation
         Try
             Dim ret As CreditCardInformation = Nothing
-            Dim cust As Interop.QBFC7.ICustomerRet = Nothing
+            Dim cust As Interop.QBFC8.ICustomerRet = Nothing
             ' get customer info from QB
             Dim ccinfo As CreditCardInformation = Nothing
             cust = erpDataManager.GetCustomerGivenCustomerName(customerName)

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports BRILAVAN.CommonClasses
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports Interop.MTDevice
 Imports System.Drawing.Printing
 Imports System.Net

@@ -63,8 +63,8 @@ Partial Public Class frmBatchSale
     ''' Shared fields belong to the class, not to a form, so their values outlive a closed form and
     ''' a newly opened form sees them until they are reset.
     ''' </summary>
-    Private Shared invoiceList As Interop.QBFC7.IInvoiceRetList
-    Private Shared salesReceiptList As Interop.QBFC7.ISalesReceiptRetList
+    Private Shared invoiceList As Interop.QBFC8.IInvoiceRetList
+    Private Shared salesReceiptList As Interop.QBFC8.ISalesReceiptRetList
     Private Shared distinctCustomerList As List(Of String)
     Private Shared customerTRCList As Hashtable 'contains TRC list of the customer
     Private declinedTransactions As DataTable
@@ -101,7 +101,7 @@ Partial Public Class frmBatchSale
 #Region "Variables"
 
     Private Const CLOSE_CONFIRMATION As String = "Are you sure you want to close?"
-    Private _iCustomerRetList As Interop.QBFC7.ICustomerRetList
+    Private _iCustomerRetList As Interop.QBFC8.ICustomerRetList
 
     'single charge variables
     Private Shared creditCardNoValue As String

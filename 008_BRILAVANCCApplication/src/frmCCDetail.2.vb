@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.Net
 Imports System.Windows.Forms.CheckState
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Security.Cryptography

@@ -69,7 +69,7 @@ Partial Public Class frmCCDetail
             ' Any transaction type other than ReceivePayment is deleted as a sales receipt.
             If FrmSelections = Enumerations.TransactionType.ReceivePayment Then
                 If MessageBox.Show("Are you sure you want to delete the receive payment in QB?", "Northwind Merchant Edition SP", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                    If eRPDataManager.DeleteTransactionForGivenTxnID(txtID, Interop.QBFC7.ENTxnDelType.tdtReceivePayment, errMesage) Then
+                    If eRPDataManager.DeleteTransactionForGivenTxnID(txtID, Interop.QBFC8.ENTxnDelType.tdtReceivePayment, errMesage) Then
                         ValidationProcess.ShowInfoMsg("your receive payment has been deleted.")
                         ' isDelete is Shared, so it is still readable after this form closes. It
                         ' is set only when the deletion succeeds.
@@ -81,7 +81,7 @@ Partial Public Class frmCCDetail
                 End If
             Else
                 If MessageBox.Show("Are you sure you want to delete the sales receipt in QB?", "Northwind Merchant Edition SP", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                    If eRPDataManager.DeleteTransactionForGivenTxnID(txtID, Interop.QBFC7.ENTxnDelType.tdtSalesReceipt, errMesage) Then
+                    If eRPDataManager.DeleteTransactionForGivenTxnID(txtID, Interop.QBFC8.ENTxnDelType.tdtSalesReceipt, errMesage) Then
                         ValidationProcess.ShowInfoMsg("your sales receipt has been deleted.")
                         isDelete = True
                         Me.Close()

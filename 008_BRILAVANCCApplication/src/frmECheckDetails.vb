@@ -1,4 +1,4 @@
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports BRILAVAN.QBLayer
 Imports System.Runtime.InteropServices
 Imports System.IO.Ports

@@ -29,7 +29,7 @@ Public Class frmEmailSettings
     Public Sub New(ByVal erpDataMgr As ERPDataManager, ByVal servicemgr As Servicemanager, ByVal paymentComponent As PaymentComponent, ByVal paymentFactory As PaymentFactory)
         InitializeComponent()
         service_manager = servicemgr
-        Dim companyRet As Interop.QBFC7.ICompanyRet
+        Dim companyRet As Interop.QBFC8.ICompanyRet
         erpDataManager = erpDataMgr
         companyRet = erpDataManager.GetCompanydetails
         If companyRet IsNot Nothing Then
@@ -127,7 +127,7 @@ Public Class frmEmailSettings
             End If
             ProgressBar1.Value = 15
             drservresetting = emailserversetting.NewRow()
-            Dim companyRet As Interop.QBFC7.ICompanyRet
+            Dim companyRet As Interop.QBFC8.ICompanyRet
             companyRet = erpDataManager.GetCompanydetails
 
             drservresetting(0) = txtSMTPServer.Text.ToString()
@@ -237,7 +237,7 @@ Public Class frmEmailSettings
             mailMessage.IsBodyHtml = True
             ' CInt throws on an empty or non-numeric port, and this is reported as a failed test.
             ' The test uses the fields as typed, not the saved settings.
-            Dim smtpClient As New SmtpClient(txtSMTPServer.Text.Trim, CInt(txtServerPort.Text.Trim))
+            Dim smtpClient As New Net.Mail.SmtpClient(txtSMTPServer.Text.Trim, CInt(txtServerPort.Text.Trim))
             ' Credentials are always sent, whatever the checkbox holds.
             smtpClient.Credentials = New System.Net.NetworkCredential(txtUserName.Text.Trim, txtPassword.Text.Trim)
             ProgressBar1.Value = 60

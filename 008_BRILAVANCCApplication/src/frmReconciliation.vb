@@ -19,7 +19,7 @@ Public Class frmReconciliation
 
     'Create object for encrypt decrypt class
     Private encrypt As New Encryption
-    Private receivedPayments As Interop.QBFC7.IReceivePaymentToDepositRetList
+    Private receivedPayments As Interop.QBFC8.IReceivePaymentToDepositRetList
     Private automaticTransTable As DataTable
     Private manualTransTable As DataTable
     Private Const TRANS_TYPE As String = "Transaction Type"
@@ -499,15 +499,15 @@ Public Class frmReconciliation
             err = String.Empty
         End Try
     End Sub
-    Private Sub SearchAndLoadTransactions(ByRef autoTransTable As DataTable, ByRef receivedPaymentslist As Interop.QBFC7.IReceivePaymentToDepositRetList)
+    Private Sub SearchAndLoadTransactions(ByRef autoTransTable As DataTable, ByRef receivedPaymentslist As Interop.QBFC8.IReceivePaymentToDepositRetList)
         Dim transType As TransactionTypes
-        Dim salesReceipt As Interop.QBFC7.ISalesReceiptRet
-        Dim qbTransactions As Interop.QBFC7.IReceivePaymentToDepositRet
+        Dim salesReceipt As Interop.QBFC8.ISalesReceiptRet
+        Dim qbTransactions As Interop.QBFC8.IReceivePaymentToDepositRet
         ' Gateway rows are joined to QuickBooks through the sales table. Sale entries resolve to
         ' sales receipts and Void entries resolve to received payments.
-        Dim paymentTxn As Interop.QBFC7.IReceivePaymentRet
+        Dim paymentTxn As Interop.QBFC8.IReceivePaymentRet
         Dim sourceTransID As String
-        Dim transDetailDelegate As Interop.QBFC7.ITransactionRet = Nothing
+        Dim transDetailDelegate As Interop.QBFC8.ITransactionRet = Nothing
         Dim TotalItemsToProcess As Integer
         Dim stepVal As Integer = 0
         Dim txnSummary As String = String.Empty
@@ -832,7 +832,7 @@ Public Class frmReconciliation
         Dim mainitemcnt As Integer
         Dim LstItem As ListViewItem = Nothing
         Dim checkedItemsCount As Integer
-        Dim accnt As Interop.QBFC7.IAccountRetList = Nothing
+        Dim accnt As Interop.QBFC8.IAccountRetList = Nothing
         Try
 
             If lvResult.Items.Count <= 0 Then
@@ -852,7 +852,7 @@ Public Class frmReconciliation
             ' The checked count is captured before the modal dialog. The removal loop relies on
             ' the checked set not changing while the dialog is open.
             mainitemcnt = lvResult.CheckedIndices.Count - 1
-            Dim receivePaymentToDepositAddList As New List(Of Interop.QBFC7.IReceivePaymentToDepositRet)
+            Dim receivePaymentToDepositAddList As New List(Of Interop.QBFC8.IReceivePaymentToDepositRet)
 
             UpdateProgress(5, "Collecting checked items..", Color.Green, True, True)
             For i = 0 To mainitemcnt
@@ -864,7 +864,7 @@ Public Class frmReconciliation
                 ' A checked row whose TxnID no longer returns a deposit record makes the Amount
                 ' read throw. The catch then reports failure before MakeDeposit is called, so
                 ' nothing is deposited.
-                Dim receivePaymentsDeposit As Interop.QBFC7.IReceivePaymentToDepositRet = erpDataManager.ReceivedPaymentsToDepositList(itemID)
+                Dim receivePaymentsDeposit As Interop.QBFC8.IReceivePaymentToDepositRet = erpDataManager.ReceivedPaymentsToDepositList(itemID)
                 receivePaymentToDepositAddList.Add(receivePaymentsDeposit)
 
                 'Add amount

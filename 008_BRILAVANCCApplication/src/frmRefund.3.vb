@@ -6,7 +6,7 @@ Imports BRILAVAN.CommonClasses
 Imports BRILAVAN.QBLayer.QBCommonUtilities
 Imports BRILAVAN.QBWrapper.UserFunctions
 
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 
 Imports System.Threading
 Imports System.Runtime.InteropServices

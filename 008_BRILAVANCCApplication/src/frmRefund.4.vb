@@ -1,6 +1,6 @@
 #Region "Imports"
 Imports System.Net
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports BRILAVAN.CommonClasses
 #End Region
 

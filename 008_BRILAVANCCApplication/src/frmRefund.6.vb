@@ -8,7 +8,7 @@ Partial Public Class frmRefund
         Dim _flag As Boolean = True
         Dim successFlag As Boolean = True
         Dim successCnt As Integer = 0
-        Dim _customer As Interop.QBFC7.ICustomerRet
+        Dim _customer As Interop.QBFC8.ICustomerRet
         Dim custEmail As String = String.Empty
         Dim failcnt As Integer = 0
 
@@ -536,7 +536,7 @@ Partial Public Class frmRefund
     ''' card, the expiry defaults to the current month and year.
     ''' </summary>
     Private Function AssignCustomerCreditCardInfo()
-        Dim payerBOject As Interop.QBFC7.ICustomerRet = Nothing
+        Dim payerBOject As Interop.QBFC8.ICustomerRet = Nothing
         Dim customerCredit As CreditCardInformation = Nothing
 
         If cmbCustomerJob.Items.Count > 0 Then
@@ -636,11 +636,11 @@ Partial Public Class frmRefund
 
                 GetccdatAvb1.lblCCReaderStatus.Text = "Searching Device.."
                 GetccdatAvb1.lblCCReaderStatus.ForeColor = Color.Red
-                GetccdatAvb1.picDeviceStatus.Image = My.Resources.CCReaderFail
+                GetccdatAvb1.picDeviceStatus.Image = My.Resources.MyResources.CCReaderFail
                 paymentComponent.CardReader_Status = False
             Else
                 GetccdatAvb1.lblCCReaderStatus.ForeColor = Color.Green
-                GetccdatAvb1.picDeviceStatus.Image = My.Resources.CCReaderSuccess
+                GetccdatAvb1.picDeviceStatus.Image = My.Resources.MyResources.CCReaderSuccess
                 paymentComponent.CardReader_Status = True
 
             End If

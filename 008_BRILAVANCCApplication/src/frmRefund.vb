@@ -1,5 +1,5 @@
 Imports BRILAVAN.CommonClasses
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmRefund

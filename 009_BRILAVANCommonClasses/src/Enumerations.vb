@@ -603,6 +603,11 @@ Public Class Enumerations
     Public Enum TransactionType
         SalesReceipt
         ReceviedPayment
+        Sale
+        [Void]
+        SalesSearch
+        ReceivePaymentsSearch
+        ReceivePayment
     End Enum
     Public Enum SearchTableColumns
         TransactionID
