@@ -69,7 +69,7 @@ Partial Public Class frmBatchSale
     Private Shared customerTRCList As Hashtable 'contains TRC list of the customer
     Private declinedTransactions As DataTable
     Private pendingPostTransactions As DataTable
-    Private invoiceresultdataTable As DataTable
+    Private invoiceresultdataTable As New DataTable
     ''' <summary>
     ''' Being an instance field, a SyncLock on this only keeps out threads working through the same
     ''' form, and it must be assigned first, because SyncLock on Nothing throws.

@@ -43,14 +43,14 @@ Public Class frmGetPaymentDetails
         Text = "Payment Details"
         FormBorderStyle = FormBorderStyle.FixedDialog
         StartPosition = FormStartPosition.CenterParent
-        ClientSize = New Size(400, 290)
+        ClientSize = New Size(400, 300)
         MaximizeBox = False
         MinimizeBox = False
         lblCustomer.Text = "Pay by:"
         cmbPaymentMode.Items.AddRange(New Object() {"Credit Card", "E-Check", "PayGuard"})
-        btnOk.Location = New Point(110, 255)
-        btnSkip.Location = New Point(190, 255)
-        btnStop.Location = New Point(295, 255)
+        btnOk.Location = New Point(110, 268)
+        btnSkip.Location = New Point(190, 268)
+        btnStop.Location = New Point(295, 268)
         AcceptButton = btnOk
         CancelButton = btnSkip
         Dim types As New DataTable
