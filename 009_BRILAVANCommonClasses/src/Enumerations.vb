@@ -137,6 +137,10 @@ Public Class Enumerations
         Charge
         Credit
     End Enum
+    ' The action 010's refund passes on (IPCommerceComponentsChase passes the same as 3).
+    Public Enum enmPaymentProcessAction
+        Refund = 3
+    End Enum
 
     Public Enum GatewayName
         usaEpay

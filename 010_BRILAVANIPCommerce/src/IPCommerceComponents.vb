@@ -22,7 +22,7 @@ Imports BRILAVAN.CommonClasses.Enumerations
 Imports System.Windows.Forms
 Imports System.Reflection
 Imports System.Data
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports CTAExpressLane.Common
 Public Class IPCommerceComponents
     Implements BRILAVAN.CommonClasses.IPayment
@@ -712,7 +712,7 @@ Public Class IPCommerceComponents
 
     End Property
 
-    Public Property IPcommerceCardType() As String
+    Public Property IPcommerceCardType() As String Implements BRILAVAN.CommonClasses.IPayment.IPcommerceCardType
         Get
             Return _ipCommerceCadtype
         End Get
@@ -728,7 +728,7 @@ Public Class IPCommerceComponents
             Bank_routingnumber = Value
         End Set
     End Property
-    Public Property Payermiddlename() As String Implements BRILAVAN.CommonClasses.IPayment.middlename
+    Public Property Payermiddlename() As String Implements BRILAVAN.CommonClasses.IPayment.Payermiddlename
         Get
             Return Middle_name
         End Get
@@ -737,7 +737,7 @@ Public Class IPCommerceComponents
 
         End Set
     End Property
-    Property addr1() As String
+    Property addr1() As String Implements BRILAVAN.CommonClasses.IPayment.addr1
         Get
             Return _Addr1
         End Get
@@ -745,7 +745,7 @@ Public Class IPCommerceComponents
             _Addr1 = value
         End Set
     End Property
-    Property addr2() As String
+    Property addr2() As String Implements BRILAVAN.CommonClasses.IPayment.addr2
         Get
             Return _Addr2
         End Get
@@ -1235,7 +1235,7 @@ Public Class IPCommerceComponents
 
                 SaveCommonConfigData()
                 Select Case Me.PaymentMode
-                    Case Enumerations.PaymentMode.Credit
+                    Case Enumerations.PaymentMode.Credit, Enumerations.PaymentMode.CreditCard
 
 
                         Dim merchantdata As New CREDITAUTHMerchantData()
@@ -1436,7 +1436,7 @@ Public Class IPCommerceComponents
                             End If
                         End If
 
-                    Case Enumerations.PaymentMode.EFT
+                    Case Enumerations.PaymentMode.EFT, Enumerations.PaymentMode.ECheck
                         If _paymentSolution.ApplicationSession.Settings.GetServices("ACH").Count > 0 Then
                             If _paymentSolution.Status = PaymentSolutionStatus.Online Then
 
@@ -1963,7 +1963,7 @@ Public Class IPCommerceComponents
             ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, ex.Message.ToString & ex.StackTrace)
         End Try
     End Function
-    Public Sub RotateKey() Implements BRILAVAN.CommonClasses.IPayment.RotateKey
+    Public Sub RotateKey()
         Try
             _file = New FileInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
             Dim filedirectory As String = _file.Directory.FullName & "\" & RotateKeyDate
@@ -1987,7 +1987,7 @@ Public Class IPCommerceComponents
         End Try
 
     End Sub
-    Public Function checkUpdateswaiting() Implements BRILAVAN.CommonClasses.IPayment.checkUpdateswaiting
+    Public Function checkUpdateswaiting()
         Try
             _paymentSolution.UpdateConfiguration(False)
             Dim updatestatus As String

@@ -708,7 +708,7 @@ Public Class IPCommerceComponentsChase
             Middle_name = value
         End Set
     End Property
-    Public Property [addr1]() As String
+    Public Property [addr1]() As String Implements IPayment.addr1
         Get
             Return _Addr1
         End Get
@@ -717,7 +717,7 @@ Public Class IPCommerceComponentsChase
         End Set
     End Property
 
-    Public Property [addr2]() As String
+    Public Property [addr2]() As String Implements IPayment.addr2
         Get
             Return _Addr2
         End Get
@@ -1291,7 +1291,7 @@ Public Class IPCommerceComponentsChase
                 End If
 
                 Select Case [PaymentMode]
-                    Case Enumerations.PaymentMode.Credit
+                    Case Enumerations.PaymentMode.Credit, Enumerations.PaymentMode.CreditCard
 
                         If Not [TRCValue] Then
 
@@ -2006,7 +2006,7 @@ Public Class IPCommerceComponentsChase
             Return _paymentresponse
         End If
     End Function
-    Public Function GetCurrentOpenBatchDT(ByVal TxnMode As String) As DataTable
+    Public Function GetCurrentOpenBatchDT(ByVal TxnMode As String) As DataTable Implements IPayment.GetCurrentOpenBatchDT
         Try
             Dim dt As New DataTable
             Dim dtTransactions As New DataTable("Void")
@@ -2200,9 +2200,9 @@ Public Class IPCommerceComponentsChase
         End Try
 
     End Function
-    Public Function FetchTRCvalue(customerlist As Object, customfieldname As String, companyid As String, dbname As String) As String
+    Public Function FetchTRCvalue(customerlist As Object, customfieldname As String, companyid As String, dbname As String) As String Implements IPayment.FetchTRCvalue
         Try
-            Dim updatecustomerRet As Interop.QBFC7.ICustomerRet = customerlist
+            Dim updatecustomerRet As Interop.QBFC8.ICustomerRet = customerlist
 
             Dim str As String
             Dim customarraylist As String = updatecustomerRet.FullName.GetValue.ToString

@@ -24,7 +24,7 @@ Public Class frmSettings
 
     Private Sub frmSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         onlineservice = New fisoftonlineservice.Service()
-        If (Not ValidationProcess.SERVERIPADDRESS Is Nothing) Then
+        If (Not String.IsNullOrEmpty(ValidationProcess.SERVERIPADDRESS)) Then
             Try
                 onlineservice.Url = "http://<IP>/VendorOnLineServicenew/Service.asmx".Replace("<IP>", ValidationProcess.SERVERIPADDRESS)
             Catch ex As Exception
@@ -59,7 +59,7 @@ Public Class frmSettings
             Try
                 datatable = New DataTable()
                 dataset = New DataSet()
-                Dim companyinfo As Interop.QBFC7.ICompanyRet
+                Dim companyinfo As Interop.QBFC8.ICompanyRet
                 Dim companyname As String = Nothing
                 Dim companyid As String = Nothing
                 companyinfo = erpmanager.GetCompanyid()
