@@ -4,7 +4,7 @@
 // master key in the instance handler's. Password rules: the administrator's first logon with the
 // provisioned (temporary) password must change it; a new password needs 7 characters with
 // letters and digits and must differ from the old; 6 failed logons lock the user out for 30
-// minutes; a password expires after 90 days and the master key after 365.
+// minutes; the administrator's password expires after 90 days and the master key after 365.
 using System;
 using System.Collections.Generic;
 using System.Linq;
