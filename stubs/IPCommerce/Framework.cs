@@ -275,13 +275,12 @@ namespace SecurePayments.Framework
 
         public string IppfSocketId
         {
-            get { solution.RequireLogon(); return solution.Settings()["IppfSocketId"]; }
+            get { return solution.Settings()["IppfSocketId"]; }
         }
 
-        // One service per transaction class the socket holds.
+        // The settings read without a logon. One service per transaction class the socket holds.
         public List<Service> GetServices(string txnClass)
         {
-            solution.RequireLogon();
             var services = new List<Service>();
             if (solution.Supports(txnClass))
                 services.Add(new Service { IppfServiceId = IppfSocketId + "-" + txnClass.ToUpperInvariant() });
@@ -291,7 +290,6 @@ namespace SecurePayments.Framework
         // The configuration data saved for the transaction class.
         public List<CommonConfigurationDataItem> GetCommonConfigurationData(string txnClass)
         {
-            solution.RequireLogon();
             string prefix = "config/" + txnClass.ToUpperInvariant() + "/";
             return solution.Settings().Values.Where(p => p.Key.StartsWith(prefix))
                 .Select(p => new CommonConfigurationDataItem { NodeName = p.Key.Substring(p.Key.LastIndexOf('/') + 1), DefaultValue = p.Value }).ToList();
