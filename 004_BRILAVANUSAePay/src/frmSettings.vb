@@ -26,7 +26,7 @@ Public Class frmSettings
             Dim companyinfo As Interop.QBFC8.ICompanyRet = erpmanager.GetCompanyid()
             If companyinfo IsNot Nothing Then
                 companyname = companyinfo.CompanyName.GetValue().ToString()
-                companyid = service_manager.fetchcompanyid(companyname)
+                companyid = New Encryption().decrypt(service_manager.fetchcompanyid(companyname))
             End If
             Try
                 gateway = service_manager.GetAssemblyFile(Nothing, companyid)

@@ -18,7 +18,7 @@
 //     <Gateways><KeyID>1</KeyID><CompanyID>CoLt1</CompanyID><GatewayName>USAePay</GatewayName>
 //       <AssemblyName>BRILAVAN.USAePay</AssemblyName><ClassName>BRILAVAN.USAePay.UsaepayComponents</ClassName>
 //       <SettingsFormClassName>BRILAVAN.USAePay.frmSettings</SettingsFormClassName></Gateways>
-//     <Settings><Name>LatestVersion</Name><Value>(as the client's Encryption.encrypt gives it)</Value></Settings>
+//     <Settings><Name>LatestVersion</Name><Value>1.2</Value></Settings>
 //   </OnlineService>
 using System;
 using System.Collections.Generic;

@@ -5,6 +5,9 @@ using System;
 using System.Data;
 using System.Globalization;
 using System.Linq;
+using System.Security.Cryptography;
+using System.Text;
+using System.Web.Configuration;
 using System.Web.Services;
 
 namespace OnlineService
@@ -47,7 +50,36 @@ namespace OnlineService
         [WebMethod]
         public string Fetchcompanyid(string companyname)
         {
-            return Store.Read(d => Store.Value(d.Tables["Companies"], "CompanyID", "CompanyName", companyname));
+            return Encrypt(Store.Read(d => Store.Value(d.Tables["Companies"], "CompanyID", "CompanyName", companyname)));
+        }
+
+        // The company id, the e-mail settings and the latest version travel encrypted as the
+        // add-on's Encryption class does it (3DES, ECB, MD5 of the shared key); a company id comes
+        // back encrypted from the callers that took it from Fetchcompanyid, plain from the others.
+        private static TripleDESCryptoServiceProvider Cipher()
+        {
+            string key = WebConfigurationManager.AppSettings["EncryptionKey"];
+            return new TripleDESCryptoServiceProvider { Key = new MD5CryptoServiceProvider().ComputeHash(Encoding.ASCII.GetBytes(key)), Mode = CipherMode.ECB };
+        }
+
+        private static string Encrypt(string text)
+        {
+            if (string.IsNullOrEmpty(text)) return text;
+            byte[] bytes = Encoding.ASCII.GetBytes(text);
+            return Convert.ToBase64String(Cipher().CreateEncryptor().TransformFinalBlock(bytes, 0, bytes.Length));
+        }
+
+        private static string CompanyId(string sent)
+        {
+            try
+            {
+                byte[] bytes = Convert.FromBase64String(sent);
+                return Encoding.ASCII.GetString(Cipher().CreateDecryptor().TransformFinalBlock(bytes, 0, bytes.Length));
+            }
+            catch (Exception)
+            {
+                return sent;
+            }
         }
 
         [WebMethod]
@@ -110,7 +142,7 @@ namespace OnlineService
         {
             return Store.Write(d =>
             {
-                DataRow row = Store.Row(d.Tables["Companies"], "CompanyID", companyID);
+                DataRow row = Store.Row(d.Tables["Companies"], "CompanyID", CompanyId(companyID));
                 if (row != null) row["QBFilePath"] = qbFile;
                 return row != null;
             });
@@ -509,7 +541,7 @@ namespace OnlineService
         }
 
         // Table 0: the company's sales not voided (of the mode, when given), items 0..4 = id,
-        // date, detail, amount, card holder; table 1: as GetTxndetails.
+        // date, transaction, amount, card holder; table 1: as GetTxndetails.
         [WebMethod]
         public DataSet salesdetails(string comapnyid, string dbname, string txnmode)
         {
@@ -518,7 +550,7 @@ namespace OnlineService
                 var voided = Store.Rows(d.Tables["VoidTransactions"], "CompanyID", comapnyid, "DatabaseName", dbname).Select(r => Store.Text(r["TxnID"])).ToList();
                 var sales = Store.Rows(d.Tables["SalesDetails"], "CompanyID", comapnyid, "DatabaseName", dbname)
                     .Where(r => (string.IsNullOrEmpty(txnmode) || Store.Text(r["TxnMode"]) == txnmode) && !voided.Contains(Store.Text(r["TransactionID"])));
-                DataTable open = Store.Result("SalesDetails", sales, "TransactionID", "TranDate", "TransDetail", "Amount", "CardHolder");
+                DataTable open = Store.Result("SalesDetails", sales, "TransactionID", "TranDate", "Transaction", "Amount", "CardHolder");
                 open.Columns[0].ColumnName = "processtxnid";
                 return Store.Answer(open, TransactionDetails(d, comapnyid, dbname));
             });
@@ -630,12 +662,15 @@ namespace OnlineService
 
         // ---- E-mail: server settings, templates, and what was sent (kept, not mailed) ----
 
-        // Items 0..4: server, port, user name, password, credential flag, stored as sent.
+        // Items 0..4: server, port, user name, password, credential flag, stored as sent, answered encrypted.
         [WebMethod]
         public DataSet FetchEmailServersettings(string companyid)
         {
-            return Store.Read(d => Store.Answer(Store.Result("EmailSettings", Store.Rows(d.Tables["EmailSettings"], "CompanyID", companyid),
+            DataSet settings = Store.Read(d => Store.Answer(Store.Result("EmailSettings", Store.Rows(d.Tables["EmailSettings"], "CompanyID", CompanyId(companyid)),
                 "SMTPServer", "Port", "UserName", "Password", "EnableCredential")));
+            foreach (DataRow row in settings.Tables[0].Rows)
+                for (int i = 0; i < row.ItemArray.Length; i++) row[i] = Encrypt(row[i].ToString());
+            return settings;
         }
 
         // One row, unnamed columns: 0 server, 1 port, 2 user name, 3 password, 4 flag, 5 company id.
@@ -693,7 +728,7 @@ namespace OnlineService
         [WebMethod]
         public string Getlatestversion()
         {
-            return Store.Read(d => Store.Value(d.Tables["Settings"], "Value", "Name", "LatestVersion"));
+            return Encrypt(Store.Read(d => Store.Value(d.Tables["Settings"], "Value", "Name", "LatestVersion")));
         }
 
         // The address this server answers on.

@@ -29,7 +29,7 @@ Public Class OnlineServiceTests
         Dim name = "Gateway Test " & Guid.NewGuid().ToString("N").Substring(0, 6)
         Dim companyID = RegisterCompany(name, "USAePay", "BRILAVAN.USAePay", "BRILAVAN.USAePay.UsaepayComponents")
         Dim service As New Servicemanager()
-        Assert.Equal(companyID, service.fetchcompanyid(name))
+        Assert.Equal(companyID, New Encryption().decrypt(service.fetchcompanyid(name)))
         Dim component = service.GetAssemblyFile(Nothing, companyID)
         Assert.Equal("BRILAVAN.USAePay", component.AssemblyName)
         Assert.Equal("BRILAVAN.USAePay.UsaepayComponents", component.ClassName)

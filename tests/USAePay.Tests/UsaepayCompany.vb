@@ -22,7 +22,7 @@ Public Class UsaepayCompany
         Environment.SetEnvironmentVariable("QB_COMPANY_FILE", companyFile)
 
         Dim services As New Servicemanager()
-        CompanyID = services.fetchcompanyid(Name)
+        CompanyID = New Encryption().decrypt(services.fetchcompanyid(Name))
         If String.IsNullOrEmpty(CompanyID) Then CompanyID = "USTe" & services.Fetchnextcompanyid()
         Dim online As New Fisoftonlineservice.Service With {.Url = "http://" & File.ReadAllText(Path.Combine(bin, "IPaddress.ini")).Trim() & "/BrilaVanOnLineServicenew/Service.asmx"}
         Dim registration As New DataTable()
