@@ -23,6 +23,15 @@ Public Class SYSTEMINFORMATION
         Dim f As System.IO.FileInfo
         f = New System.IO.FileInfo(workingDir)
         txtProgDir.Text = f.DirectoryName
+        ' The program's assemblies, each with its version, or "No" when its file is absent.
+        lvApplications.Items.Clear()
+        For Each assemblyFile As String In {"BRILAVAN.QBWrapper.exe", "BRILAVAN.CCApplication.dll", "BRILAVAN.CommonClasses.dll", "BRILAVAN.QBLayer.dll",
+                                            "BRILAVAN.Companyid.dll", "BRILAVAN.USAePay.dll", "BRILAVAN.IPCommerce.dll", "BRILAVAN.Register.exe", "Interop.QBFC8.dll"}
+            Dim assemblyPath As String = System.IO.Path.Combine(f.DirectoryName, assemblyFile)
+            Dim exists As Boolean = System.IO.File.Exists(assemblyPath)
+            lvApplications.Items.Add(New ListViewItem(New String() {System.IO.Path.GetFileNameWithoutExtension(assemblyFile),
+                If(exists, System.Reflection.AssemblyName.GetAssemblyName(assemblyPath).Version.ToString(), String.Empty), If(exists, "Yes", "No")}))
+        Next
 
     End Sub
 End Class

@@ -36,6 +36,23 @@ Partial Public Class frmCCDetail
     Private strPoNum As String = String.Empty
     Private paymentMethodHashtable As Hashtable
 
+    ''' <summary>
+    ''' The form of a charge by card of one QuickBooks sales receipt or received payment, as
+    ''' frmECheckDetails is for an e-check.
+    ''' </summary>
+    Public Sub New(ByVal erpDataMgr As ERPDataManager, ByVal servicemgr As Servicemanager, ByVal paymentComponent As PaymentComponent, ByVal txtID As String, ByVal transactionType As Enumerations.TransactionType, ByVal salesReceipt As ISalesReceiptRet, ByVal receivePayment As IReceivePaymentRet, ByVal paymentFactory As PaymentFactory)
+        InitializeComponent()
+        Me.eRPDataManager = erpDataMgr
+        Me.paymentComponent = paymentComponent
+        Me.service_mgr = servicemgr
+        Me._servicemanager = servicemgr
+        Me.txtID = txtID
+        FrmSelections = transactionType
+        Me._iSalesReceiptRet = salesReceipt
+        Me._iReceivePaymentRet = receivePayment
+        Me._iPayment = paymentFactory.CreatePaymentComponent(paymentComponent)
+    End Sub
+
     Private Sub SetErrorValue(ByVal ex As Exception)
         Me.lblStatus.Text = "Status:" & ex.Message
     End Sub

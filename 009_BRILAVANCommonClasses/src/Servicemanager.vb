@@ -895,7 +895,6 @@ Public Class Servicemanager
     Public Function Getlatestversion() As Double
         Try
             Dim encryptor As New Encryption
-            brilavan_onlineservice = New fisoftonlineservice.Service
             Dim buildversion As String = encryptor.decrypt(brilavan_onlineservice.Getlatestversion)
 
             Dim strVersion As String()

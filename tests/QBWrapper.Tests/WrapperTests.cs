@@ -81,7 +81,7 @@ namespace QBWrapper.Tests
         {
             Subscribe("true");
             Wrapper("-regserver", "-silent");
-            Assert.Equal(0, Host("click", "Reconcile Payments"));
+            Dialogs.Answer(() => Assert.Equal(0, Host("click", "Reconcile Payments")));
             Assert.Equal("Reconciliation", HandleQBEvent.LastEvent.EventTag);
             Assert.Equal(company, HandleQBEvent.LastEvent.CompanyFilePath);
 

@@ -62,8 +62,9 @@ namespace QuickBooks
                 Console.WriteLine("Calling " + type.FullName + " (" + server + ") with:\n" + eventXML);
                 callback.inform(eventXML);
                 // Forms the handler left open run here until they are closed.
-                while (Application.OpenForms.Count > 0)
-                    Application.Run(Application.OpenForms[0]);
+                Form open;
+                while ((open = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Visible)) != null)
+                    Application.Run(open);
                 return 0;
             }
             catch (Exception ex)

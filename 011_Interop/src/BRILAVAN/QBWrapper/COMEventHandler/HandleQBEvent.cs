@@ -86,13 +86,33 @@ namespace COMEventHandler
         }
 
         /// <summary>
-        /// Receives one event from EventHandlerObj and logs it.
+        /// Receives one event from EventHandlerObj: a menu click opens the form of its tag, a
+        /// sales receipt or received payment added or changed is offered for charging; both on the
+        /// session of the company open in QuickBooks.
         /// </summary>
         public static void handleEvent(QBXMLEvent qbEvent)
         {
             LastEvent = qbEvent;
             ApplicationLog.WriteToLog(Enumerations.LogType.Info, "QuickBooks event: " + qbEvent);
             Logger.getInstance().logInfo("QuickBooks event: " + qbEvent);
+            try
+            {
+                if (qbEvent.EventTag != null)
+                {
+                    AddOnSession.begin(qbEvent.CompanyFilePath);
+                    AddOnSession.openMenuItem(qbEvent.EventTag);
+                }
+                else if (qbEvent.TxnID != null)
+                {
+                    AddOnSession.begin(qbEvent.CompanyFilePath);
+                    AddOnSession.chargeTransaction(qbEvent.ObjectType, qbEvent.TxnID);
+                }
+            }
+            catch (Exception ex)
+            {
+                ApplicationLog.WriteToLog(Enumerations.LogType.Error, ex.Message + ex.StackTrace);
+                ValidationProcess.ShowErrMsg(ex.Message);
+            }
         }
     }
 }
