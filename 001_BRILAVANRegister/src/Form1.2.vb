@@ -1,5 +1,5 @@
 Imports System.Runtime.InteropServices
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports BRILAVAN.CommonClasses
 
 ''' <summary>

@@ -25,8 +25,8 @@ Partial Public Class Registration_Process
             CommonClasses.ApplicationLog.WriteToLog(Enumerations.LogType.INFO, info.Directory.FullName)
             Dim installpath As String = info.Directory.FullName + "\IPaddress.ini"
             CommonClasses.ApplicationLog.WriteToLog(Enumerations.LogType.INFO, installpath)
-            ' If the file is missing, IPAddress stays Nothing, and Replace with Nothing removes
-            ' the placeholder, so the URL is left with no host.
+            ' If the file is missing, IPAddress stays Nothing: the licence-service URL takes the
+            ' fixed fallback address below, and the online-service URL is left with no host.
             If IO.File.Exists(installpath) Then
                 myfile = New System.IO.StreamReader(installpath)
                 ' The whole file text becomes the host part of both service URLs, so the file
@@ -38,7 +38,7 @@ Partial Public Class Registration_Process
             ' so construction continues.
             Try
 
-                If serviceObj IsNot Nothing Then
+                If IPAddress IsNot Nothing Then
                     serviceObj.Url = "http://<IP>/brilavanService/Service.asmx".Replace("<IP>", IPAddress)
                 Else
                     serviceObj.Url = "http://<IP>/brilavanService/Service.asmx".Replace("<IP>", "120.0.0.1")

@@ -2,7 +2,7 @@ Imports System.Management
 Imports BRILAVAN.CommonClasses
 Imports System.Net
 
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports System.IO
 Imports System.Xml
 Imports System.ComponentModel
@@ -56,9 +56,8 @@ Partial Public Class Registration_Process
             If ValidationForTrial() And ValidateTypeForTrial() Then 'Validate before process registration
                 regData = Nothing
                 regkey = Registry.LocalMachine 'To read data from registry
-                ' If GetMACAddress fails it returns Nothing, so ToString throws and the outer
-                ' Catch shows the failure tab. With no IP-enabled adapter, an empty string is
-                ' sent.
+                ' If GetMACAddress fails it shows the error and returns an empty string, as it
+                ' does with no IP-enabled adapter; the empty string is sent.
                 mac = GetMACAddress().ToString()
                 ' The service gets a UTC timestamp, but the dates stored below use local
                 ' DateTime.Now.
@@ -353,7 +352,7 @@ Partial Public Class Registration_Process
             Dim mac As String = ""
             Dim mo As ManagementObject
             ' Takes the first IP-enabled adapter in the order WMI returns them. On a WMI error it
-            ' shows the message and returns Nothing.
+            ' shows the message and returns an empty string.
             Dim searcher As New ManagementObjectSearcher("SELECT * FROM Win32_NetworkAdapterConfiguration WHERE IPEnabled = True")
             Dim moc As ManagementObjectCollection = searcher.Get()
             For Each mo In moc
@@ -364,6 +363,7 @@ Partial Public Class Registration_Process
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.Error, ex.Message + ex.StackTrace)
             MsgBox(ex.Message)
+            Return String.Empty
         End Try
     End Function
 

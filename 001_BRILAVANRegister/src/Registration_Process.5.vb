@@ -8,7 +8,7 @@ Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Management
 Imports System.Security.AccessControl
-Imports Interop
+Imports QBFC7 = Interop.QBFC8
 
 Partial Public Class Registration_Process
     Inherits System.Windows.Forms.Form

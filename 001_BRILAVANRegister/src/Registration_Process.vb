@@ -1,4 +1,4 @@
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports BRILAVAN.CommonClasses
 Imports System.Data.SqlClient
 Imports System.Data.OleDb

@@ -126,7 +126,7 @@ Public Class frmLicenseRegistartion
         End If
         Try
             Try
-                If Not serviceObj Is Nothing Then
+                If Not IPAddress Is Nothing Then
                     serviceObj.Url = "http://<IP>/brilavanService/Service.asmx".Replace("<IP>", IPAddress)
                 Else
                     serviceObj.Url = "http://<IP>/brilavanService/Service.asmx".Replace("<IP>", "120.0.0.1")

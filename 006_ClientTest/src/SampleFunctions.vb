@@ -1,4 +1,4 @@
-Imports Interop.QBFC7
+Imports Interop.QBFC8
 Imports System.Runtime.InteropServices
 Imports BRILAVAN
 Imports BRILAVAN.CommonClasses

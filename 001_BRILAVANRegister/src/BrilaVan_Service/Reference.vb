@@ -48,7 +48,7 @@ Namespace BrilaVan_Service
             MyBase.New
             ' Assigned through the shadowing property. Its local check sees an empty base URL
             ' here, so it changes no credentials.
-            Me.Url = My.MySettings.Default.BRILAVAN_CCApplication_BrilaVan_Service_Service
+            Me.Url = My.MySettings.Default.BRILAVAN_Register_BrilaVan_Service_Service
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
                 Me.UseDefaultCredentials = true
                 Me.useDefaultCredentialsSetExplicitly = false
