@@ -176,6 +176,7 @@ Public Class Form1
                 processLogStr = processLogStr + vbCrLf + lblStatus.Text
                 Dim myPaymentRetList As IPaymentMethodRetList = Nothing
 
+                sessionMgr.BeginSession("", ENOpenMode.omDontCare)
                 ' This is a normal request set, not a subscription set, built at qbXML 5.0 for the
                 ' US edition.
                 Dim requestMsgSet As IMsgSetRequest = sessionMgr.CreateMsgSetRequest(COUNTRY, MAJORVER, MINORVER)
