@@ -258,18 +258,18 @@ Partial Class Registration_Process
         '
         'lnkIntregratedPayroll0
         '
-        Me.lnkIntregratedPayroll0.Location = New System.Drawing.Point(12, 262)
+        Me.lnkIntregratedPayroll0.Location = New System.Drawing.Point(12, 252)
         Me.lnkIntregratedPayroll0.Name = "lnkIntregratedPayroll0"
-        Me.lnkIntregratedPayroll0.Size = New System.Drawing.Size(110, 13)
+        Me.lnkIntregratedPayroll0.Size = New System.Drawing.Size(160, 13)
         Me.lnkIntregratedPayroll0.TabIndex = 6
         Me.lnkIntregratedPayroll0.TabStop = True
         Me.lnkIntregratedPayroll0.Text = "Integrated Payroll"
         '
         'lnkQBLiveTraining0
         '
-        Me.lnkQBLiveTraining0.Location = New System.Drawing.Point(132, 262)
+        Me.lnkQBLiveTraining0.Location = New System.Drawing.Point(12, 270)
         Me.lnkQBLiveTraining0.Name = "lnkQBLiveTraining0"
-        Me.lnkQBLiveTraining0.Size = New System.Drawing.Size(130, 13)
+        Me.lnkQBLiveTraining0.Size = New System.Drawing.Size(160, 13)
         Me.lnkQBLiveTraining0.TabIndex = 7
         Me.lnkQBLiveTraining0.TabStop = True
         Me.lnkQBLiveTraining0.Text = "QuickBooks Live Training"
@@ -358,18 +358,18 @@ Partial Class Registration_Process
         '
         'lnkIntregratedPayroll1
         '
-        Me.lnkIntregratedPayroll1.Location = New System.Drawing.Point(12, 262)
+        Me.lnkIntregratedPayroll1.Location = New System.Drawing.Point(12, 252)
         Me.lnkIntregratedPayroll1.Name = "lnkIntregratedPayroll1"
-        Me.lnkIntregratedPayroll1.Size = New System.Drawing.Size(110, 13)
+        Me.lnkIntregratedPayroll1.Size = New System.Drawing.Size(160, 13)
         Me.lnkIntregratedPayroll1.TabIndex = 5
         Me.lnkIntregratedPayroll1.TabStop = True
         Me.lnkIntregratedPayroll1.Text = "Integrated Payroll"
         '
         'lnkQBLiveTraining1
         '
-        Me.lnkQBLiveTraining1.Location = New System.Drawing.Point(132, 262)
+        Me.lnkQBLiveTraining1.Location = New System.Drawing.Point(12, 270)
         Me.lnkQBLiveTraining1.Name = "lnkQBLiveTraining1"
-        Me.lnkQBLiveTraining1.Size = New System.Drawing.Size(130, 13)
+        Me.lnkQBLiveTraining1.Size = New System.Drawing.Size(160, 13)
         Me.lnkQBLiveTraining1.TabIndex = 6
         Me.lnkQBLiveTraining1.TabStop = True
         Me.lnkQBLiveTraining1.Text = "QuickBooks Live Training"
@@ -476,18 +476,18 @@ Partial Class Registration_Process
         '
         'lnkIntregratedPayroll2
         '
-        Me.lnkIntregratedPayroll2.Location = New System.Drawing.Point(12, 262)
+        Me.lnkIntregratedPayroll2.Location = New System.Drawing.Point(12, 252)
         Me.lnkIntregratedPayroll2.Name = "lnkIntregratedPayroll2"
-        Me.lnkIntregratedPayroll2.Size = New System.Drawing.Size(110, 13)
+        Me.lnkIntregratedPayroll2.Size = New System.Drawing.Size(160, 13)
         Me.lnkIntregratedPayroll2.TabIndex = 6
         Me.lnkIntregratedPayroll2.TabStop = True
         Me.lnkIntregratedPayroll2.Text = "Integrated Payroll"
         '
         'lnkQBLiveTraining2
         '
-        Me.lnkQBLiveTraining2.Location = New System.Drawing.Point(132, 262)
+        Me.lnkQBLiveTraining2.Location = New System.Drawing.Point(12, 270)
         Me.lnkQBLiveTraining2.Name = "lnkQBLiveTraining2"
-        Me.lnkQBLiveTraining2.Size = New System.Drawing.Size(130, 13)
+        Me.lnkQBLiveTraining2.Size = New System.Drawing.Size(160, 13)
         Me.lnkQBLiveTraining2.TabIndex = 7
         Me.lnkQBLiveTraining2.TabStop = True
         Me.lnkQBLiveTraining2.Text = "QuickBooks Live Training"
@@ -563,12 +563,12 @@ Partial Class Registration_Process
         '
         Me.txtQBCompanyFile.Location = New System.Drawing.Point(136, 33)
         Me.txtQBCompanyFile.Name = "txtQBCompanyFile"
-        Me.txtQBCompanyFile.Size = New System.Drawing.Size(240, 20)
+        Me.txtQBCompanyFile.Size = New System.Drawing.Size(226, 20)
         Me.txtQBCompanyFile.TabIndex = 2
         '
         'btnBrowsQBFile
         '
-        Me.btnBrowsQBFile.Location = New System.Drawing.Point(380, 32)
+        Me.btnBrowsQBFile.Location = New System.Drawing.Point(366, 32)
         Me.btnBrowsQBFile.Name = "btnBrowsQBFile"
         Me.btnBrowsQBFile.Size = New System.Drawing.Size(30, 22)
         Me.btnBrowsQBFile.TabIndex = 3
@@ -577,9 +577,9 @@ Partial Class Registration_Process
         '
         'btnTestConnection
         '
-        Me.btnTestConnection.Location = New System.Drawing.Point(414, 32)
+        Me.btnTestConnection.Location = New System.Drawing.Point(400, 32)
         Me.btnTestConnection.Name = "btnTestConnection"
-        Me.btnTestConnection.Size = New System.Drawing.Size(56, 22)
+        Me.btnTestConnection.Size = New System.Drawing.Size(64, 22)
         Me.btnTestConnection.TabIndex = 4
         Me.btnTestConnection.Text = "&Test"
         Me.btnTestConnection.UseVisualStyleBackColor = True
@@ -685,18 +685,18 @@ Partial Class Registration_Process
         '
         'lnkIntregratedPayroll3
         '
-        Me.lnkIntregratedPayroll3.Location = New System.Drawing.Point(12, 262)
+        Me.lnkIntregratedPayroll3.Location = New System.Drawing.Point(12, 252)
         Me.lnkIntregratedPayroll3.Name = "lnkIntregratedPayroll3"
-        Me.lnkIntregratedPayroll3.Size = New System.Drawing.Size(110, 13)
+        Me.lnkIntregratedPayroll3.Size = New System.Drawing.Size(160, 13)
         Me.lnkIntregratedPayroll3.TabIndex = 18
         Me.lnkIntregratedPayroll3.TabStop = True
         Me.lnkIntregratedPayroll3.Text = "Integrated Payroll"
         '
         'lnkQBLiveTraining3
         '
-        Me.lnkQBLiveTraining3.Location = New System.Drawing.Point(132, 262)
+        Me.lnkQBLiveTraining3.Location = New System.Drawing.Point(12, 270)
         Me.lnkQBLiveTraining3.Name = "lnkQBLiveTraining3"
-        Me.lnkQBLiveTraining3.Size = New System.Drawing.Size(130, 13)
+        Me.lnkQBLiveTraining3.Size = New System.Drawing.Size(160, 13)
         Me.lnkQBLiveTraining3.TabIndex = 19
         Me.lnkQBLiveTraining3.TabStop = True
         Me.lnkQBLiveTraining3.Text = "QuickBooks Live Training"
@@ -866,18 +866,18 @@ Partial Class Registration_Process
         '
         'lnkIntregratedPayroll4
         '
-        Me.lnkIntregratedPayroll4.Location = New System.Drawing.Point(12, 262)
+        Me.lnkIntregratedPayroll4.Location = New System.Drawing.Point(12, 252)
         Me.lnkIntregratedPayroll4.Name = "lnkIntregratedPayroll4"
-        Me.lnkIntregratedPayroll4.Size = New System.Drawing.Size(110, 13)
+        Me.lnkIntregratedPayroll4.Size = New System.Drawing.Size(160, 13)
         Me.lnkIntregratedPayroll4.TabIndex = 14
         Me.lnkIntregratedPayroll4.TabStop = True
         Me.lnkIntregratedPayroll4.Text = "Integrated Payroll"
         '
         'lnkQBLiveTraining4
         '
-        Me.lnkQBLiveTraining4.Location = New System.Drawing.Point(132, 262)
+        Me.lnkQBLiveTraining4.Location = New System.Drawing.Point(12, 270)
         Me.lnkQBLiveTraining4.Name = "lnkQBLiveTraining4"
-        Me.lnkQBLiveTraining4.Size = New System.Drawing.Size(130, 13)
+        Me.lnkQBLiveTraining4.Size = New System.Drawing.Size(160, 13)
         Me.lnkQBLiveTraining4.TabIndex = 15
         Me.lnkQBLiveTraining4.TabStop = True
         Me.lnkQBLiveTraining4.Text = "QuickBooks Live Training"
@@ -1108,18 +1108,18 @@ Partial Class Registration_Process
         '
         'lnkIntregratedPayroll5
         '
-        Me.lnkIntregratedPayroll5.Location = New System.Drawing.Point(12, 262)
+        Me.lnkIntregratedPayroll5.Location = New System.Drawing.Point(12, 252)
         Me.lnkIntregratedPayroll5.Name = "lnkIntregratedPayroll5"
-        Me.lnkIntregratedPayroll5.Size = New System.Drawing.Size(110, 13)
+        Me.lnkIntregratedPayroll5.Size = New System.Drawing.Size(160, 13)
         Me.lnkIntregratedPayroll5.TabIndex = 13
         Me.lnkIntregratedPayroll5.TabStop = True
         Me.lnkIntregratedPayroll5.Text = "Integrated Payroll"
         '
         'lnkQBLiveTraining5
         '
-        Me.lnkQBLiveTraining5.Location = New System.Drawing.Point(132, 262)
+        Me.lnkQBLiveTraining5.Location = New System.Drawing.Point(12, 270)
         Me.lnkQBLiveTraining5.Name = "lnkQBLiveTraining5"
-        Me.lnkQBLiveTraining5.Size = New System.Drawing.Size(130, 13)
+        Me.lnkQBLiveTraining5.Size = New System.Drawing.Size(160, 13)
         Me.lnkQBLiveTraining5.TabIndex = 14
         Me.lnkQBLiveTraining5.TabStop = True
         Me.lnkQBLiveTraining5.Text = "QuickBooks Live Training"
@@ -1176,18 +1176,18 @@ Partial Class Registration_Process
         '
         'lnkIntregratedPayroll6
         '
-        Me.lnkIntregratedPayroll6.Location = New System.Drawing.Point(12, 262)
+        Me.lnkIntregratedPayroll6.Location = New System.Drawing.Point(12, 252)
         Me.lnkIntregratedPayroll6.Name = "lnkIntregratedPayroll6"
-        Me.lnkIntregratedPayroll6.Size = New System.Drawing.Size(110, 13)
+        Me.lnkIntregratedPayroll6.Size = New System.Drawing.Size(160, 13)
         Me.lnkIntregratedPayroll6.TabIndex = 4
         Me.lnkIntregratedPayroll6.TabStop = True
         Me.lnkIntregratedPayroll6.Text = "Integrated Payroll"
         '
         'lnkQBLiveTraining6
         '
-        Me.lnkQBLiveTraining6.Location = New System.Drawing.Point(132, 262)
+        Me.lnkQBLiveTraining6.Location = New System.Drawing.Point(12, 270)
         Me.lnkQBLiveTraining6.Name = "lnkQBLiveTraining6"
-        Me.lnkQBLiveTraining6.Size = New System.Drawing.Size(130, 13)
+        Me.lnkQBLiveTraining6.Size = New System.Drawing.Size(160, 13)
         Me.lnkQBLiveTraining6.TabIndex = 5
         Me.lnkQBLiveTraining6.TabStop = True
         Me.lnkQBLiveTraining6.Text = "QuickBooks Live Training"
