@@ -8,7 +8,7 @@ Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Management
 Imports System.Security.AccessControl
-Imports Interop
+Imports QBFC7 = Interop.QBFC8
 
 Partial Public Class Registration_Process
     Inherits System.Windows.Forms.Form
@@ -156,7 +156,7 @@ Partial Public Class Registration_Process
                     LogProcess.WriteTempFile("false")
                 End If
                 Dim actualFilePath As String = System.Reflection.Assembly.GetExecutingAssembly().CodeBase
-                actualFilePath = actualFilePath.Replace("file:///", String.Empty)
+                actualFilePath = New Uri(actualFilePath).LocalPath
                 Dim app As New FileInfo(actualFilePath)
                 Dim appPath As String = app.Directory.FullName
                 ' Process.Start returns as soon as the batch file is launched. The completion
@@ -399,7 +399,7 @@ Err1:
         Try
 
             Dim actualFilePath As String = System.Reflection.Assembly.GetExecutingAssembly().CodeBase
-            actualFilePath = actualFilePath.Replace("file:///", String.Empty)
+            actualFilePath = New Uri(actualFilePath).LocalPath
             Dim app As New FileInfo(actualFilePath)
             Dim appPath As String = app.Directory.FullName
             System.Diagnostics.Process.Start(appPath & "\QBWrapperUnSubcribe.bat")
