@@ -21,6 +21,28 @@ Partial Public Class ERPDataManager
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' A transaction query's filter: the ref-number range, the date range and the customer, each
+    ''' left out when empty (Date.MinValue for a date).
+    ''' </summary>
+    Private Shared Sub SetTxnFilter(filter As ITxnFilter, fromRefNumber As String, toRefNumber As String, fromDate As Date, toDate As Date, customerName As String)
+        If Not String.IsNullOrEmpty(fromRefNumber) Then
+            filter.ORRefNumberFilter.RefNumberRangeFilter.FromRefNumber.SetValue(fromRefNumber)
+        End If
+        If Not String.IsNullOrEmpty(toRefNumber) Then
+            filter.ORRefNumberFilter.RefNumberRangeFilter.ToRefNumber.SetValue(toRefNumber)
+        End If
+        If fromDate > Date.MinValue Then
+            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.FromTxnDate.SetValue(fromDate)
+        End If
+        If toDate > Date.MinValue Then
+            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.ToTxnDate.SetValue(toDate)
+        End If
+        If Not String.IsNullOrEmpty(customerName) Then
+            filter.EntityFilter.OREntityFilter.FullNameList.Add(customerName)
+        End If
+    End Sub
+
 #Region "Customers"
     ''' <summary>
     ''' The customer of the given full name, with its custom fields (OwnerID 0) such as TRC and ETRC.
@@ -239,22 +261,7 @@ Partial Public Class ERPDataManager
     Private Function QuerySalesReceipts(fromRefNumber As String, toRefNumber As String, fromDate As Date, toDate As Date, customerName As String) As QBFC.ISalesReceiptRetList
         Dim requestMsg As IMsgSetRequest = Me.SessionManager.CreateMsgSetRequest("US", 5, 0)
         Dim salesReceiptQuery As ISalesReceiptQuery = requestMsg.AppendSalesReceiptQueryRq
-        Dim filter As ITxnFilter = salesReceiptQuery.ORTxnQuery.TxnFilter
-        If Not String.IsNullOrEmpty(fromRefNumber) Then
-            filter.ORRefNumberFilter.RefNumberRangeFilter.FromRefNumber.SetValue(fromRefNumber)
-        End If
-        If Not String.IsNullOrEmpty(toRefNumber) Then
-            filter.ORRefNumberFilter.RefNumberRangeFilter.ToRefNumber.SetValue(toRefNumber)
-        End If
-        If fromDate > Date.MinValue Then
-            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.FromTxnDate.SetValue(fromDate)
-        End If
-        If toDate > Date.MinValue Then
-            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.ToTxnDate.SetValue(toDate)
-        End If
-        If Not String.IsNullOrEmpty(customerName) Then
-            filter.EntityFilter.OREntityFilter.FullNameList.Add(customerName)
-        End If
+        SetTxnFilter(salesReceiptQuery.ORTxnQuery.TxnFilter, fromRefNumber, toRefNumber, fromDate, toDate, customerName)
         Return TryCast(FirstDetail(requestMsg), ISalesReceiptRetList)
     End Function
 
@@ -307,19 +314,7 @@ Partial Public Class ERPDataManager
         Dim receivePaymentQuery As IReceivePaymentQuery = requestMsg.AppendReceivePaymentQueryRq
         receivePaymentQuery.IncludeLineItems.SetValue(includeLineItems)
         Dim filter As ITxnFilter = receivePaymentQuery.ORTxnQuery.TxnFilter
-        If byCustomer Then
-            filter.EntityFilter.OREntityFilter.FullNameList.Add(customerName)
-        End If
-        If byDate Then
-            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.FromTxnDate.SetValue(fromDate)
-            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.ToTxnDate.SetValue(toDate)
-        End If
-        If Not String.IsNullOrEmpty(fromRefNumber) Then
-            filter.ORRefNumberFilter.RefNumberRangeFilter.FromRefNumber.SetValue(fromRefNumber)
-        End If
-        If Not String.IsNullOrEmpty(toRefNumber) Then
-            filter.ORRefNumberFilter.RefNumberRangeFilter.ToRefNumber.SetValue(toRefNumber)
-        End If
+        SetTxnFilter(filter, fromRefNumber, toRefNumber, If(byDate, fromDate, Date.MinValue), If(byDate, toDate, Date.MinValue), If(byCustomer, customerName, Nothing))
         If Not String.IsNullOrEmpty(refNumber) Then
             filter.ORRefNumberFilter.RefNumberFilter.MatchCriterion.SetValue(criterion)
             filter.ORRefNumberFilter.RefNumberFilter.RefNumber.SetValue(refNumber)
@@ -520,20 +515,7 @@ Partial Public Class ERPDataManager
     Public Function GetCreditMemoGivenCustomer(customerName As String, fromDate As Date, toDate As Date, fromRefNumber As String, toRefNumber As String) As QBFC.ICreditMemoRetList
         Dim requestMsg As IMsgSetRequest = Me.SessionManager.CreateMsgSetRequest("US", 5, 0)
         Dim creditMemoQuery As ICreditMemoQuery = requestMsg.AppendCreditMemoQueryRq
-        Dim filter As ITxnFilter = creditMemoQuery.ORTxnQuery.TxnFilter
-        filter.EntityFilter.OREntityFilter.FullNameList.Add(customerName)
-        If fromDate > Date.MinValue Then
-            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.FromTxnDate.SetValue(fromDate)
-        End If
-        If toDate > Date.MinValue Then
-            filter.ORDateRangeFilter.TxnDateRangeFilter.ORTxnDateRangeFilter.TxnDateFilter.ToTxnDate.SetValue(toDate)
-        End If
-        If Not String.IsNullOrEmpty(fromRefNumber) Then
-            filter.ORRefNumberFilter.RefNumberRangeFilter.FromRefNumber.SetValue(fromRefNumber)
-        End If
-        If Not String.IsNullOrEmpty(toRefNumber) Then
-            filter.ORRefNumberFilter.RefNumberRangeFilter.ToRefNumber.SetValue(toRefNumber)
-        End If
+        SetTxnFilter(creditMemoQuery.ORTxnQuery.TxnFilter, fromRefNumber, toRefNumber, fromDate, toDate, customerName)
         Return TryCast(FirstDetail(requestMsg), ICreditMemoRetList)
     End Function
 
