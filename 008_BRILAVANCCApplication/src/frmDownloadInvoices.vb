@@ -185,9 +185,7 @@ Public Class frmDownloadInvoices
                 Exit Sub
             End If
             UpdateStatus("Downloading Approved Invoices from BrilaVan Online Charging Website..", True, 15, True, Me.tcSearchResults.SelectedIndex)
-            ' emailDownloadService is created only by the two-argument constructor. The download
-            ' itself goes through CallBack.service_manager.
-            If emailDownloadService IsNot Nothing Then
+            If CallBack.service_manager IsNot Nothing Then
 
                 DownloadedInvoicesDateset = CallBack.service_manager.Downlodinvoices(CallBack.companyid.ToString(), CallBack.databasename.ToString(), CompName)
 

@@ -11,13 +11,13 @@ namespace OnlineService
     [WebServiceBinding(Name = "ChargingServiceSoap", Namespace = "http://tempuri.org/")]
     public class ChargingService : WebService
     {
-        // The company's invoices not yet posted, in the invoice structure's columns.
+        // The company's invoices not yet posted, in a download's columns.
         [WebMethod]
         public DataSet DownloadInvoices(string companyName)
         {
             return Store.Read(d => Store.Answer(Store.Result("Invoice",
                 Store.Rows(d.Tables["Invoices"], "CompanyName", companyName).Where(r => Store.Text(r["IsPosted"]) != "True"),
-                Service.InvoiceColumns)));
+                Service.DownloadColumns)));
         }
     }
 }

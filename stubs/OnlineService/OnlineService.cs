@@ -616,13 +616,16 @@ namespace OnlineService
 
         // The columns of ValidationProcess.GetInvoiceTransactionTableStructure, in its order.
         internal static readonly string[] InvoiceColumns = { "QBTxnID", "QBRefNumber", "GatewayRefNo", "AuthCode", "TotalAmount", "Description", "PaymentMethod", "CreditCardName", "CardHolder", "CCReference", "ChargeStatus", "StatusMsg", "Customer", "CompanyName", "TxnDate" };
+        // A download's columns, where frmDownloadInvoices reads them by position (its list's column
+        // headers): 8 the payment's reference, 9 its charge status, 13 its date.
+        internal static readonly string[] DownloadColumns = { "QBTxnID", "QBRefNumber", "GatewayRefNo", "AuthCode", "TotalAmount", "Description", "PaymentMethod", "CreditCardName", "CCReference", "ChargeStatus", "StatusMsg", "Customer", "CompanyName", "TxnDate", "CardHolder" };
 
         [WebMethod]
         public DataSet DownloadInvoices(string companyid, string databasename, string companyname)
         {
             return Store.Read(d => Store.Answer(Store.Result("Invoice",
                 Store.Rows(d.Tables["Invoices"], "CompanyID", companyid, "DatabaseName", databasename).Where(r => Store.Text(r["IsPosted"]) != "True"),
-                InvoiceColumns)));
+                DownloadColumns)));
         }
 
         [WebMethod]
