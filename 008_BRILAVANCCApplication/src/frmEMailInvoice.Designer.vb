@@ -157,7 +157,7 @@ Partial Class frmEMailInvoice
         Me.lnkEmailSettings.TabIndex = 189
         Me.lnkEmailSettings.TabStop = True
         Me.lnkEmailSettings.Text = "E-Mail settings"
-        Me.lnkEmailSettings.Visible = False
+        Me.lnkEmailSettings.Visible = True
         '
         'txtEmailAddress
         '

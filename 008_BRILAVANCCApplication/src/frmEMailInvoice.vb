@@ -103,7 +103,8 @@ Public Class frmEMailInvoice
     Private Sub lnkEmailSettings_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkEmailSettings.LinkClicked
         frmEmailSettings.GetInstance(Me.erpDataManager, Me._serviceManager, Nothing, Nothing)
         frmEmailSettings.obj.ShowDialog()
-        frmEmailSettings.obj.BringToFront()
+        ' Closing the settings (Yes) disposes the form and clears obj.
+        If frmEmailSettings.obj IsNot Nothing Then frmEmailSettings.obj.BringToFront()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click

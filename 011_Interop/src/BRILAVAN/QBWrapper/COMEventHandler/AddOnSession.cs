@@ -93,7 +93,38 @@ namespace COMEventHandler
                     frmDownloadInvoices.obj.Show();
                     break;
                 case ValidationProcess.SUB_MENU_BULK_EMAIL_INVOICE:
-                    new frmEMailInvoice(erp, Services).Show();
+                    // The invoice to mail is the open QuickBooks invoice the person picks in the
+                    // open-invoices pop-up (as Download Payments offers it): OK or a double click.
+                    Form pick = new Form { Text = eventTag, AutoSize = true, AutoSizeMode = AutoSizeMode.GrowAndShrink };
+                    QBOPENINVOICES popup = new QBOPENINVOICES();
+                    ListView list = (ListView)popup.Controls.Find("lvQBOpenInvoices", true)[0];
+                    IInvoiceRetList open = erp.GetOpenInvoices();
+                    for (int i = 0; open != null && i < open.Count; i++)
+                    {
+                        IInvoiceRet invoice = open.GetAt(i);
+                        list.Items.Add(new ListViewItem(new[] { invoice.TxnID.GetValue(), invoice.RefNumber.GetValue(), invoice.BalanceRemaining.GetValue().ToString("N2"),
+                            invoice.CustomerRef.FullName.GetValue(), invoice.TxnDate.GetValue().ToShortDateString() }) { Tag = invoice });
+                    }
+                    EventHandler take = (sender, e) =>
+                    {
+                        if (list.SelectedItems.Count == 0) return;
+                        IInvoiceRet invoice = (IInvoiceRet)list.SelectedItems[0].Tag;
+                        ICustomerRet customer = erp.GetCustomerGivenCustomerName(invoice.CustomerRef.FullName.GetValue());
+                        frmEMailInvoice mail = new frmEMailInvoice(erp, Services)
+                        {
+                            Company = CallBack.companyname, Customer = invoice.CustomerRef.FullName.GetValue(),
+                            CustomerEmail = customer?.Email?.GetValue(), InvoiceNumber = invoice.RefNumber.GetValue(),
+                            InvoiceAmount = invoice.BalanceRemaining.GetValue().ToString("N2"), InvoiceTxnId = invoice.TxnID.GetValue()
+                        };
+                        pick.Close();
+                        mail.Show();
+                    };
+                    popup.Controls.Find("btnOk", true)[0].Click += take;
+                    list.ItemActivate += take;
+                    popup.Controls.Find("btnCancel", true)[0].Click += (sender, e) => pick.Close();
+                    popup.Controls.Find("btnClose", true)[0].Click += (sender, e) => pick.Close();
+                    pick.Controls.Add(popup);
+                    pick.Show();
                     break;
                 case ValidationProcess.SUB_MENU_SETTINGS:
                     Factory.CreateSettingsForm(Gateway).Show();
