@@ -1597,10 +1597,11 @@ Public Class frmDownloadInvoices
                         If item.Checked Then
                             drInvoice = dtLocalInvoice.NewRow()
 
-                            ' The online record is looked up by subitem 8 (field 2 of the
-                            ' downloaded row). Rows with no record are left out of the request
-                            ' without notice.
-                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(8).Text)
+                            ' The online record is looked up by its QuickBooks ref number: the
+                            ' matched invoice's here (subitem 2), the downloaded one on the
+                            ' Unmatched tab (subitem 15). Rows with no record are left out of the
+                            ' request without notice.
+                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(2).Text)
 
                             If dtBrilavanInvoice.Rows.Count > 0 Then
 
@@ -1635,7 +1636,7 @@ Public Class frmDownloadInvoices
                         If item.Checked Then
                             drInvoice = dtLocalInvoice.NewRow()
 
-                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(8).Text)
+                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(15).Text)
 
                             If dtBrilavanInvoice.Rows.Count > 0 Then
 

@@ -113,7 +113,7 @@ Public Class EmailTests
     End Sub
 
     <Fact>
-    Public Sub WrongAmountGoesToUnmatched()
+    Public Sub WrongAmountGoesToUnmatchedAndIsDeleted()
         Using session As New Session()
             SeedPaidInvoice(session, "1004", "399.00")
             frmDownloadInvoices.GetInstance2(session.Erp, session.Services)
@@ -121,8 +121,15 @@ Public Class EmailTests
             form.Show()
             Click(form, "btnDownload")
             Assert.Empty(Find(Of ListView)(form, "lvMatchedInvoices").Items)
-            Assert.Equal("1004", Find(Of ListView)(form, "lvManualMatchInvoices").Items.Cast(Of ListViewItem)().Single().SubItems(15).Text)
+            Dim unmatched = Find(Of ListView)(form, "lvManualMatchInvoices").Items.Cast(Of ListViewItem)().Single()
+            Assert.Equal("1004", unmatched.SubItems(15).Text)
             Assert.Equal("400.00", Invoice(session, "1004").Element("BalanceRemaining").Value)
+
+            ' The person deletes the payment that matches nothing from the online service.
+            unmatched.Checked = True
+            Answering(Sub() Click(form, "btnDelete"))
+            Assert.Equal("Selected invoices deleted successfully", Dialogs.Last())
+            Assert.DoesNotContain(XElement.Load(DataFile).Elements("Invoices"), Function(i) i.Element("CompanyID").Value = session.CompanyID)
             form.Dispose()
             frmDownloadInvoices.obj = Nothing
         End Using
