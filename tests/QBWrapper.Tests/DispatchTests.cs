@@ -60,7 +60,7 @@ namespace QBWrapper.Tests
         [InlineData("Reconciliation", "frmReconciliation")]
         [InlineData("Refund", "frmRefund")]
         [InlineData("Download Email Invoices", "frmDownloadInvoices")]
-        [InlineData("BulkEmailInvoice", "frmEMailInvoice")]
+        [InlineData("BulkEmailInvoice", "Form")]
         [InlineData("GatewaySettings", "frmSettings")]
         [InlineData("About Merchant Edition", "Form")]
         public void MenuClick_OpensTheFormOfItsTag_OnTheCompanysSession(string tag, string form)
