@@ -185,9 +185,7 @@ Public Class frmDownloadInvoices
                 Exit Sub
             End If
             UpdateStatus("Downloading Approved Invoices from BrilaVan Online Charging Website..", True, 15, True, Me.tcSearchResults.SelectedIndex)
-            ' emailDownloadService is created only by the two-argument constructor. The download
-            ' itself goes through CallBack.service_manager.
-            If emailDownloadService IsNot Nothing Then
+            If CallBack.service_manager IsNot Nothing Then
 
                 DownloadedInvoicesDateset = CallBack.service_manager.Downlodinvoices(CallBack.companyid.ToString(), CallBack.databasename.ToString(), CompName)
 
@@ -1599,10 +1597,11 @@ Public Class frmDownloadInvoices
                         If item.Checked Then
                             drInvoice = dtLocalInvoice.NewRow()
 
-                            ' The online record is looked up by subitem 8 (field 2 of the
-                            ' downloaded row). Rows with no record are left out of the request
-                            ' without notice.
-                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(8).Text)
+                            ' The online record is looked up by its QuickBooks ref number: the
+                            ' matched invoice's here (subitem 2), the downloaded one on the
+                            ' Unmatched tab (subitem 15). Rows with no record are left out of the
+                            ' request without notice.
+                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(2).Text)
 
                             If dtBrilavanInvoice.Rows.Count > 0 Then
 
@@ -1637,7 +1636,7 @@ Public Class frmDownloadInvoices
                         If item.Checked Then
                             drInvoice = dtLocalInvoice.NewRow()
 
-                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(8).Text)
+                            dtBrilavanInvoice = _servicemanger.FtechInvoice_by_QBRef(CallBack.companyid.ToString(), CallBack.databasename.ToString(), item.SubItems(15).Text)
 
                             If dtBrilavanInvoice.Rows.Count > 0 Then
 
