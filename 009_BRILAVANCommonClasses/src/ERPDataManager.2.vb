@@ -487,10 +487,11 @@ Partial Public Class ERPDataManager
 
     ''' <summary>
     ''' Posts the payment a customer made online for an e-mailed invoice: the amount paid, applied
-    ''' to that invoice, under the gateway's reference, with the card text as its memo.
+    ''' to that invoice, under the gateway's reference (in the RefNumber form that
+    ''' PostAndUpdateReceivePayment writes) and the card's payment method.
     ''' </summary>
-    Public Function CreateReceivePaymentForEmailInvoice(invoiceTxnID As String, customerName As String, amount As Double, paymentDate As String, paymentMethod As String,
-                                                        ByRef errorMsg As String, arAccount As String, gatewayRefNumber As String) As Boolean
+    Public Function CreateReceivePaymentForEmailInvoice(invoiceTxnID As String, customerName As String, amount As Double, paymentDate As String, paymentRefNumber As String,
+                                                        ByRef errorMsg As String, arAccount As String, paymentMethod As String) As Boolean
         Try
             Dim invoice As IInvoiceRet = GetInvoiceGivenTxnId(invoiceTxnID)
             If invoice Is Nothing Then
@@ -498,7 +499,7 @@ Partial Public Class ERPDataManager
                 Return False
             End If
             Dim applied As New List(Of KeyValuePair(Of String, Double)) From {New KeyValuePair(Of String, Double)(invoiceTxnID, amount)}
-            Return AddReceivePayment(invoice.CustomerRef.FullName.GetValue(), arAccount, applied, amount, Nothing, gatewayRefNumber, paymentMethod, errorMsg) IsNot Nothing
+            Return AddReceivePayment(invoice.CustomerRef.FullName.GetValue(), arAccount, applied, amount, paymentMethod, paymentRefNumber, Nothing, errorMsg) IsNot Nothing
         Catch ex As Exception
             ApplicationLog.WriteToLog(LogType.ERROR, ex.Message & ex.StackTrace)
             errorMsg = ex.Message

@@ -67,7 +67,7 @@ Public Class ERPDataManagerTests
             Assert.True(company.Erp.CreateReceivePaymentForGroupofTrans(adams, 412.0, "Adams Hardware", "Visa", "U", "T78", errorMsg, "111", "Visa"))
             Assert.Null(company.Erp.GetOpenInvoicesforgivencustomer("Adams Hardware"))
 
-            Assert.False(company.Erp.CreateReceivePaymentForEmailInvoice("I1004-1", "Carter Consulting", 500.0, "", "Visa 1111", errorMsg, "Accounts Receivable", "G-1"))
+            Assert.False(company.Erp.CreateReceivePaymentForEmailInvoice("I1004-1", "Carter Consulting", 500.0, "", "T79G V111", errorMsg, "Accounts Receivable", "Visa"))
             Assert.Contains("not valid", errorMsg)
             Assert.Equal("400.00", CStr(company.Record("Invoice", "1004").Element("BalanceRemaining")))
         End Using
