@@ -122,6 +122,7 @@ Public Class frmReconciliation
         obj.pbSearchTransactions.Visible = False
         obj.btnDeposit.Enabled = False
         obj.ePayComponent = obj.paymentFactory.CreatePaymentComponent(obj.paymentComponent)
+        AddHandler obj.ePayComponent.EpayStatusEvent, AddressOf obj.EpayStatusDelegates
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
@@ -447,6 +448,17 @@ Public Class frmReconciliation
                         End If
 
                     ElseIf rbManual.Checked = True Then
+                        ' The chosen file: a header line naming the gateway's columns (TransactionID
+                        ' first), then one settled transaction a line, separated by commas or tabs.
+                        If txtFilePath.Text = String.Empty Then Throw New Exception(CHOOSE_FILE)
+                        manualTransTable = New DataTable()
+                        For Each line As String In IO.File.ReadAllLines(txtFilePath.Text)
+                            If manualTransTable.Columns.Count = 0 Then
+                                manualTransTable.Columns.AddRange(line.Split(","c, ControlChars.Tab).Select(Function(column) New DataColumn(column.Trim())).ToArray())
+                            ElseIf line.Trim() <> String.Empty Then
+                                manualTransTable.Rows.Add(CType(line.Split(","c, ControlChars.Tab), Object()))
+                            End If
+                        Next
 
                         If manualTransTable IsNot Nothing Then
                             If manualTransTable.Rows.Count > 0 Then
@@ -590,10 +602,11 @@ Public Class frmReconciliation
                     Dim status As String = epayRows(0).ItemArray(2).ToString
                     Dim sourceID As String = epayRows(0).ItemArray(1).ToString
                     ' Statuses are matched against enum member names, so renaming Sale or Void in
-                    ' TransactionType stops rows from matching.
+                    ' TransactionType stops rows from matching. Posting records SalesReceipt or
+                    ' ReceviedPayment (ERPDataManager.PostAndUpdateSalesReceipt/ReceivePayment).
                     Select Case status
 
-                        Case TransactionType.Sale.ToString()
+                        Case TransactionType.Sale.ToString(), TransactionType.SalesReceipt.ToString()
                             transType = TransactionTypes.SalesReceipt
                             sourceTransID = sourceID
                             salesReceipt = Me.erpDataManager.GetSalesReceiptGivenTxnID(sourceTransID)
@@ -648,7 +661,7 @@ Public Class frmReconciliation
                                 End If
                             End If
 
-                        Case TransactionType.Void.ToString()
+                        Case TransactionType.Void.ToString(), TransactionType.ReceviedPayment.ToString()
                             transType = TransactionTypes.ReceivePayment
                             ' Void entries are looked up as received payments by their source ID
                             ' and listed with type ReceivePayment.
@@ -793,12 +806,11 @@ Public Class frmReconciliation
         ' Set the size of the steps in which to increment the progress bar.
         pbSearchTransactions.Step = stepVal
 
-        ' Every non-void gateway row is listed here, whether or not it was matched in the first
-        ' pass.
+        ' Every non-void gateway row that no Settled row shows is listed here.
         For indx As Integer = 0 To totalItemsUnmatchedTransactions
 
             autoTransTableRows = autoTransTable.Rows(indx)
-            If autoTransTableRows("AuthCode").ToString.ToUpper() <> "VOID" Then
+            If autoTransTableRows("AuthCode").ToString.ToUpper() <> "VOID" AndAlso Not lvResult.Items.Cast(Of ListViewItem)().Any(Function(row) row.SubItems(1).Text = autoTransTableRows("TransactionID").ToString) Then
                 lvItem = New ListViewItem(autoTransTableRows("TransactionID").ToString)
                 lvItem.SubItems.Add(autoTransTableRows("AuthCode").ToString)
                 Try
