@@ -528,10 +528,14 @@ namespace OnlineService
         }
 
         // "processtxnid", then item 1 the QuickBooks TxnID and item 2 the type.
+        // Answered encrypted: the forms decrypt the table (decryptDatatable) before they read it.
         private static DataTable TransactionDetails(DataSet d, string companyid, string dbname)
         {
-            return Store.Result("TransactionDetails", Store.Rows(d.Tables["TransactionDetails"], "CompanyID", companyid, "DatabaseName", dbname),
+            DataTable details = Store.Result("TransactionDetails", Store.Rows(d.Tables["TransactionDetails"], "CompanyID", companyid, "DatabaseName", dbname),
                 "processtxnid", "QBTxnID", "TransactionType", "Status");
+            foreach (DataRow row in details.Rows)
+                for (int i = 0; i < row.ItemArray.Length; i++) row[i] = Encrypt(row[i].ToString());
+            return details;
         }
 
         [WebMethod]
