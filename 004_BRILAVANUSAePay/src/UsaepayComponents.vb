@@ -879,7 +879,7 @@ Public Class UsaepayComponents
         System.Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.Tls12 Or Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls
 
         Select Case PaymentMode
-            Case PaymentMode.Credit
+            Case PaymentMode.Credit, PaymentMode.CreditCard
                 ApplicationLog.WriteToLog("Payment mode CreditCard")
                 If Not TRCValue Then
                     ApplicationLog.WriteToLog("TRCValue = False")

@@ -141,8 +141,8 @@ Partial Public Class frmCCDetail
 
 
                     Dim customerName As String = customerRet.FullName.GetValue.ToString()
-                    Dim HolderName As String = txtCardHolderName.ToString
-                    Dim CardNumber As String = txtCreditCardNumber.ToString
+                    Dim HolderName As String = txtCardHolderName.Text
+                    Dim CardNumber As String = txtCreditCardNumber.Text
 
 
 
@@ -160,14 +160,14 @@ Partial Public Class frmCCDetail
                     If Not customerName Is Nothing Then
                         transactionid += customerName.Substring(0, 2).ToString
                     End If
-                    If Not HolderName Is Nothing Then
+                    If Not String.IsNullOrEmpty(HolderName) Then
                         If HolderName.Length > 2 Then
                             transactionid += HolderName.Substring(HolderName.Length - 3, 2).ToString
                         Else : transactionid += HolderName.Substring(HolderName.Length - 2, 1).ToString
                         End If
 
                     End If
-                    If Not CardNumber Is Nothing Then
+                    If Not String.IsNullOrEmpty(CardNumber) Then
                         transactionid += CardNumber.Substring(CardNumber.Length - 3, 2).ToString
                     End If
                     If Not transactionid Is Nothing Then
@@ -257,7 +257,7 @@ Partial Public Class frmCCDetail
                         pymntd = GetPaymentMethod(pymntLetter)
                     End If
 
-                    pymntd.Replace(" ", "")
+                    pymntd = pymntd.Replace(" ", "")
 
                     WriteToLog(LogType.ApplicationLog, "creditCardType = " & pymntd)
 

@@ -186,7 +186,7 @@ Public Class frmECheckDetails
                     Dim deviceComPort As String = portNames(1).ToString()
 
                     picDeviceStatus.Image = My.Resources.MyResources.CheckReaderPass
-                    Dim iPortNumber As Int16 = Convert.ToSByte(deviceComPort.Substring(3, 1))
+                    Dim iPortNumber As Int16 = Convert.ToInt16(System.Text.RegularExpressions.Regex.Match(deviceComPort, "\d+$").Value)
 
                     'Attach em to the MSComm Component
                     Try
@@ -720,7 +720,7 @@ Public Class frmECheckDetails
 
                             inputString = inputString & txtBankRouteNo.Text.Substring(txtBankRouteNo.Text.Length - 3, 2).ToString()
                         Else
-                            inputString = inputString & txtBankRouteNo.Text.Substring(txtAccountNo.Text.Length - 2, 1).ToString()
+                            inputString = inputString & txtBankRouteNo.Text.Substring(txtBankRouteNo.Text.Length - 2, 1).ToString()
 
                         End If
                     End If
@@ -925,9 +925,9 @@ Public Class frmECheckDetails
 
                             Select Case FrmSelections
                                 Case TransactionType.SalesReceipt
-                                    Dim PaymentTypeCharacter As String = ERPDataManager.obj.PostAndUpdateSalesReceipt(_iSalesReceiptRet, paymentComponent.GatewayName.Substring(0, 1), paymentReponse.TransactionId, (CreditCardTypes.PayGuardCard).ToString(), String.Empty, _iSalesReceiptRet.CustomerRef.FullName.GetValue().ToString(), pin, Lineid, False)
+                                    Dim PaymentTypeCharacter As String = ERPDataManager.obj.PostAndUpdateSalesReceipt(_iSalesReceiptRet, paymentComponent.GatewayName.Substring(0, 1), paymentReponse.TransactionId, CreditCardTypes.ECheck.ToString(), String.Empty, _iSalesReceiptRet.CustomerRef.FullName.GetValue().ToString(), pin, Lineid, False)
                                 Case TransactionType.ReceviedPayment
-                                    Dim customerName As String = ERPDataManager.obj.PostAndUpdateReceivePayment(_iReceivePaymentRet, paymentComponent.GatewayName.Substring(0, 1), paymentReponse.TransactionId, CreditCardTypes.PayGuardCard.ToString, String.Empty, pin, Lineid, False)
+                                    Dim customerName As String = ERPDataManager.obj.PostAndUpdateReceivePayment(_iReceivePaymentRet, paymentComponent.GatewayName.Substring(0, 1), paymentReponse.TransactionId, CreditCardTypes.ECheck.ToString, String.Empty, pin, Lineid, False)
 
                             End Select
                         Catch ex As Exception
@@ -948,7 +948,7 @@ Public Class frmECheckDetails
                                 Dim paymentTypeLast3Digits As String = String.Empty
                                 Dim paymentTypeInformation As String = String.Empty
 
-                                paymentTypeLetter = ValidationProcess.GetPaymentTypeLetter(CreditCardTypes.PayGuardCard.ToString())
+                                paymentTypeLetter = ValidationProcess.GetPaymentTypeLetter(CreditCardTypes.ECheck.ToString())
                                 If txtAccountNo.Text <> String.Empty Then
                                     paymentTypeInformation = txtAccountNo.Text.Trim()
                                 Else

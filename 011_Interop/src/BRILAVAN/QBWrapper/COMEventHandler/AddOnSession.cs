@@ -144,7 +144,7 @@ namespace COMEventHandler
                     return;
                 if (method.PaymentMode == Enumerations.PaymentMode.CreditCard)
                     new frmCCDetail(erp, Services, Gateway, txnId,
-                        isSalesReceipt ? Enumerations.TransactionType.SalesReceipt : Enumerations.TransactionType.ReceviedPayment,
+                        isSalesReceipt ? Enumerations.TransactionType.SalesReceipt : Enumerations.TransactionType.ReceivePayment,
                         salesReceipt, receivePayment, Factory).Show();
                 else
                     new frmECheckDetails(erp, Services, Gateway, txnId,
