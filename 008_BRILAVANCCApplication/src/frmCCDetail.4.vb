@@ -203,10 +203,6 @@ Partial Public Class frmCCDetail
         e.Handled = ValidationProcess.IsAcceptableCharacter(e)
     End Sub
 
-    Private Sub cmbCreditCardType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCreditCardType.SelectedIndexChanged
-        strPaymentType = cmbCreditCardType.Text
-    End Sub
-
     ''' <summary>
     ''' The card checks of frmBatchSale's GetCCInfo, plus the card type; a PayGuard needs none.
     ''' </summary>
@@ -219,7 +215,7 @@ Partial Public Class frmCCDetail
             message = "Please check the expiry date."
         ElseIf txtCardHolderName.Text.Trim().Length = 0 Then
             message = "Please enter the Card holder name."
-        ElseIf String.IsNullOrEmpty(strPaymentType) Then
+        ElseIf strPaymentType = String.Empty Then
             message = "Please select the card type."
         End If
         If message <> String.Empty Then ValidationProcess.ShowErrMsg(message)
@@ -228,6 +224,7 @@ Partial Public Class frmCCDetail
 
     Private Sub btnCharge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCharge.Click
         customerRet = eRPDataManager.GetCustomerGivenCustomerName(txtCustomerID.Text)
+        strPaymentType = cmbCreditCardType.Text
         chkEmailReceipt.Enabled = True
         lblStatus.Visible = True
         lblResult.Text = String.Empty
