@@ -879,7 +879,7 @@ Public Class UsaepayComponents
         System.Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.Tls12 Or Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls
 
         Select Case PaymentMode
-            Case PaymentMode.Credit
+            Case PaymentMode.Credit, PaymentMode.CreditCard ' the forms (008) name the card mode CreditCard
                 ApplicationLog.WriteToLog("Payment mode CreditCard")
                 If Not TRCValue Then
                     ApplicationLog.WriteToLog("TRCValue = False")
@@ -1438,7 +1438,7 @@ Public Class UsaepayComponents
             End If
         End If
         Select Case paymentModeVal
-            Case PaymentMode.Credit
+            Case PaymentMode.Credit, PaymentMode.CreditCard ' the forms (008) name the card mode CreditCard
                 If Not TRCValue Then
                     ApplicationLog.WriteToLog(LogType.Info, "Refund started for credit card TRCValue false. Invoice #: " & Me.InvoiceNumber.ToString() & ". Customer Name: " & request.customername.ToString() & ". Amount: " & request.Amount.ToString())
                     Dim chartype As String

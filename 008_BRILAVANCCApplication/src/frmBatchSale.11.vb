@@ -162,7 +162,7 @@ Partial Public Class frmBatchSale
         If ePayComponent Is Nothing Then
             Exit Sub
         End If
-        ' Sets the payment reference used for QuickBooks. CorPPayment is charged as a credit card
+        ' Sets the payment reference used for QuickBooks. A TRC token is charged as a credit card
         ' from here on.
         Select Case paymentMethod
             Case Enumerations.PaymentMode.CreditCard
@@ -182,7 +182,7 @@ Partial Public Class frmBatchSale
                     Exit Sub
                 End If
                 customerPaymentRef = "E-Check"
-            Case Enumerations.PaymentMode.CorPPayment
+            Case Enumerations.PaymentMode.TRC
                 paymentMethod = Enumerations.PaymentMode.CreditCard
         End Select
         pbSearchTransactions.Value = 35
@@ -598,7 +598,7 @@ Partial Public Class frmBatchSale
                                     CustomerDetails(4) = CallBack.companyname
                                     If ePayComponent.TRCValue Then
                                         CustomerDetails(5) = saleRequest.suffix
-                                        CustomerDetails(6) = Enumerations.PaymentMode.CorPPayment.ToString
+                                        CustomerDetails(6) = Enumerations.PaymentMode.TRC.ToString
                                     Else
                                         If (ePayComponent.PaymentMode = Enumerations.PaymentMode.CreditCard) Then
                                             ' Shows only the last four digits, left-padded with

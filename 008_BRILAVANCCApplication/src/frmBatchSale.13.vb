@@ -81,14 +81,14 @@ Partial Public Class frmBatchSale
                     End If
 
                     If qbCustomer.LastName IsNot Nothing Then
-                        ePayComponent.PayerLastName = qbCustomer.FirstName.GetValue().ToString
+                        ePayComponent.PayerLastName = qbCustomer.LastName.GetValue().ToString
                     Else
                         lblSearchStatus.Text = "Please Ensure in CustomerDetail Last Name is provided"
                         Exit Sub
                     End If
 
-                    If qbCustomer.LastName IsNot Nothing Then
-                        ePayComponent.Payermiddlename = qbCustomer.LastName.GetValue().ToString
+                    If qbCustomer.MiddleName IsNot Nothing Then
+                        ePayComponent.Payermiddlename = qbCustomer.MiddleName.GetValue().ToString
                     Else
                         lblSearchStatus.Text = "Please Ensure in CustomerDetail Middle Name is provided"
                         Exit Sub
@@ -621,16 +621,16 @@ Partial Public Class frmBatchSale
                             ' Every invoice in the group gets the same transaction ID and
                             ' authorization code in its memo.
                             UpdateAuthCodetoInvoiceMemoField(selectedinvoicelist(K), paymentResp.TransactionId, paymentResp.AuthorizationCode)
-                            ' A failure building this print line is swallowed; isPrint is set only
-                            ' when the line was added.
+                            ' The print line is the invoice's own; a failure building it is
+                            ' swallowed; isPrint is set only when the line was added.
                             Try
                                 Dim singleitem As String
                                 singleitem = ItemTemplate
                                 singleitem = singleitem.Replace("(" & BatchPrintFields.AUTHCODE.ToString() & ")", paymentResp.AuthorizationCode)
-                                singleitem = singleitem.Replace("(" & BatchPrintFields.REFNO.ToString() & ")", oitem.SubItems(1).Text)
-                                singleitem = singleitem.Replace("(" & BatchPrintFields.TRANSDATE.ToString() & ")", oitem.SubItems(3).Text)
-                                singleitem = singleitem.Replace("(" & BatchPrintFields.AMT.ToString().ToString() & ")", CType(oitem.SubItems(4).Text, Double).ToString("N2"))
-                                singleitem = singleitem.Replace("(" & BatchPrintFields.STATUS.ToString() & ")", oitem.SubItems(5).Text)
+                                singleitem = singleitem.Replace("(" & BatchPrintFields.REFNO.ToString() & ")", qbinv)
+                                singleitem = singleitem.Replace("(" & BatchPrintFields.TRANSDATE.ToString() & ")", selectedinvoicelist(K).TxnDate.GetValue().ToShortDateString())
+                                singleitem = singleitem.Replace("(" & BatchPrintFields.AMT.ToString().ToString() & ")", CType(selectedinvoicelist(K).BalanceRemaining.GetValue, Double).ToString("N2"))
+                                singleitem = singleitem.Replace("(" & BatchPrintFields.STATUS.ToString() & ")", "Approved")
                                 printContent &= singleitem
                                 isPrint = True
                             Catch
@@ -809,9 +809,9 @@ Partial Public Class frmBatchSale
             updateStatus("Charging process completed.", Color.Green, True)
             pbSearchTransactions.Step = 100
         End If
-        ' This needs invoiceresultdataTable to hold at least one row. Rebinding refreshes the
+        ' Row 1 keeps its S.No of 1; an empty table has no row to touch. Rebinding refreshes the
         ' grid, and an empty table clears the source.
-        invoiceresultdataTable.Rows(0).Item(0) = 0
+        If invoiceresultdataTable.Rows.Count > 0 Then invoiceresultdataTable.Rows(0).Item(0) = 1
         grdResult.DataSource = invoiceresultdataTable
 
         If invoiceresultdataTable.Rows.Count = 0 Then

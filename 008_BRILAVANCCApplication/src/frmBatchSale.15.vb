@@ -675,9 +675,9 @@ Partial Public Class frmBatchSale
                         End If
 
 
-                        ' Cell 11 gets the full chosen value. The PayGuard and TRCValue columns
+                        ' The TRCValue cell (12) gets the full chosen value. The PayGuard and TRCValue columns
                         ' are made read-only afterwards.
-                        Me.grdResult.Rows(e.RowIndex.ToString()).Cells(11).Value = strTRCValue
+                        Me.grdResult.Rows(e.RowIndex.ToString()).Cells(12).Value = strTRCValue
                         Me.invoiceresultdataTable.Columns("PayGuard").ReadOnly = True
                         Me.invoiceresultdataTable.Columns("TRCValue").ReadOnly = True
                         ' Cell 6 is colored by Expirationcheck: 0 is LightSalmon, 1 is Yellow, 2

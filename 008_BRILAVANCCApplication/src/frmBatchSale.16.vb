@@ -368,7 +368,7 @@ Partial Public Class frmBatchSale
                                             ' Sigular Charge.
                                             Select Case transType
                                                 Case INVOICE 'Invoice
-                                                    ChargingForTransactions(progCount, chkProcessByTRC.Checked, cmbPaymentMethod.SelectedIndex, Enumerations.TransactionTypes.RecurringSale, ccInfo, eCheckInfo, customerFieldValue, "", chkReallAll.Checked, TRCValueSuffix, pay_Guard)
+                                                    ChargingForTransactions(progCount, chkProcessByTRC.Checked, cmbPaymentMethod.SelectedIndex, Enumerations.TransactionTypes.Invoice, ccInfo, eCheckInfo, customerFieldValue, "", chkReallAll.Checked, TRCValueSuffix, pay_Guard)
                                                     FooterTemplate = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2"))
                                                     printContent += FooterTemplate
 
@@ -458,6 +458,8 @@ Partial Public Class frmBatchSale
                 Cursor = Cursors.Default
                 If isPrint Then
                     btnPrintReceipt.Enabled = True
+                    ' The designer hides the receipt button; a batch with a receipt shows it.
+                    btnPrintReceipt.Visible = True
                 Else
                     btnPrintReceipt.Enabled = False
                 End If
@@ -469,8 +471,8 @@ Partial Public Class frmBatchSale
                         invoiceresultdataTable.Rows(index)("select") = "False"
                     End If
                 Next
-                ' This needs at least one row in invoiceresultdataTable.
-                invoiceresultdataTable.Rows(0)(0) = 0
+                ' Row 1 keeps its S.No of 1; an empty table has no row to touch.
+                If invoiceresultdataTable.Rows.Count > 0 Then invoiceresultdataTable.Rows(0)(0) = 1
                 grdResult.DataSource = invoiceresultdataTable
                 grdResult.Refresh()
                 chkSelectAll.Checked = False

@@ -580,7 +580,7 @@ Partial Public Class frmBatchSale
                         PaymentMethod = trc1.Value
                     Else
                         PaymentMethod = objQBFunctionsPayment.GetPaymentMethodNew(PaymentMethod)
-                        AddItemToCollection(vNewPaymentMethodCollection, PaymentMethod, PaymentMethod)
+                        AddItemToCollection(vNewPaymentMethodCollection, value, PaymentMethod)
                     End If
                     ' A customer whose preferred method is "check" but maps to "echeck" becomes
                     ' "Check". That is not a listed type, so the invoice is rejected.

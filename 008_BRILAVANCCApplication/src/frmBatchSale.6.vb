@@ -50,6 +50,7 @@ Partial Public Class frmBatchSale
         updateStatus("Fetching the sales receipts....", Color.Green, True)
 
         distinctCustomerList = New List(Of String)()
+        invoiceresultdataTable.Rows.Clear()
 
         Dim listViewItem As ListViewItem
         Dim dataRows As DataRow()
@@ -126,6 +127,8 @@ Partial Public Class frmBatchSale
                             alreadyPendingPostSelected = False
 
                             addedInGrid = False
+                            ' The receipt's row goes into the grid's table, in the invoice rows' columns.
+                            invoiceresultdataTable.Rows.Add(invoiceresultdataTable.Rows.Count + 1, False, listViewItem.SubItems(1).Text, listViewItem.SubItems(2).Text, salesReceipt.TxnDate.GetValue().ToShortDateString(), listViewItem.SubItems(4).Text, "", "", "", "", "", "", "", "", salesReceipt.TxnID.GetValue(), "", "")
                         End If
                         salesReceipt = Nothing
                     End If
@@ -138,6 +141,8 @@ Partial Public Class frmBatchSale
                 Update()
                 Application.DoEvents()
             Next
+            grdResult.DataSource = invoiceresultdataTable
+            For Each hidden As String In {"Expirationstatus", "TRCValue", "ARAccount", "TxnID"} : grdResult.Columns(hidden).Visible = False : Next
         End If
     End Sub
 
@@ -479,21 +484,21 @@ Partial Public Class frmBatchSale
             If errorcondition = False Then
                 If (enuPaymentMode = Enumerations.PaymentMode.Echeck) Then
                     If (Me.chkGroupCharge.Checked = False) Then
-                        ChargingForTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Recurring, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName)
+                        ChargingForTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Invoicing, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName)
                     Else
                         If Me.chkGroupCharge.Checked = True Then
-                            ChargingForGroupOfTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Recurring, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName, GetTransactionType(distinctTransactionTypeList, trcresult))
+                            ChargingForGroupOfTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Sale, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName, GetTransactionType(distinctTransactionTypeList, trcresult))
                         End If
                     End If
                 Else
                     If (Me.chkGroupCharge.Checked = False) Then
-                        ChargingForTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Recurring, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName)
+                        ChargingForTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Invoicing, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName)
                     Else
                         If Me.chkGroupCharge.Checked = True Then
                             ' For card and token groups the transaction type is looked up by
                             ' trcSuffix, but the e-check branch above looks it up by trcresult;
                             ' the two branches differ only in this key.
-                            ChargingForGroupOfTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Recurring, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName, GetTransactionType(distinctTransactionTypeList, trcSuffix))
+                            ChargingForGroupOfTransactions(InvoiceIDList, processByTRC, enuPaymentMode, Enumerations.TransactionTypes.Sale, chargeCardInfo, chargeECheckInfo, trcresult, "", Me.chkReallAll.Checked, trcSuffix, customerName, GetTransactionType(distinctTransactionTypeList, trcSuffix))
                         End If
                     End If
 

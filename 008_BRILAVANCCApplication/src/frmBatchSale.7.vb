@@ -90,8 +90,8 @@ Partial Public Class frmBatchSale
                         lblSearchStatus.Text = "Please Ensure in CustomerDetail Last Name is provided"
                         Exit Sub
                     End If
-                    If Not objCust.LastName Is Nothing Then
-                        ePayComponent.Payermiddlename = objCust.LastName.GetValue.ToString
+                    If Not objCust.MiddleName Is Nothing Then
+                        ePayComponent.Payermiddlename = objCust.MiddleName.GetValue.ToString
                     Else
                         lblSearchStatus.Text = "Please Ensure in CustomerDetail Middle Name is provided"
                         Exit Sub
@@ -178,12 +178,12 @@ Partial Public Class frmBatchSale
         If ePayComponent Is Nothing Then Exit Sub
         ' From here the progress step is based on checkedItems, not the grid row count.
         selectedTransactions = checkedItems
-        ' PaymentMode.NotAvailable is the card path. For entered details, missing card or eCheck
+        ' PaymentMode.CreditCard is the card path. For entered details, missing card or eCheck
         ' data ends the method. The card type, or "ECheck", becomes the payment method text
-        ' recorded in the accounting system; in token mode it is left empty. PayPal is charged
+        ' recorded in the accounting system; in token mode it is left empty. A TRC token is charged
         ' through the card path.
         Select Case paymentMethod
-            Case PaymentMode.NotAvailable
+            Case PaymentMode.CreditCard
                 If Not isProcessByTRC Then
                     If ccinfo Is Nothing Then Exit Sub
                     customerPaymentRef = ccinfo.CardType
@@ -198,9 +198,9 @@ Partial Public Class frmBatchSale
                 Else
                     customerPaymentRef = String.Empty
                 End If
-            Case PaymentMode.payPal
+            Case PaymentMode.TRC
 
-                paymentMethod = PaymentMode.NotAvailable
+                paymentMethod = PaymentMode.CreditCard
         End Select
         If selectedTransactions > 0 Then
             ' Step is an Integer, so the quotient is rounded: 3 rows give 33, 7 give 14, 200 give
@@ -247,7 +247,7 @@ Partial Public Class frmBatchSale
                         ' this split and those writes must change together.
                         If isProcessByTRC Then
                             If TRCvalue.Split(" ").Length > 2 Then
-                                paymentMethod = PaymentMode.NotAvailable
+                                paymentMethod = PaymentMode.CreditCard
                             Else
                                 paymentMethod = PaymentMode.eCheck
                             End If
@@ -261,8 +261,8 @@ Partial Public Class frmBatchSale
                         updateStatus("Charging for invoice :" & invNumber, Color.Green, True)
                         Select Case paymentMethod
 
-                            Case PaymentMode.NotAvailable
-                                ePayComponent.PaymentMode = PaymentMode.NotAvailable
+                            Case PaymentMode.CreditCard
+                                ePayComponent.PaymentMode = PaymentMode.CreditCard
                                 Select Case isProcessByTRC
 
                                     Case False
@@ -621,7 +621,7 @@ Partial Public Class frmBatchSale
 
                             ' In token mode customerPaymentRef is empty, so a card token payment
                             ' records an empty method text.
-                            If paymentMethod = PaymentMode.NotAvailable Then
+                            If paymentMethod = PaymentMode.CreditCard Then
                                 paymentModeText = customerPaymentRef
                             Else
                                 paymentModeText = "ECheck"
@@ -642,7 +642,7 @@ Partial Public Class frmBatchSale
                                                 ' digits and left-padded with "x" to 16 characters,
                                                 ' e.g. "xxxxxxxxxxxx1234"; account numbers are
                                                 ' padded to 12. A token charge sends the token
-                                                ' suffix and the PayPal label instead. entries(9)
+                                                ' suffix and the TRC label instead. entries(9)
                                                 ' stays Nothing when there is no authorization code.
                                                 Dim entries(9) As String
                                                 entries(0) = invoiceRet.CustomerRef.FullName.GetValue().ToString()
@@ -652,12 +652,12 @@ Partial Public Class frmBatchSale
                                                 entries(4) = CallBack.companyname
                                                 If ePayComponent.TRCValue = True Then
                                                     entries(5) = payRequest.suffix
-                                                    entries(6) = PaymentMode.payPal.ToString
+                                                    entries(6) = PaymentMode.TRC.ToString
                                                 Else
-                                                    If ePayComponent.PaymentMode = Enumerations.PaymentMode.NotAvailable Then
+                                                    If ePayComponent.PaymentMode = Enumerations.PaymentMode.CreditCard Then
                                                         entries(5) = ccinfo.CreditCardNo.Substring(ccinfo.CreditCardNo.Length - 4, 4).PadLeft(16, "x")
 
-                                                        entries(6) = PaymentMode.NotAvailable.ToString
+                                                        entries(6) = PaymentMode.CreditCard.ToString
                                                     Else
                                                         entries(5) = echeck.AccountNumber.Substring(echeck.AccountNumber.Length - 4, 4).PadLeft(12, "x")
                                                         entries(6) = ePayComponent.PaymentMode.ToString
@@ -795,7 +795,7 @@ Partial Public Class frmBatchSale
                                     Dim FullExpirtyDate As String
                                     If Not isProcessByTRC Then
                                         Select Case paymentMethod
-                                            Case PaymentMode.NotAvailable
+                                            Case PaymentMode.CreditCard
                                                 'get the expiration date for credit card
                                                 If Not ccinfo Is Nothing Then
                                                     Dim expiryYear As String
@@ -884,7 +884,7 @@ Partial Public Class frmBatchSale
 
                             End If
 
-                            ' The summary line is built from grid columns 2, 4, 5 and 8 of row
+                            ' The summary line is built from grid columns 2, 4, 5 and the charge result of row
                             ' rowCountCC. A missing authorization code or cell makes this throw;
                             ' the error is logged and the row is left out of the summary.
                             Try
@@ -894,9 +894,11 @@ Partial Public Class frmBatchSale
                                 ItemContent = ItemContent.Replace("(" & BatchPrintFields.REFNO.ToString() & ")", grdResult.Rows(rowCountCC).Cells(2).Value.ToString())
                                 ItemContent = ItemContent.Replace("(" & BatchPrintFields.TRANSDATE.ToString() & ")", grdResult.Rows(rowCountCC).Cells(4).Value.ToString())
                                 ItemContent = ItemContent.Replace("(" & BatchPrintFields.AMT.ToString().ToString() & ")", CDbl(grdResult.Rows(rowCountCC).Cells(5).Value.ToString()).ToString("N2"))
-                                ItemContent = ItemContent.Replace("(" & BatchPrintFields.STATUS.ToString() & ")", grdResult.Rows(rowCountCC).Cells(8).Value.ToString())
+                                ItemContent = ItemContent.Replace("(" & BatchPrintFields.STATUS.ToString() & ")", grdResult.Rows(rowCountCC).Cells(CHARGE_RESULT).Value.ToString())
                                 printContent += ItemContent
-                                BatchTotal = BatchTotal + +1
+                                ' The local total is this customer's footer; the field is the whole batch's.
+                                BatchTotal = BatchTotal + invoiceAmount
+                                Me.BatchTotal += invoiceAmount
                                 isPrint = True
                             Catch ex As Exception
                                 ApplicationLog.WriteToLog(LogType.ERROR_LOG, ex.Message & ex.StackTrace)
@@ -945,7 +947,8 @@ Partial Public Class frmBatchSale
         processMessage += "---------------------------------" & vbCrLf
         updateStatus("Charging process completed.", Color.Green, True)
 
-        invoiceresultdataTable.Rows(0)(0) = 0
+        ' Row 1 keeps its S.No of 1; an empty table has no row to touch.
+        If invoiceresultdataTable.Rows.Count > 0 Then invoiceresultdataTable.Rows(0)(0) = 1
         grdResult.DataSource = invoiceresultdataTable
 
         ' An empty result table leaves the grid unbound.

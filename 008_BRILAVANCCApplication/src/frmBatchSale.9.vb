@@ -84,8 +84,8 @@ Partial Public Class frmBatchSale
                         Exit Sub
                     End If
 
-                    If (objCust.LastName IsNot Nothing) Then
-                        ePayComponent.Payermiddlename = objCust.LastName.GetValue.ToString
+                    If (objCust.MiddleName IsNot Nothing) Then
+                        ePayComponent.Payermiddlename = objCust.MiddleName.GetValue.ToString
                     Else
                         lblSearchStatus.Text = "Please Ensure in CustomerDetail Middle Name is provided"
                         Exit Sub
@@ -875,21 +875,21 @@ Partial Public Class frmBatchSale
                             ApplicationLog.WriteToLog(CommonClasses.Enumerations.LogType.Desktop_Log, ex.Message & ex.StackTrace)
                         End Try
                     End If
-                    ' Errors in the print line are ignored, so totalVal and BatchTotal include
-                    ' only lines that rendered.
+                    ' The print line is this invoice's row of the result table. Errors in it are
+                    ' ignored, so totalVal and BatchTotal include only lines that rendered.
                     Try
                         Dim PrintBatchRend As String
                         PrintBatchRend = ItemTemplate
 
                         PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.AUTHCODE.ToString & ")", chargeResponse.AuthorizationCode.ToString())
 
-                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.REFNO.ToString & ")", MyItem.SubItems.Item(1).Text)
-                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.TRANSDATE.ToString & ")", MyItem.SubItems.Item(3).Text)
-                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.AMT.ToString.ToString & ")", CDbl(MyItem.SubItems.Item(4).Text).ToString("N2"))
-                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.STATUS.ToString & ")", MyItem.SubItems.Item(5).Text)
+                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.REFNO.ToString & ")", RegProrow(0)(2).ToString)
+                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.TRANSDATE.ToString & ")", RegProrow(0)(4).ToString)
+                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.AMT.ToString.ToString & ")", CDbl(RegProrow(0)(5).ToString).ToString("N2"))
+                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.STATUS.ToString & ")", RegProrow(0)(CHARGE_RESULT).ToString)
                         printContent += PrintBatchRend
-                        totalVal += CDbl(MyItem.SubItems.Item(4).Text)
-                        BatchTotal += CDbl(MyItem.SubItems.Item(4).Text)
+                        totalVal += CDbl(RegProrow(0)(5).ToString)
+                        BatchTotal += CDbl(RegProrow(0)(5).ToString)
                         isPrint = True
                     Catch ex As Exception
                     End Try
@@ -948,7 +948,8 @@ Partial Public Class frmBatchSale
         processMessage = processMessage & "---------------------------------" & vbCrLf
         updateStatus("Charging process completed.", Color.Green, True)
 
-        invoiceresultdataTable.Rows(0)(0) = 0
+        ' Row 1 keeps its S.No of 1; an empty table has no row to touch.
+        If invoiceresultdataTable.Rows.Count > 0 Then invoiceresultdataTable.Rows(0)(0) = 1
         grdResult.DataSource = invoiceresultdataTable
         If invoiceresultdataTable.Rows.Count = 0 Then
             grdResult.DataSource = Nothing

@@ -227,17 +227,17 @@ Partial Public Class frmBatchSale
     ''' before showing or comparing a money total.
     ''' </summary>
     Private BatchTotal As Double
-    Private HeaderTemplate1 As String
-    Private HeaderTemplate2 As String
-    Private ItemTemplate As String
-    Private FooterTemplate As String
-    Private FooterTemplate2 As String
+    Private HeaderTemplate1 As String = "<html><body><h2>(APPNAME) - Batch Sale Receipt</h2>"
+    Private HeaderTemplate2 As String = "<h3>(CUSTDET) - (PMTMETHOD)</h3><table border=""1""><tr><th>Ref No</th><th>Date</th><th>Amount</th><th>Auth Code</th><th>Status</th></tr>"
+    Private ItemTemplate As String = "<tr><td>(REFNO)</td><td>(TRANSDATE)</td><td>(AMT)</td><td>(AUTHCODE)</td><td>(STATUS)</td></tr>"
+    Private FooterTemplate As String = "<h3>Batch total: (TOTVAL)</h3></body></html>"
+    Private FooterTemplate2 As String = "</table><p>Total: (TOTVAL)</p>"
     ''' <summary>
-    ''' Unlike the message constants above, these are fields and stay Nothing until assigned;
-    ''' joining Nothing with &amp; gives an empty string, not an error.
+    ''' Unlike the message constants above, these are fields: the receipt templates above (their
+    ''' placeholders are the BatchPrintFields names in parentheses) and these status texts.
     ''' </summary>
-    Private CHARGING_PROCESS_STARTED As String
-    Private CREATING_PAYMENT_COMPONENT As String
-    Private CHARGING As String
-    Private CHARGE_FOR As String
+    Private CHARGING_PROCESS_STARTED As String = "Charging process started.."
+    Private CREATING_PAYMENT_COMPONENT As String = "Creating payment component"
+    Private CHARGING As String = "Charging"
+    Private CHARGE_FOR As String = " for "
 End Class

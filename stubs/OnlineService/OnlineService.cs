@@ -406,13 +406,14 @@ namespace OnlineService
             });
         }
 
-        // Locks the user (after too many wrong PINs).
+        // Locks the user (after too many wrong PINs). The forms send the name as they show it, while
+        // User Configuration stores it encrypted: either matches.
         [WebMethod]
         public bool Updateuser(string username)
         {
             return Store.Write(d =>
             {
-                var rows = Store.Rows(d.Tables["Users"], "UserID", username);
+                var rows = Store.Rows(d.Tables["Users"], "UserID", username).Concat(Store.Rows(d.Tables["Users"], "UserID", Encrypt(username))).ToList();
                 foreach (DataRow row in rows) row["Locked"] = "True";
                 return rows.Count > 0;
             });

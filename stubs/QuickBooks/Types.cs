@@ -207,6 +207,7 @@ namespace Interop.QBFC8
         IQBBaseRef PreferredPaymentMethodRef { get; }
         ICreditCardInfo CreditCardInfo { get; }
         IDataExtRetList DataExtRetList { get; }
+        IQBStringType MiddleName { get; }
     }
     public interface ICustomerRetList : IQBBase { int Count { get; } ICustomerRet GetAt(int index); }
     public interface IInvoiceRet : IQBBase
