@@ -30,6 +30,8 @@ Partial Public Class frmBatchSale
             ' Select is Boolean with default False, so every new row starts unselected.
             SelectColumn.DataType = System.Type.GetType("System.Boolean")
             SelectColumn.DefaultValue = False
+            ' A form opened again (GetInstance2 reuses it) gets a new table, not its columns twice.
+            Me.invoiceresultdataTable = New DataTable
             ' S.No and Select are added first, so they become the two leftmost grid columns.
             Me.invoiceresultdataTable.Columns.Add(SNoColumn)
             Me.invoiceresultdataTable.Columns.Add(SelectColumn)

@@ -128,7 +128,7 @@ Partial Public Class frmBatchSale
 
                             addedInGrid = False
                             ' The receipt's row goes into the grid's table, in the invoice rows' columns.
-                            invoiceresultdataTable.Rows.Add(invoiceresultdataTable.Rows.Count + 1, False, listViewItem.SubItems(1).Text, listViewItem.SubItems(2).Text, salesReceipt.TxnDate.GetValue().ToShortDateString(), listViewItem.SubItems(4).Text, "", "", "", "", "", "", "", "", salesReceipt.TxnID.GetValue(), "", "")
+                            invoiceresultdataTable.Rows.Add(invoiceresultdataTable.Rows.Count + 1, False, listViewItem.SubItems(1).Text, listViewItem.SubItems(2).Text, salesReceipt.TxnDate.GetValue().ToShortDateString(), salesReceipt.TotalAmount.GetValue().ToString("N2"), "", "", "", "", "", "", "", "", salesReceipt.TxnID.GetValue(), "", "")
                         End If
                         salesReceipt = Nothing
                     End If

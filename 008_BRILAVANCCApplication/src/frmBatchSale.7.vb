@@ -864,17 +864,18 @@ Partial Public Class frmBatchSale
                                     ' store a TRC token. New tokens are written only when the
                                     ' form's process-by-token box is unchecked, so a charge made
                                     ' with a stored token writes no new token.
+                                    ' Both stores get the token with its suffix (trcText), as the other routines write it.
                                     If (paymentMethod = PaymentMode.eCheck) Or (paymentMethod = PaymentMode.ACH) Then
                                         If chkProcessByTRC.Checked = False Then
                                             Dim updateResult As String = service_mgr.UpdateETRC(paymentComponent.Databasename.ToString(), paymentComponent.CompanyID.ToString(), custName, paymentresponse.TransactionId & " " & trcText)
-                                            updateResult = service_mgr.UpdateTRCETRC(paymentComponent.Databasename.ToString(), paymentComponent.CompanyID.ToString(), custName, paymentresponse.TransactionId & " " & TRCSuffix, "ETRC")
+                                            updateResult = service_mgr.UpdateTRCETRC(paymentComponent.Databasename.ToString(), paymentComponent.CompanyID.ToString(), custName, paymentresponse.TransactionId & " " & trcText, "ETRC")
                                         End If
                                         receivePmtSuccessful = service_mgr.UpdatePayguardTransaction(paymentComponent.Databasename.ToString(), paymentComponent.CompanyID.ToString(), custName, trcText, echeck.TransType)
 
                                     Else
                                         If chkProcessByTRC.Checked = False Then
                                             Dim updateResult As String = service_mgr.UpdateTRC(paymentComponent.Databasename.ToString(), paymentComponent.CompanyID.ToString(), custName, FullExpirtyDate & " " & paymentresponse.TransactionId & " " & trcText)
-                                            updateResult = service_mgr.UpdateTRCETRC(paymentComponent.Databasename.ToString(), paymentComponent.CompanyID.ToString(), custName, FullExpirtyDate & " " & paymentresponse.TransactionId & " " & TRCSuffix, "TRC")
+                                            updateResult = service_mgr.UpdateTRCETRC(paymentComponent.Databasename.ToString(), paymentComponent.CompanyID.ToString(), custName, FullExpirtyDate & " " & paymentresponse.TransactionId & " " & trcText, "TRC")
                                         End If
                                     End If
 

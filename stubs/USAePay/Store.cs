@@ -29,8 +29,10 @@ namespace USAePayAPI.Gateway
         Store(string path)
         {
             FilePath = path;
+            // Reference numbers run to seven digits and more, as the gateway's do: the add-on takes
+            // characters from the end of a stored reference for its next transaction id.
             doc = File.Exists(path) ? XDocument.Load(path)
-                : new XDocument(new XElement("gateway", new XAttribute("next", 1000), new XAttribute("batch", 1)));
+                : new XDocument(new XElement("gateway", new XAttribute("next", 1000000), new XAttribute("batch", 1)));
         }
 
         public static string Setting(string key, string fallback)
