@@ -307,8 +307,8 @@ Partial Public Class frmBatchSale
                                     pbSearchTransactions.Value = 15
                                     Me.Update()
                                     ChargeForAllRecurringInvoices(Nothing, Nothing)
-                                    FooterTemplate = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2"))
-                                    printContent += FooterTemplate
+                                    Dim footer As String = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2")) ' a copy: the template keeps its placeholder for the next batch
+                                    printContent += footer
                                 Else
                                     ' SelectedIndex is cast straight to PaymentMode, so the combo
                                     ' items must stay in the enum's order.
@@ -369,8 +369,8 @@ Partial Public Class frmBatchSale
                                             Select Case transType
                                                 Case INVOICE 'Invoice
                                                     ChargingForTransactions(progCount, chkProcessByTRC.Checked, cmbPaymentMethod.SelectedIndex, Enumerations.TransactionTypes.Invoice, ccInfo, eCheckInfo, customerFieldValue, "", chkReallAll.Checked, TRCValueSuffix, pay_Guard)
-                                                    FooterTemplate = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2"))
-                                                    printContent += FooterTemplate
+                                                    Dim footer As String = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2")) ' a copy: the template keeps its placeholder for the next batch
+                                                    printContent += footer
 
                                             End Select
                                         Case True
@@ -381,8 +381,8 @@ Partial Public Class frmBatchSale
                                                     Else
                                                         ChargeForAllRecurringInvoices(ccInfo, eCheckInfo)
                                                     End If
-                                                    FooterTemplate = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2"))
-                                                    printContent += FooterTemplate
+                                                    Dim footer As String = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2")) ' a copy: the template keeps its placeholder for the next batch
+                                                    printContent += footer
                                             End Select
 
                                             Exit Select
