@@ -307,8 +307,8 @@ Partial Public Class frmBatchSale
                                     pbSearchTransactions.Value = 15
                                     Me.Update()
                                     ChargeForAllRecurringInvoices(Nothing, Nothing)
-                                    FooterTemplate = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2"))
-                                    printContent += FooterTemplate
+                                    Dim footer As String = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2")) ' a copy: the template keeps its placeholder for the next batch
+                                    printContent += footer
                                 Else
                                     ' SelectedIndex is cast straight to PaymentMode, so the combo
                                     ' items must stay in the enum's order.
@@ -368,9 +368,9 @@ Partial Public Class frmBatchSale
                                             ' Sigular Charge.
                                             Select Case transType
                                                 Case INVOICE 'Invoice
-                                                    ChargingForTransactions(progCount, chkProcessByTRC.Checked, cmbPaymentMethod.SelectedIndex, Enumerations.TransactionTypes.RecurringSale, ccInfo, eCheckInfo, customerFieldValue, "", chkReallAll.Checked, TRCValueSuffix, pay_Guard)
-                                                    FooterTemplate = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2"))
-                                                    printContent += FooterTemplate
+                                                    ChargingForTransactions(progCount, chkProcessByTRC.Checked, cmbPaymentMethod.SelectedIndex, Enumerations.TransactionTypes.Invoice, ccInfo, eCheckInfo, customerFieldValue, "", chkReallAll.Checked, TRCValueSuffix, pay_Guard)
+                                                    Dim footer As String = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2")) ' a copy: the template keeps its placeholder for the next batch
+                                                    printContent += footer
 
                                             End Select
                                         Case True
@@ -381,8 +381,8 @@ Partial Public Class frmBatchSale
                                                     Else
                                                         ChargeForAllRecurringInvoices(ccInfo, eCheckInfo)
                                                     End If
-                                                    FooterTemplate = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2"))
-                                                    printContent += FooterTemplate
+                                                    Dim footer As String = FooterTemplate.Replace("(" & BatchPrintFields.TOTVAL.ToString & ")", BatchTotal.ToString("N2")) ' a copy: the template keeps its placeholder for the next batch
+                                                    printContent += footer
                                             End Select
 
                                             Exit Select
@@ -458,6 +458,8 @@ Partial Public Class frmBatchSale
                 Cursor = Cursors.Default
                 If isPrint Then
                     btnPrintReceipt.Enabled = True
+                    ' The designer hides the receipt button; a batch with a receipt shows it.
+                    btnPrintReceipt.Visible = True
                 Else
                     btnPrintReceipt.Enabled = False
                 End If
@@ -469,8 +471,8 @@ Partial Public Class frmBatchSale
                         invoiceresultdataTable.Rows(index)("select") = "False"
                     End If
                 Next
-                ' This needs at least one row in invoiceresultdataTable.
-                invoiceresultdataTable.Rows(0)(0) = 0
+                ' Row 1 keeps its S.No of 1; an empty table has no row to touch.
+                If invoiceresultdataTable.Rows.Count > 0 Then invoiceresultdataTable.Rows(0)(0) = 1
                 grdResult.DataSource = invoiceresultdataTable
                 grdResult.Refresh()
                 chkSelectAll.Checked = False
