@@ -26,11 +26,13 @@ namespace USAePayAPI.Gateway
         readonly XDocument doc;
         public readonly string FilePath;
 
+        // Reference numbers have nine digits, as the gateway's do (a PayGuard refund reads the
+        // fourth and fifth from the end of its token).
         Store(string path)
         {
             FilePath = path;
             doc = File.Exists(path) ? XDocument.Load(path)
-                : new XDocument(new XElement("gateway", new XAttribute("next", 1000), new XAttribute("batch", 1)));
+                : new XDocument(new XElement("gateway", new XAttribute("next", 100000000), new XAttribute("batch", 1)));
         }
 
         public static string Setting(string key, string fallback)

@@ -55,7 +55,8 @@ namespace USAePayAPI
         public string ResultCode { get; private set; }
         public string AuthCode { get; private set; }
         public string ResultRefNum { get; private set; }
-        public string AvsResult { get; private set; }
+        // The stand-in checks no address: the AVS result is empty, never missing.
+        public string AvsResult { get; private set; } = "";
         public string Cvv2Result { get; private set; }
         public string ErrorCode { get; private set; }
         public string ErrorMesg { get; private set; }

@@ -72,10 +72,11 @@ static class Program
             default:
                 throw new NotSupportedException("Method not supported: " + method);
         }
+        // No address is checked: AvsResult is empty.
         Func<string, string, XElement> text = (name, value) => new XElement(name, new XAttribute(Xsi + "type", "xsd:string"), value);
         return new XElement(method + "Return", new XAttribute(Xsi + "type", "tns:TransactionResponse"),
             text("ResultCode", outcome.Code), text("Result", outcome.Code == "A" ? "Approved" : outcome.Code == "D" ? "Declined" : "Error"),
-            text("AuthCode", outcome.AuthCode), text("RefNum", outcome.RefNum), text("Error", outcome.Error));
+            text("AuthCode", outcome.AuthCode), text("RefNum", outcome.RefNum), text("Error", outcome.Error), text("AvsResult", ""));
     }
 
     static void Reply(HttpListenerContext context, int status, XElement content)
