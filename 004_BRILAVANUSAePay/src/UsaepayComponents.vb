@@ -1438,7 +1438,7 @@ Public Class UsaepayComponents
             End If
         End If
         Select Case paymentModeVal
-            Case PaymentMode.Credit
+            Case PaymentMode.Credit, PaymentMode.CreditCard
                 If Not TRCValue Then
                     ApplicationLog.WriteToLog(LogType.Info, "Refund started for credit card TRCValue false. Invoice #: " & Me.InvoiceNumber.ToString() & ". Customer Name: " & request.customername.ToString() & ". Amount: " & request.Amount.ToString())
                     Dim chartype As String
