@@ -84,8 +84,8 @@ Partial Public Class frmRefund
                     If (res.TransactionId <> String.Empty Or (res.ChargeResult = Enumerations.ChargeResult.Success)) Then
 
                         'Change background and foreground color of that row in listview to Light Green color
+                        ProcessHistry += voidTranID & ":"
                         For itemIndex As Integer = 0 To lvVoidResult.Items.Count - 1
-                            ProcessHistry += voidTranID & ":"
                             Dim item As ListViewItem = lvVoidResult.Items(itemIndex)
 
                             If item.Text.ToString() = voidTranID Then
@@ -110,8 +110,8 @@ Partial Public Class frmRefund
                         Next
                     Else
                         'Change background and foreground color of that row in listview to Light Salmon color
+                        ProcessHistry += voidTranID & ":"
                         For itemIndex As Integer = 0 To lvVoidResult.Items.Count - 1
-                            ProcessHistry += voidTranID & ":"
                             Dim item As ListViewItem = lvVoidResult.Items(itemIndex)
                             If item.Text.ToString() = voidTranID Then
 
@@ -255,10 +255,11 @@ Partial Public Class frmRefund
 
             End Select
         End If
-        ' Every branch returns str2. Example: company "ACME", customer "Jones", holder "Smith" and
+        ' Every branch returns str2, the card branch followed by the running sequence number.
+        ' Example: company "ACME", customer "Jones", holder "Smith" and
         ' card number ending "1234" give "AC" + "Jo" + "it" + "23" + "RD" = "ACJoit23RD". Payment
         ' modes other than CreditCard and ECheck return Nothing.
-        mergeString = str2
+        If mergeString Is Nothing Then mergeString = str2
         Return mergeString
 
     End Function
@@ -271,7 +272,7 @@ Partial Public Class frmRefund
         If checkVoidSelection.SubItems(5).Text.ToString = "Approved" Then
             Select Case checkVoidSelection.SubItems(4).Text.ToString
 
-                Case Enumerations.TransactionTypes.Charge.ToString()
+                Case Enumerations.TransactionTypes.Sales.ToString()
                     Try
 
                         If Not (Me.erpDataManager.VoidSalesReceipt(checkVoidSelection.SubItems(6).Text.ToString(), "")) Then
@@ -285,7 +286,7 @@ Partial Public Class frmRefund
                         ' keeps its green color and ChargeVoid will skip it on later runs.
                         checkVoidSelection.SubItems(5).Text = ex.Message
                     End Try
-                Case Enumerations.TransactionTypes.Payment.ToString()
+                Case Enumerations.TransactionTypes.RecurringBilling.ToString()
 
                     Try
 

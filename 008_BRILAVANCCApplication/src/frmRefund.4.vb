@@ -445,7 +445,7 @@ Partial Public Class frmRefund
                     Dim strTransactionType As String = sa(0).ItemArray(2).ToString()
 
                     Select Case strTransactionType
-                        Case Enumerations.TransactionType.SalesSearch.ToString
+                        Case Enumerations.TransactionType.SalesReceipt.ToString
                             _ISalesReceiptRet = erpDataManager.GetSalesReceiptGivenTxnID(strQBTxnID)
                             ' A sales receipt is listed for voiding only if it exists, has a
                             ' positive total when one is present, and has a memo.
@@ -466,7 +466,7 @@ Partial Public Class frmRefund
                             voidDR = voidTransactionDT.Select(String.Concat("TransactionID='", strVoidNo, "'"))
 
                             Call LoadVoidData(voidDR, strTxnID, _ISalesReceiptRet.CustomerRef.FullName.GetValue, Enumerations.TransactionTypes.Sales.ToString, strQBTxnID, _ISalesReceiptRet.TotalAmount.GetValue)
-                        Case Enumerations.TransactionType.ReceivePaymentsSearch.ToString
+                        Case Enumerations.TransactionType.ReceviedPayment.ToString
                             _IReceivePaymentRet = erpDataManager.GetReceivedPaymentsGivenTransactionID(strQBTxnID, String.Empty, False)
                             If _IReceivePaymentRet Is Nothing Then Continue For
                             If Not _IReceivePaymentRet Is Nothing Then

@@ -252,11 +252,11 @@ Partial Public Class frmRefund
                     checkSelection(LOGICALLOOPCOUNTER).SubItems(4).Text = paymentReponse.ChargeResult.ToString
                     checkSelection(LOGICALLOOPCOUNTER).BackColor = Color.LightGreen
 
-                    ' This must run before column 7 is overwritten with "P". RefundCreditCardAdd
-                    ' reads column 7 as the memo's transaction ID.
+                    ' RefundCreditCardAdd reads column 7 as the memo's transaction ID; the "P" that
+                    ' RemoveSuccessRecord looks for goes into column 6.
                     RefundCreditCardAdd(LOGICALLOOPCOUNTER, paymentReponse.AuthorizationCode)
 
-                    checkSelection(LOGICALLOOPCOUNTER).SubItems(7).Text = "P"
+                    checkSelection(LOGICALLOOPCOUNTER).SubItems(6).Text = "P"
                     checkSelection(LOGICALLOOPCOUNTER).SubItems(5).Text = paymentReponse.AVSResult.ToString
                     successCnt += 1
                     ProcessHistry &= "Success" & vbCrLf
@@ -265,7 +265,7 @@ Partial Public Class frmRefund
                 Else
                     checkSelection(LOGICALLOOPCOUNTER).SubItems(4).Text = paymentReponse.ErrorMsg.ToString
                     checkSelection(LOGICALLOOPCOUNTER).BackColor = Color.LightSalmon
-                    checkSelection(LOGICALLOOPCOUNTER).SubItems(7).Text = "F"
+                    checkSelection(LOGICALLOOPCOUNTER).SubItems(6).Text = "F"
                     checkSelection(LOGICALLOOPCOUNTER).SubItems(5).Text = paymentReponse.AVSResult.ToString
                     failcnt += 1
                     ProcessHistry &= "Failed" & vbCrLf
