@@ -26,13 +26,13 @@ namespace USAePayAPI.Gateway
         readonly XDocument doc;
         public readonly string FilePath;
 
+        // Reference numbers have nine digits, as the gateway's do: the add-on takes characters from
+        // the end of a stored reference (a PayGuard refund the fourth and fifth from the end).
         Store(string path)
         {
             FilePath = path;
-            // Reference numbers run to seven digits and more, as the gateway's do: the add-on takes
-            // characters from the end of a stored reference for its next transaction id.
             doc = File.Exists(path) ? XDocument.Load(path)
-                : new XDocument(new XElement("gateway", new XAttribute("next", 1000000), new XAttribute("batch", 1)));
+                : new XDocument(new XElement("gateway", new XAttribute("next", 100000000), new XAttribute("batch", 1)));
         }
 
         public static string Setting(string key, string fallback)
