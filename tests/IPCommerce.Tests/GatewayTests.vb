@@ -103,7 +103,7 @@ Public Class GatewayTests
         Dialogs.Clear()
         NewPasswords.Enqueue("short")
         NewPasswords.Enqueue("Better2027")
-        Answering(Sub() g.ChangePassword(0, 0, "Change your password."))
+        AnsweringPasswords(Sub() g.ChangePassword(0, 0, "Change your password."))
         Assert.Contains(Dialogs, Function(d) d.StartsWith("Strong Password Required."))
         Assert.Contains("Your password has been changed successfully.", Dialogs)
         Assert.Equal("Better2027", Settings.PasswordID)

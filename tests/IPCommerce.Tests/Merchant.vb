@@ -3,8 +3,6 @@
 ' (Servicemanager.GetAssemblyFile, GetAssemblyFiledetails) and handed to PaymentFactory. The
 ' gateway logs on once per process (its payment solution is shared), so every test uses the one
 ' component made here. Dialogs the code opens are answered while they are open.
-Imports System.Reflection
-
 Public Module Merchant
     Public Const CompanyName As String = "Sample Company Inc"
     Public Const CompanyId As String = "SaIn1"
@@ -13,7 +11,6 @@ Public Module Merchant
     Public Const FirstPassword As String = "Chosen2026"
 
     Public ReadOnly Service As New Fisoftonlineservice.Service With {.Url = "http://" & IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "IPaddress.ini")).Trim() & "/BrilaVanOnLineServicenew/Service.asmx"}
-    Public ReadOnly Dialogs As New List(Of String)
     ' The new passwords frmChangePwd is given, in turn.
     Public ReadOnly NewPasswords As New Queue(Of String)
     Public Settings As PaymentComponent
@@ -37,7 +34,7 @@ Public Module Merchant
             Settings = manager.GetAssemblyFiledetails(manager.GetAssemblyFile(Nothing, CompanyId), CompanyId)
             Settings.Databasename = Service.FetchDatabaseName(CompanyId)
             NewPasswords.Enqueue(FirstPassword)
-            Answering(Sub() _gateway = New PaymentFactory().CreatePaymentComponent(Settings))
+            AnsweringPasswords(Sub() _gateway = New PaymentFactory().CreatePaymentComponent(Settings))
             LogonDialogs = Dialogs.ToArray()
             PasswordStoredAtLogon = Service.FetchIPcommerceGatewaysettings(CompanyId).Tables(0).Rows(0)("password").ToString()
         End If
@@ -72,31 +69,16 @@ Public Module Merchant
         Return Gateway().GetCurrentOpenBatchDT(ValidationProcess.CCTxnMode)
     End Function
 
-    ' Runs work with the dialogs it opens answered: frmChangePwd gets the password the component
-    ' holds and the next of NewPasswords; a message box is noted in Dialogs and closed.
-    Public Sub Answering(work As Action)
-        Dim answered As New HashSet(Of Form)
-        Dim timer As New Timer() With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso answered.Add(f)).ToList()
-                    If form.Name = "frmChangePwd" Then
-                        Dialogs.Add(form.Controls.Find("lblPwdExpired", True)(0).Text)
-                        form.Controls.Find("txtCurrentPwd", True)(0).Text = Settings.PasswordID
-                        form.Controls.Find("txtNewPwd", True)(0).Text = NewPasswords.Peek()
-                        form.Controls.Find("txtConfirmPwd", True)(0).Text = NewPasswords.Dequeue()
-                        CType(form.Controls.Find("btnSave", True)(0), Button).PerformClick()
-                    ElseIf form.GetType().Name = "MessageBoxForm" Then
-                        Dialogs.Add(CStr(form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)))
-                        form.Close()
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            work()
-        Finally
-            timer.Dispose()
-        End Try
+    ' Runs work with the dialogs it opens answered (Desktop.Answering): frmChangePwd gets the
+    ' password the component holds and the next of NewPasswords.
+    Public Sub AnsweringPasswords(work As Action)
+        Answering(work, Sub(form)
+                            If form.Name <> "frmChangePwd" Then Return
+                            Dialogs.Add(form.Controls.Find("lblPwdExpired", True)(0).Text)
+                            Type(form, "txtCurrentPwd", Settings.PasswordID)
+                            Type(form, "txtNewPwd", NewPasswords.Peek())
+                            Type(form, "txtConfirmPwd", NewPasswords.Dequeue())
+                            Click(form, "btnSave")
+                        End Sub)
     End Sub
 End Module
