@@ -232,6 +232,8 @@ Partial Public Class frmCCDetail
             txtUserPin.Text = String.Empty
             isCharged = False
             PnlUserPin.Visible = True
+            ' In front of the boxes it covers (see frmRefund.SetVisibilityToUCs).
+            PnlUserPin.BringToFront()
             txtUserPin.Focus()
         End If
         chkPrintSignatue.Checked = False
@@ -330,6 +332,7 @@ Partial Public Class frmCCDetail
 
     Private Sub lblTRCHelp_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTRCHelp.MouseEnter
         pnlTRC.Visible = True
+        pnlTRC.BringToFront()
     End Sub
 
     Private Sub lblTRCHelp_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTRCHelp.MouseLeave

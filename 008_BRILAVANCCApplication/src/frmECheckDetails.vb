@@ -435,6 +435,8 @@ Public Class frmECheckDetails
         If ValidaitonFields() Then
             txtUserPin.Text = String.Empty
             PnlUserPin.Visible = True
+            ' In front of the boxes it covers (see frmRefund.SetVisibilityToUCs).
+            PnlUserPin.BringToFront()
             txtUserPin.Focus()
 
         End If

@@ -683,6 +683,7 @@ Partial Public Class frmRefund
         End If
         txtPinNumber.Text = String.Empty
         pnlUserPin.Visible = True
+        pnlUserPin.BringToFront()
         txtPinNumber.Focus()
 
     End Sub

@@ -587,6 +587,11 @@ Partial Public Class frmRefund
         Me.Loadcustomer1.Visible = UCLoadCust
         Me.GetccdatAvb1.Visible = UCGetCCDAta
         Me.GetECHECKDATAvb1.Visible = UCGetCheckDAta
+        ' Mono leaves a panel shown late under later siblings when an empty (zero-width) label
+        ' breaks its sibling order; the designer means these panels in front.
+        If UCLoadCust Then Loadcustomer1.BringToFront()
+        If UCGetCCDAta Then GetccdatAvb1.BringToFront()
+        If UCGetCheckDAta Then GetECHECKDATAvb1.BringToFront()
 
         Update()
     End Sub
