@@ -204,8 +204,8 @@ Partial Public Class frmBatchSale
 
     ''' <summary>
     ''' Matching ignores case and returns the enum member's own spelling, for example "visa" becomes
-    ''' VSCard only if the input is "VSCARD". Unmatched input returns Nothing. A Nothing cardtype
-    ''' throws at ToUpper.
+    ''' VSCard only if the input is "VSCARD". Unmatched input, such as the card type the person chose
+    ''' ("MasterCard", "VISA"), is returned as given. A Nothing cardtype throws at ToUpper.
     ''' </summary>
     Shared Function getcardtype(ByVal cardtype As String, ByVal gatewayName As String) As String
         Select Case cardtype.ToUpper
@@ -230,7 +230,7 @@ Partial Public Class frmBatchSale
             Case Enumerations.IPCommerceCardTypes.APAY.ToString().ToUpper()
                 getcardtype = Enumerations.IPCommerceCardTypes.APAY.ToString()
             Case Else
-
+                getcardtype = cardtype
         End Select
     End Function
 

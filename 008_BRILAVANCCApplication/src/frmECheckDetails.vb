@@ -666,6 +666,9 @@ Public Class frmECheckDetails
                         _iPayment.SSN = txtSocialSecurityNo.Text.Trim()
                         _iPayment.DLNumber = txtLicenseNo.Text.Trim()
                         _iPayment.DLState = txtLicenseState.Text.Trim()
+                        ' No PayGuard parts, as frmCCDetail sends them for a typed card.
+                        paymentRequest.prefix = String.Empty
+                        paymentRequest.suffix = String.Empty
 
 
                         If chkSendEmailReceipt.Checked = True Then

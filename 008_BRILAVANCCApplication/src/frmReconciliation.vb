@@ -577,7 +577,9 @@ Public Class frmReconciliation
             ' The sales table is read from the service in encrypted form and must be decrypted
             ' before filtering on processtxnid.
             dsEpay = _servicemanager.FetchsalesDetail(Me.paymentComponent.CompanyID.ToString, Me.paymentComponent.Databasename.ToString, Me.paymentComponent.GatewayName.ToString, String.Empty)
-            dtEpay = dsEpay.Tables(0)
+            ' IPCommerce's transaction details are the second table (Servicemanager.txndata), as
+            ' frmRefund reads them; its first table is the open batch.
+            dtEpay = dsEpay.Tables(If(paymentComponent.GatewayName = "IPCommerce", 1, 0))
             ' Decrypt datatable
             dtEpaySelect = encrypt.decryptDatatable(dtEpay)
             ' Column 0 of each gateway row is the key looked up in processtxnid.

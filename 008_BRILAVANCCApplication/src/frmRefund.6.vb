@@ -93,6 +93,8 @@ Partial Public Class frmRefund
 
                         _iPayment.CardHolderName = creditCardInfo.CardHolderName
                         _iPayment.CreditCardNumber = creditCardInfo.CreditCardNo
+                        ' The card type reaches IPCommerce as the sale forms hand it on.
+                        If paymentComponent.GatewayName = "IPCommerce" Then _iPayment.IPcommerceCardType = frmBatchSale.getcardtype(creditCardInfo.CardType, "IPCOMMERCE")
 
                         _iPayment.ExpMonth = creditCardInfo.ExpMonth
 
@@ -257,7 +259,7 @@ Partial Public Class frmRefund
                     RefundCreditCardAdd(LOGICALLOOPCOUNTER, paymentReponse.AuthorizationCode)
 
                     checkSelection(LOGICALLOOPCOUNTER).SubItems(6).Text = "P"
-                    checkSelection(LOGICALLOOPCOUNTER).SubItems(5).Text = paymentReponse.AVSResult.ToString
+                    checkSelection(LOGICALLOOPCOUNTER).SubItems(5).Text = paymentReponse.AVSResult
                     successCnt += 1
                     ProcessHistry &= "Success" & vbCrLf
                     Update()
@@ -266,7 +268,7 @@ Partial Public Class frmRefund
                     checkSelection(LOGICALLOOPCOUNTER).SubItems(4).Text = paymentReponse.ErrorMsg.ToString
                     checkSelection(LOGICALLOOPCOUNTER).BackColor = Color.LightSalmon
                     checkSelection(LOGICALLOOPCOUNTER).SubItems(6).Text = "F"
-                    checkSelection(LOGICALLOOPCOUNTER).SubItems(5).Text = paymentReponse.AVSResult.ToString
+                    checkSelection(LOGICALLOOPCOUNTER).SubItems(5).Text = paymentReponse.AVSResult
                     failcnt += 1
                     ProcessHistry &= "Failed" & vbCrLf
                     Update()

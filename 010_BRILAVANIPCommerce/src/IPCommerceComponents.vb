@@ -75,16 +75,16 @@ Public Class IPCommerceComponents
     Private cardPresentVal As Boolean = False
     Private SwipedDataVal As String = String.Empty
     Private CheckNumberVal As String = String.Empty
-    Dim First_name As String
-    Dim Last_name As String
-    Dim Middle_name As String
-    Dim _Addr1 As String
-    Dim _Addr2 As String
-    Dim _city As String
+    Dim First_name As String = String.Empty
+    Dim Last_name As String = String.Empty
+    Dim Middle_name As String = String.Empty
+    Dim _Addr1 As String = String.Empty
+    Dim _Addr2 As String = String.Empty
+    Dim _city As String = String.Empty
     Dim _Country As String
     Dim postal_code As String
     Dim state As String
-    Dim _phone As String
+    Dim _phone As String = String.Empty
     Dim _file As FileInfo
     Dim dt As New DataTable
     Dim credit As String = "Credit.Xml"

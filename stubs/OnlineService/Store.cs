@@ -64,6 +64,8 @@ namespace OnlineService
                 foreach (string column in table.Skip(1)) t.Columns.Add(column, typeof(string));
             }
             if (File.Exists(DataFile)) data.ReadXml(DataFile, XmlReadMode.IgnoreSchema);
+            // The service's own sequence numbers start at a first row.
+            if (data.Tables["Sequence"].Rows.Count == 0) data.Tables["Sequence"].Rows.Add("1", "1", "1");
             return data;
         }
 

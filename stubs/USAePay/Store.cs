@@ -1,7 +1,7 @@
 // Stand-in for the USAePay gateway's own records: the one transaction store behind both the client
 // library (USAePayAPI) and the gateway host (USAePayGateway): transactions.xml in the folder named by
 // the setting DataFolder (USAePay.config beside the assembly, or env USAEPAY_DATAFOLDER), with the
-// approval rule of DESIGN.md "Stand-ins". Types: S card sale, C card credit, K check sale, KC check
+// approval rule of the README's section "Stand-ins". Types: S card sale, C card credit, K check sale, KC check
 // credit; status: P in the open batch, S settled (batch closed), V voided.
 using System;
 using System.Collections.Generic;

@@ -192,4 +192,33 @@ Public Class BatchSaleTests
             Assert.Equal("E-Check", session.Company.Records("ReceivePaymentRet").Last().Element("PaymentMethodRef").Element("FullName").Value)
         End Using
     End Sub
+
+    ' On the online service's own sequence numbers; the card type chosen reaches the plug-in.
+    <Fact>
+    Public Sub IPCommerceGateway_FirstLogonChoosesAPassword_ChargesOneCardAndDeclinesAnother()
+        Using session As New Session("IPCommerce")
+            Dim form As Form = Nothing
+            Answering(Sub() form = Open(session), Sub(dialog)
+                                                      If dialog.Name <> "frmChangePwd" Then Return
+                                                      Type(dialog, "txtCurrentPwd", "Temp0001")
+                                                      Type(dialog, "txtNewPwd", "Chosen2026")
+                                                      Type(dialog, "txtConfirmPwd", "Chosen2026")
+                                                      Click(dialog, "btnSave")
+                                                  End Sub)
+            Search(form, "Adams Hardware")
+            Tick(form, "1001")
+            TypeCard(form, "6011111111111117")
+            Charge(form)
+            Assert.Equal("Approved LightGreen", Result(form, "1001"))
+            Click(form, "btnSearch")
+            Tick(form, "1002")
+            TypeCard(form, "6011111111111118")
+            Charge(form)
+            Assert.Equal("Declined LightSalmon", Result(form, "1002"))
+            Assert.Equal({"0.00", "250.00"}, {Invoice(session, "1001").Element("BalanceRemaining").Value, Invoice(session, "1002").Element("BalanceRemaining").Value})
+            Dim sale = XElement.Load(Path.Combine(Bin, "IPCommerceData", "Transactions.xml")).Elements("T").Last()
+            Assert.Equal("AUTH 162.00", sale.Attribute("Type").Value & " " & CDec(sale.Attribute("Amount").Value).ToString("N2"))
+            Assert.EndsWith(" D117", session.Company.Records("ReceivePaymentRet").Last().Element("RefNumber").Value)
+        End Using
+    End Sub
 End Class

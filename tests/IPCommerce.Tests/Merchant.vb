@@ -30,7 +30,6 @@ Public Module Merchant
             settingsRow.Rows.Add(Login, TemporaryPassword, "IPPF-7001", "12", "3", "5999", "Sample Company Inc", "217 5550100", "1", "100 Market Street", "Market Street", "Springfield", "IL", "62701", "0", "V100", "S-1", CompanyId, "M-4455", CompanyName, "D-1", "First Data", "O-1")
             Service.InsertGatewaySettingsofipcommerce(DataSetOf(settingsRow))
             Dim manager As New Servicemanager()
-            manager.updatesequencenumber("1", "1", "1")
             Settings = manager.GetAssemblyFiledetails(manager.GetAssemblyFile(Nothing, CompanyId), CompanyId)
             Settings.Databasename = Service.FetchDatabaseName(CompanyId)
             NewPasswords.Enqueue(FirstPassword)
