@@ -19,13 +19,13 @@ namespace BRILAVAN.QBLayer
         /// </summary>
         private QBSessionManager mSessionManager = null;
         /// <summary>
-        /// Set only after OpenConnection succeeds. Nothing here resets it to false, so after
-        /// CloseConnection a later call skips reopening.
+        /// Set only after OpenConnection succeeds. CloseConnection resets it to false, so a later
+        /// call reopens.
         /// </summary>
         private bool mIsConnectionOpened = false;
         /// <summary>
-        /// Set once BeginSession succeeds and never cleared, since CloseSession is not called by
-        /// the lookups.
+        /// Set once BeginSession succeeds and cleared by CloseConnection, which ends the session
+        /// before closing.
         /// </summary>
         private bool mIsSessionBegined = false;
 
@@ -120,7 +120,11 @@ namespace BRILAVAN.QBLayer
                 //Close the qb connection
                 if (mSessionManager != null)
                 {
+                    if (mIsSessionBegined)
+                        mSessionManager.EndSession();
+                    mIsSessionBegined = false;
                     mSessionManager.CloseConnection();
+                    mIsConnectionOpened = false;
                     connectionClosed = true;
                 }
             }
@@ -132,7 +136,8 @@ namespace BRILAVAN.QBLayer
         }
 
         /// <summary>
-        /// Returns the type of the last matching payment method with its "pmt" prefix removed.
+        /// Returns the type of the payment method of that name, else of the last matching one, with
+        /// its "pmt" prefix removed.
         /// Codes "1" to "3" mark an empty response set, an empty response list or an error status,
         /// and "4" a failed cast. These can be confused with a real type name.
         /// </summary>
@@ -154,7 +159,7 @@ namespace BRILAVAN.QBLayer
                 IPaymentMethodQuery paymentMethodQueryRq = requestMsgSet.AppendPaymentMethodQueryRq();
                 paymentMethodQueryRq.ORPaymentMethodListQuery.PaymentMethodListFilter.ORNameFilter.NameFilter.Name.SetValue(PaymentMethod);
                 // mcContains matches substrings, so "Card" can return several methods. The loop
-                // keeps only the last one's type.
+                // stops at an exact name match, else keeps the last one's type.
                 paymentMethodQueryRq.ORPaymentMethodListQuery.PaymentMethodListFilter.ORNameFilter.NameFilter.MatchCriterion.SetValue(ENMatchCriterion.mcContains);
                 IMsgSetResponse responseMsgSet = null;
                 //do request
@@ -189,6 +194,8 @@ namespace BRILAVAN.QBLayer
                             {
                                 // Example: an enum name pmtCheck becomes "Check".
                                 paymentMethodName = PMT.PaymentMethodType.GetValue().ToString().Replace("pmt", string.Empty);
+                                if (PMT.Name != null && string.Equals(PMT.Name.GetValue(), PaymentMethod, StringComparison.OrdinalIgnoreCase))
+                                    break;
                             }
 
                         }
