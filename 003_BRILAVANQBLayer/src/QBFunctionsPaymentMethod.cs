@@ -103,6 +103,8 @@ namespace BRILAVAN.QBLayer
                 if (mSessionManager != null)
                 {
                     mSessionManager.CloseConnection();
+                    mIsSessionBegined = false;
+                    mIsConnectionOpened = false;
                     connectionClosed = true;
                 }
             }
@@ -135,7 +137,7 @@ namespace BRILAVAN.QBLayer
 
                     IPaymentMethodQuery paymentMethodQueryRq = requestMsgSet.AppendPaymentMethodQueryRq();
                     paymentMethodQueryRq.ORPaymentMethodListQuery.PaymentMethodListFilter.ORNameFilter.NameFilter.Name.SetValue(PaymentMethod);
-                    // Substring match. If several methods match, the last one's type wins.
+                    // Substring match. If several methods match, an exact name match wins, else the last one's type.
                     paymentMethodQueryRq.ORPaymentMethodListQuery.PaymentMethodListFilter.ORNameFilter.NameFilter.MatchCriterion.SetValue(ENMatchCriterion.mcContains);
                     IMsgSetResponse responseMsgSet = null;
                     //do request
@@ -167,6 +169,8 @@ namespace BRILAVAN.QBLayer
                                 {
                                     // Strips "pmt" from the enum name, e.g. pmtCash gives "Cash".
                                     paymentMethodName = PMT.PaymentMethodType.GetValue().ToString().Replace("pmt", string.Empty);
+                                    if (PMT.Name != null && string.Equals(PMT.Name.GetValue(), PaymentMethod, StringComparison.OrdinalIgnoreCase))
+                                        break;
                                 }
 
                             }
