@@ -134,8 +134,10 @@ namespace BRILAVAN.QBWrapper.Subscription_Framework.UI
 
                 subDel.SubscriberID.SetValue(this._guid.ToString("B"));
                 subDel.SubscriptionType.SetValue(ENSubscriptionType.stUI);
-                sessionMgr.doSubscriptionRequests(ref this._msgSet);
+                bool bError = sessionMgr.doSubscriptionRequests(ref this._msgSet);
                 this._msgSet = null;
+                if (bError)
+                    throw new UISubscriptionException("Error encountered while attempting to delete UI Subscriptions!");
             }
             catch (Exception ex)
             {
