@@ -284,9 +284,11 @@ Public Class Form1
 
             Dim mysubresponseset As ISubscriptionMsgSetResponse = sessionMgr.DoSubscriptionRequests(qbSubscribeMessageRequestSet)
 
-            ' Only the data event delete is checked. The results of the other two deletes are not
-            ' read.
+            ' The first delete that failed is reported, else the data event delete.
             Dim firstsubresponse As IResponse = mysubresponseset.ResponseList.GetAt(0)
+            For i As Integer = 1 To mysubresponseset.ResponseList.Count - 1
+                If firstsubresponse.StatusCode = 0 Then firstsubresponse = mysubresponseset.ResponseList.GetAt(i)
+            Next
 
             If (firstsubresponse.StatusCode = 0) Then
                 infoRes = "Successfully uninstalled. Please wait.."

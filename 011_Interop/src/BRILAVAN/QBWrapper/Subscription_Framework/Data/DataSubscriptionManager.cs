@@ -113,8 +113,10 @@ namespace BRILAVAN.QBWrapper.Subscription_Framework.Data
 
                 subDel.SubscriberID.SetValue(this._guid.ToString("B"));
                 subDel.SubscriptionType.SetValue(ENSubscriptionType.stData);
-                sessionMgr.doSubscriptionRequests(ref this._msgSet);
+                bool bError = sessionMgr.doSubscriptionRequests(ref this._msgSet);
                 this._msgSet = null;
+                if (bError)
+                    throw new DataSubscriptionException("Error encountered while attempting to delete Data Subscriptions!");
             }
             catch (Exception ex)
             {

@@ -104,7 +104,8 @@ namespace BRILAVAN.QBWrapper.Subscription_Framework.Menu
                 ISubscriptionDel subDel = subMsgSet.AppendSubscriptionDelRq();
                 subDel.SubscriberID.SetValue(this._guid.ToString("B"));
                 subDel.SubscriptionType.SetValue(ENSubscriptionType.stUIExtension);
-                sessionMgr.doSubscriptionRequests(ref subMsgSet);     
+                if (sessionMgr.doSubscriptionRequests(ref subMsgSet))
+                    throw new MenuSubscriptionException("Error encountered while attempting to delete Menu Subscriptions!");
             }
             catch (Exception ex)
             {
