@@ -120,6 +120,13 @@ Public Class ERPDataManagerTests
             Assert.Equal("Visa", New QBFunctions().GetPaymentMethod("Visa"))
             Assert.Equal("MasterCard", New QBFunctionsPaymentMethod().GetPaymentMethodNew("MasterCard"))
             Assert.Equal("E-Check", New QBFunctions().GetPreferredPaymentMethod("Carter Consulting"))
+            ' "E-Check" also contains "Check"; a second lookup on the same instance opens its connection again.
+            Dim lookups As New QBFunctions()
+            Assert.Equal("Check", lookups.GetPaymentMethod("Check"))
+            Assert.Equal("Visa", lookups.GetPaymentMethod("Visa"))
+            Dim lookupsNew As New QBFunctionsPaymentMethod()
+            Assert.Equal("Check", lookupsNew.GetPaymentMethodNew("Check"))
+            Assert.Equal("Visa", lookupsNew.GetPaymentMethodNew("Visa"))
         End Using
     End Sub
 End Class
