@@ -139,18 +139,18 @@ Partial Public Class frmRefund
         If lvRefundResult.Items.Count <= 0 Then
             ' BeginInvoke is used because this runs on the worker thread. The status update is
             ' queued, not waited for.
-            Me.BeginInvoke(New usd(AddressOf us), "No Transactions Found, Try Search again?", Color.Red, True)
+            Me.BeginInvoke(New SearchStatusDelegate(AddressOf ShowSearchStatus), "No Transactions Found, Try Search again?", Color.Red, True)
         Else
-            Me.BeginInvoke(New usd1(AddressOf us1))
+            Me.BeginInvoke(New SearchCompletedDelegate(AddressOf ShowSearchCompleted))
 
         End If
 
     End Sub
 
 
-    Private Delegate Sub usd(msg As String, clr As Color, visibility As Boolean)
-    Private Delegate Sub usd1()
-    Private Sub us1()
+    Private Delegate Sub SearchStatusDelegate(msg As String, clr As Color, visibility As Boolean)
+    Private Delegate Sub SearchCompletedDelegate()
+    Private Sub ShowSearchCompleted()
         If lvRefundResult.Items.Count > 0 Or lvVoidResult.Items.Count > 0 Then
             btnRefund.Enabled = True
             If Not lvRefundResult.Items.Count > 0 Then
@@ -174,7 +174,7 @@ Partial Public Class frmRefund
         End If
     End Sub
 
-    Private Sub us(ByVal msg As String, ByVal clr As Color, ByVal visibility As Boolean)
+    Private Sub ShowSearchStatus(ByVal msg As String, ByVal clr As Color, ByVal visibility As Boolean)
         lblStatus.ForeColor = clr
         lblStatus.Text = msg
         ' Visibility follows the form's own Visible state, not the visibility argument.
