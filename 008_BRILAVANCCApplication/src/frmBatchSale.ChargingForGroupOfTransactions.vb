@@ -629,7 +629,7 @@ Partial Public Class frmBatchSale
                             printItemBody = printItemBody.Replace("(" & BatchPrintFields.AUTHCODE.ToString & ")", saleResponse.AuthorizationCode)
                             printItemBody = printItemBody.Replace("(" & BatchPrintFields.REFNO.ToString & ")", viewItem.SubItems(1).Text)
                             printItemBody = printItemBody.Replace("(" & BatchPrintFields.TRANSDATE.ToString & ")", viewItem.SubItems(3).Text)
-                            printItemBody = printItemBody.Replace("(" & BatchPrintFields.AMT.ToString.ToString & ")", CDbl(viewItem.SubItems(4).Text).ToString("N2"))
+                            printItemBody = printItemBody.Replace("(" & BatchPrintFields.AMT.ToString & ")", CDbl(viewItem.SubItems(4).Text).ToString("N2"))
                             printItemBody = printItemBody.Replace("(" & BatchPrintFields.STATUS.ToString & ")", viewItem.SubItems(5).Text)
 
                             printContent &= printItemBody

@@ -885,7 +885,7 @@ Partial Public Class frmBatchSale
 
                         PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.REFNO.ToString & ")", RegProrow(0)(2).ToString)
                         PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.TRANSDATE.ToString & ")", RegProrow(0)(4).ToString)
-                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.AMT.ToString.ToString & ")", CDbl(RegProrow(0)(5).ToString).ToString("N2"))
+                        PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.AMT.ToString & ")", CDbl(RegProrow(0)(5).ToString).ToString("N2"))
                         PrintBatchRend = PrintBatchRend.Replace("(" & BatchPrintFields.STATUS.ToString & ")", RegProrow(0)(CHARGE_RESULT).ToString)
                         printContent += PrintBatchRend
                         totalVal += CDbl(RegProrow(0)(5).ToString)
