@@ -357,8 +357,10 @@ Public Class Form1
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Finally
 
-            sessionMgr.EndSession()
-            sessionMgr.CloseConnection()
+            If (Not sessionMgr Is Nothing) Then
+                sessionMgr.EndSession()
+                sessionMgr.CloseConnection()
+            End If
 
             lblStatus.Text = "Uninstallation completed."
             Application.DoEvents()
