@@ -45,6 +45,7 @@ Public Class Installer
         ' The registration form runs modally inside the install step. The step waits until the
         ' user closes it.
         Dim objFrm As New Registration_Process
+        Try
         objFrm.btnRegister.Enabled = True
         objFrm.btnUnRegister.Enabled = False
         objFrm.chkCreateCustomField.Enabled = False
@@ -59,7 +60,10 @@ Public Class Installer
         If objFrm.GetInstallStatus = True Then
             Throw New Exception("Cannot continue installation process. " & vbCrLf & " Reason: " & objFrm.GetErrorMessage)
         End If
-        objFrm = Nothing
+        Finally
+            objFrm.Dispose()
+            objFrm = Nothing
+        End Try
     End Sub
 
     Public Overrides Sub Uninstall(ByVal savedState As IDictionary)
@@ -67,6 +71,7 @@ Public Class Installer
         ' uninstall.
         MyBase.Uninstall(savedState)
         Dim objFrm As New Registration_Process
+        Try
         objFrm.chkCreateCustomField.Enabled = False
         objFrm.btnRegister.Enabled = False
         objFrm.btnUnRegister.Enabled = True
@@ -79,7 +84,10 @@ Public Class Installer
         If objFrm.GetInstallStatus = True Then
             Throw New Exception("Cannot continue installation process. " & vbCrLf & " Reason: " & objFrm.GetErrorMessage)
         End If
-        objFrm = Nothing
+        Finally
+            objFrm.Dispose()
+            objFrm = Nothing
+        End Try
     End Sub
 
 End Class
