@@ -29,9 +29,10 @@ Partial Public Class Registration_Process
             ' fixed fallback address below, and the online-service URL is left with no host.
             If IO.File.Exists(installpath) Then
                 myfile = New System.IO.StreamReader(installpath)
-                ' The whole file text becomes the host part of both service URLs, so the file
-                ' should hold only the address.
-                IPAddress = myfile.ReadToEnd()
+                ' The file text, less any trailing line break, becomes the host part of both
+                ' service URLs, so the file should hold only the address.
+                IPAddress = myfile.ReadToEnd().TrimEnd(ControlChars.Cr, ControlChars.Lf)
+                myfile.Close()
             End If
             CommonClasses.ApplicationLog.WriteToLog(Enumerations.LogType.INFO, IPAddress)
             ' A failure while setting the Url is logged and replaced by a fixed fallback address,
