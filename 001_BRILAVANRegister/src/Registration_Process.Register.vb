@@ -124,9 +124,9 @@ Partial Public Class Registration_Process
 
     Private Sub txtPhoneNoTrial_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPhoneNoTrial.KeyPress
         Dim c As Char = e.KeyChar
-        ' Char.IsNumber accepts any Unicode numeric character, not just 0 to 9, and "-" is the
-        ' only other key let through.
-        If Char.IsNumber(c) Or c.ToString = "-" Then
+        ' Char.IsNumber accepts any Unicode numeric character, not just 0 to 9, and "-" and
+        ' control keys such as Backspace are the only other keys let through.
+        If Char.IsNumber(c) Or c.ToString = "-" Or Char.IsControl(c) Then
             e.Handled = False
         Else
             e.Handled = True
@@ -502,13 +502,15 @@ Err1:
                 If response.StatusCode = 0 Then
                     Dim companyRet As QBFC7.ICompanyRet = response.Detail
                     If Not companyRet Is Nothing Then
-                        ' The session is closed here only on success. Other paths that fall
-                        ' through to the final Return leave it open.
+                        ' The session is closed here on success, and below when the query fails
+                        ' or returns no detail.
                         sessionMgr.EndSession()
                         sessionMgr.CloseConnection()
                         Return companyRet
                     End If
                 End If
+                sessionMgr.EndSession()
+                sessionMgr.CloseConnection()
             Else
                 sessionMgr.EndSession()
                 sessionMgr.CloseConnection()
@@ -516,8 +518,16 @@ Err1:
             End If
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.error_log, ex.Message & ex.StackTrace)
-            sessionMgr.EndSession()
-            sessionMgr.CloseConnection()
+            Try
+                sessionMgr.EndSession()
+            Catch endEx As Exception
+                ApplicationLog.WriteToLog(Enumerations.LogType.error_log, endEx.Message & endEx.StackTrace)
+            End Try
+            Try
+                sessionMgr.CloseConnection()
+            Catch closeEx As Exception
+                ApplicationLog.WriteToLog(Enumerations.LogType.error_log, closeEx.Message & closeEx.StackTrace)
+            End Try
             Return Nothing
         End Try
         Return Nothing
@@ -565,17 +575,20 @@ Err1:
         companyDetails = GetCompanydetails()
         If Not companyDetails Is Nothing Then
             QBCompanyName = companyDetails.CompanyName.GetValue.ToString
+        Else
+            ShowErrMsg("Unable to read the QuickBooks company details. Please open the company file and try again.")
+            Exit Sub
         End If
         Try
             companyexists = onlineServiceobj.checkcompanyexists(QBCompanyName)
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.error_log, ex.Message & ex.StackTrace)
             ShowErrMsg(ex.Message)
+            Exit Sub
         End Try
         Dim appVersion As String
         appVersion = FetchAppSettings(AppSettingsKeys.Version)
-        ' If the check threw, companyexists stays False, and a new id is generated and sent as if
-        ' the company were new.
+        ' companyexists is only read here after the check has returned without error.
         If companyexists = True Then
             ' A known company only gets its version updated. The selected gateway is not sent
             ' again.
