@@ -81,11 +81,11 @@ Partial Public Class Registration_Process
     Private Sub btnBrowsQBFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowsQBFile.Click
         Try
             Dim filePath As String = String.Empty
-            ' The dialog's result is not checked, so the box receives FileName whichever way the
-            ' dialog closes.
-            OpenFileDialog.ShowDialog()
-            filePath = OpenFileDialog.FileName
-            txtQBCompanyFile.Text = filePath
+            ' The box receives FileName only when the dialog closes with OK.
+            If OpenFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                filePath = OpenFileDialog.FileName
+                txtQBCompanyFile.Text = filePath
+            End If
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.Exceptions, ex.Message & ex.StackTrace)
             ValidationProcess.ShowErrMsg(ex.Message)
