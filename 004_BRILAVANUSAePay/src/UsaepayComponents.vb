@@ -39,11 +39,13 @@ Public Class UsaepayComponents
         If File.Exists(sIPlocation) Then
             srIPAddress = New StreamReader(sIPlocation)
             sIP = srIPAddress.ReadToEnd()
+            srIPAddress.Close()
 
         End If
 
         Try
-            onlineservice.Url = ("http://<IP>/OnLineServicenew/Service.asmx").Replace("<IP>", sIP)
+            If String.IsNullOrWhiteSpace(sIP) Then Throw New InvalidOperationException("IP address not found")
+            onlineservice.Url = ("http://<IP>/OnLineServicenew/Service.asmx").Replace("<IP>", sIP.Trim())
         Catch ex As Exception
             onlineservice.Url = ("http://<IP>/OnLineServicenew/Service.asmx").Replace("<IP>", "203.0.113.51")
         End Try
@@ -824,6 +826,15 @@ Public Class UsaepayComponents
         reconciliationToDateVal = String.Empty
         taxIDVal = String.Empty
         trcVal = String.Empty
+        trcValues = False
+        SSNValue = String.Empty
+        CheckNo = String.Empty
+        SwipedDataVal = String.Empty
+        cardPresentVal = False
+        If _usaePay IsNot Nothing Then
+            _usaePay.MagStripe = String.Empty
+            _usaePay.CardPresent = False
+        End If
 
 
 
@@ -967,7 +978,7 @@ Public Class UsaepayComponents
                         End Try
 
                         Try
-                            Dim jsonRequestObj As String = Newtonsoft.Json.JsonConvert.SerializeObject(_usaePay)
+                            Dim jsonRequestObj As String = Newtonsoft.Json.JsonConvert.SerializeObject(New With {.Invoice = _usaePay.Invoice, .Amount = _usaePay.Amount, .CustID = _usaePay.CustID, .PoNum = _usaePay.PoNum})
                             ApplicationLog.WriteToLog("usaepay request object : " & jsonRequestObj & "")
                         Catch ex As Exception
                             ApplicationLog.WriteToLog("unable to get usaepay request object string")
@@ -1019,7 +1030,7 @@ Public Class UsaepayComponents
                                 Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
                                 insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
                             End Try
                         End If
                     Catch ex As Exception
@@ -1056,7 +1067,7 @@ Public Class UsaepayComponents
                         ApplicationLog.WriteToLog(LogType.Info, "USAePay PayGuard Sale transaction with TRC Value. Invoice #: " & Me.InvoiceNumber.ToString() & ". Customer Name: " & Me.PayerID.ToString() & ". PayGuard: " & truncCardnum & ". Amount: " & request.Amount.ToString() & ". TRCValue: " & TRCValue & "")
 
                         Try
-                            Dim jsonRequestObj As String = Newtonsoft.Json.JsonConvert.SerializeObject(_usaePay)
+                            Dim jsonRequestObj As String = Newtonsoft.Json.JsonConvert.SerializeObject(New With {.Invoice = _usaePay.Invoice, .Amount = _usaePay.Amount, .CustID = _usaePay.CustID, .PoNum = _usaePay.PoNum})
                             ApplicationLog.WriteToLog("usaepay request object : " & jsonRequestObj & "")
                         Catch ex As Exception
                             ApplicationLog.WriteToLog("unable to get usaepay request object string")
@@ -1123,7 +1134,7 @@ Public Class UsaepayComponents
                                 Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
                                 insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
                             End Try
                         End If
                     Catch ex As Exception
@@ -1215,7 +1226,7 @@ Public Class UsaepayComponents
                             Catch ex As Exception
                                 Dim jsonTxnX As String = Newtonsoft.Json.JsonConvert.SerializeObject(TranResponse)
                                 ApplicationLog.WriteToLog("E-Check Exception: " & jsonTxnX & "")
-                                Throw ex
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
                             End Try
 
                         Else
@@ -1224,9 +1235,9 @@ Public Class UsaepayComponents
 
                             Dim jsonTxn As String = Newtonsoft.Json.JsonConvert.SerializeObject(TranResponse)
                             ApplicationLog.WriteToLog("E-Check Declined: Response: " & jsonTxn & "")
-                            jsonTxn = Newtonsoft.Json.JsonConvert.SerializeObject(UsaepayToken)
+                            jsonTxn = MaskValue(UsaepayToken.SourceKey)
                             ApplicationLog.WriteToLog("E-Check Declined: Token: " & jsonTxn & "")
-                            jsonTxn = Newtonsoft.Json.JsonConvert.SerializeObject(tranobject)
+                            jsonTxn = Newtonsoft.Json.JsonConvert.SerializeObject(New With {.Command = tranobject.Command, .CustomerID = tranobject.CustomerID, .Details = tranobject.Details})
                             ApplicationLog.WriteToLog("E-Check Declined: tran: " & jsonTxn & "")
                         End If
                     Catch ex As Exception
@@ -1276,9 +1287,13 @@ Public Class UsaepayComponents
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
                             Dim insertingtransaction As Boolean
-                            Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                            Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                            insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
+                            Try
+                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
+                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
+                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
+                            Catch ex As Exception
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
+                            End Try
                         End If
                     Catch ex As Exception
                         ApplicationLog.WriteToLog("Exception on USAePay PayGuard Sale transaction (PayGuard - 1386)")
@@ -1347,7 +1362,7 @@ Public Class UsaepayComponents
     Private Function showResult(_usaepay As USAePayAPI.USAePay, ByRef response As PaymentResponse, Optional TRC As String = Nothing) As String
         ApplicationLog.WriteToLog("showResult starts")
         Try
-            Dim json As String = Newtonsoft.Json.JsonConvert.SerializeObject(_usaepay)
+            Dim json As String = Newtonsoft.Json.JsonConvert.SerializeObject(New With {.ResultCode = _usaepay.ResultCode, .AuthCode = _usaepay.AuthCode, .ResultRefNum = _usaepay.ResultRefNum, .AvsResult = _usaepay.AvsResult, .Cvv2Result = _usaepay.Cvv2Result, .ErrorCode = _usaepay.ErrorCode, .ErrorMesg = _usaepay.ErrorMesg})
             ApplicationLog.WriteToLog("usaepay response : " & json & "")
         Catch ex As Exception
             ApplicationLog.WriteToLog("unable to get usaepay response string")
@@ -1524,7 +1539,7 @@ Public Class UsaepayComponents
                                 Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
                                 insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
                             End Try
                         End If
                     Catch ex As Exception
@@ -1577,7 +1592,7 @@ Public Class UsaepayComponents
                                 Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
                                 insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
                             End Try
                         End If
                     Catch ex As Exception
@@ -1638,7 +1653,7 @@ Public Class UsaepayComponents
                                 Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
                                 insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
                             End Try
                         End If
                     Catch ex As Exception
@@ -1690,7 +1705,7 @@ Public Class UsaepayComponents
                                 Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
                                 insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
                             End Try
                         End If
                     Catch ex As Exception
@@ -1991,10 +2006,12 @@ Public Class UsaepayComponents
             System.Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.Tls12 Or Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls
             _usaePay.Void(request.TransactionId)
             showResult(_usaePay, response)
-            _servicemanager.updateStatus(_paymentComponent.CompanyID.ToString, _paymentComponent.Databasename.ToString, request.TransactionId.ToString(), ValidationProcess.username.ToString, response.AuthorizationCode.ToString)
-            Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-            Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-            _servicemanager.InsertVoidTxn(_paymentComponent.CompanyID.ToString, _paymentComponent.Databasename.ToString, request.TransactionId.ToString, ValidationProcess.username.ToString, response.AuthorizationCode.ToString, param)
+            If response.ChargeResult = ChargeResult.Approved Then
+                _servicemanager.updateStatus(_paymentComponent.CompanyID.ToString, _paymentComponent.Databasename.ToString, request.TransactionId.ToString(), ValidationProcess.username.ToString, response.AuthorizationCode.ToString)
+                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
+                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
+                _servicemanager.InsertVoidTxn(_paymentComponent.CompanyID.ToString, _paymentComponent.Databasename.ToString, request.TransactionId.ToString, ValidationProcess.username.ToString, response.AuthorizationCode.ToString, param)
+            End If
         Catch ex As Exception
             ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
             ErrorMessage(response, ex)
