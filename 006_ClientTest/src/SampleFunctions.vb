@@ -13,25 +13,29 @@ Public Class SampleFunctions
     Dim colorIndex As Integer = 0
 
     Private Sub btnGetInvoice_Click(sender As Object, e As EventArgs) Handles btnGetInvoice.Click
+        Dim connectionOpen As Boolean = False
+        Dim sessionBegun As Boolean = False
         Try
             ' The session opens inside the connection and closes before it, so the calls always
             ' pair as Open, Begin, End, Close. A COMException thrown between them jumps to the
-            ' catch, and EndSession and CloseConnection are skipped.
+            ' catch, and the Finally ends whichever of them was started.
             ERPDataManager.obj.OpenConnection()
+            connectionOpen = True
             ERPDataManager.obj.BeginSession()
+            sessionBegun = True
 
             ' The reference number is a fixed sample. The lookup can only return something from a
             ' company file that contains it.
             Dim invoiceRet As IInvoiceRet = ERPDataManager.obj.GetInvoice("120")
             Dim t As ITransactionRet
 
-            ERPDataManager.obj.EndSession()
-            ERPDataManager.obj.CloseConnection()
-
         Catch comException As COMException
             ' ErrorCode is the COM HRESULT, and the code and message appear on separate lines.
             ' Only COMException is caught; any other exception leaves the handler.
             MsgBox("Error Code:" + comException.ErrorCode.ToString() + vbCrLf + "Message:" + comException.Message)
+        Finally
+            If sessionBegun Then ERPDataManager.obj.EndSession()
+            If connectionOpen Then ERPDataManager.obj.CloseConnection()
         End Try
     End Sub
 
@@ -49,33 +53,50 @@ Public Class SampleFunctions
     End Sub
 
     ''' <summary>
-    ''' This handler has no Try block. A COMException from any of these calls escapes to the form's
-    ''' unhandled-exception path, and the session and connection are not closed.
+    ''' A COMException from any of these calls is shown in a message box, and the Finally ends the
+    ''' session and closes the connection that were started.
     ''' </summary>
     Private Sub btnGetSalesReceipt_Click(sender As Object, e As EventArgs) Handles btnGetSalesReceipt.Click
-        ERPDataManager.obj.OpenConnection()
-        ERPDataManager.obj.BeginSession()
+        Dim connectionOpen As Boolean = False
+        Dim sessionBegun As Boolean = False
+        Try
+            ERPDataManager.obj.OpenConnection()
+            connectionOpen = True
+            ERPDataManager.obj.BeginSession()
+            sessionBegun = True
 
-        Dim salesReceiptRet As ISalesReceiptRet = ERPDataManager.obj.GetSalesReceipt("18")
+            Dim salesReceiptRet As ISalesReceiptRet = ERPDataManager.obj.GetSalesReceipt("18")
 
-
-        ERPDataManager.obj.EndSession()
-        ERPDataManager.obj.CloseConnection()
+        Catch comException As COMException
+            MsgBox("Error Code:" + comException.ErrorCode.ToString() + vbCrLf + "Message:" + comException.Message)
+        Finally
+            If sessionBegun Then ERPDataManager.obj.EndSession()
+            If connectionOpen Then ERPDataManager.obj.CloseConnection()
+        End Try
 
     End Sub
 
     ''' <summary>
-    ''' Like the sales receipt handler, this one has no Try block, so a COM failure skips EndSession
-    ''' and CloseConnection.
+    ''' Like the sales receipt handler, this one shows a COM failure and still runs EndSession
+    ''' and CloseConnection in its Finally.
     ''' </summary>
     Private Sub btnGetCreditMemo_Click(sender As Object, e As EventArgs) Handles btnGetCreditMemo.Click
-        ERPDataManager.obj.OpenConnection()
-        ERPDataManager.obj.BeginSession()
+        Dim connectionOpen As Boolean = False
+        Dim sessionBegun As Boolean = False
+        Try
+            ERPDataManager.obj.OpenConnection()
+            connectionOpen = True
+            ERPDataManager.obj.BeginSession()
+            sessionBegun = True
 
-        Dim creditMemoRetList As ICreditMemoRetList = ERPDataManager.obj.GetCreditMemoGivenCustomer("jj", DateTime.MinValue, DateTime.MinValue, String.Empty, String.Empty)
+            Dim creditMemoRetList As ICreditMemoRetList = ERPDataManager.obj.GetCreditMemoGivenCustomer("jj", DateTime.MinValue, DateTime.MinValue, String.Empty, String.Empty)
 
-        ERPDataManager.obj.EndSession()
-        ERPDataManager.obj.CloseConnection()
+        Catch comException As COMException
+            MsgBox("Error Code:" + comException.ErrorCode.ToString() + vbCrLf + "Message:" + comException.Message)
+        Finally
+            If sessionBegun Then ERPDataManager.obj.EndSession()
+            If connectionOpen Then ERPDataManager.obj.CloseConnection()
+        End Try
     End Sub
 
     Private Sub btnGetInvoiceTxn_Click(sender As Object, e As EventArgs) Handles btnGetInvoiceTxn.Click
@@ -285,9 +306,13 @@ Public Class SampleFunctions
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        Dim connectionOpen As Boolean = False
+        Dim sessionBegun As Boolean = False
         Try
             ERPDataManager.obj.OpenConnection()
+            connectionOpen = True
             ERPDataManager.obj.BeginSession()
+            sessionBegun = True
 
             Dim DepositList As IReceivePaymentToDepositRetList
             Dim DepositListItem As IReceivePaymentToDepositRet
@@ -308,18 +333,18 @@ Public Class SampleFunctions
                     For j = 0 To R.AppliedToTxnRetList.Count - 1
                         ' If a void raises a COMException, control jumps to the catch and the loop
                         ' stops. Transactions voided earlier in this pass stay voided, and
-                        ' EndSession and CloseConnection do not run.
+                        ' the Finally ends the session and closes the connection.
                         ERPDataManager.obj.VoidTransaction(R.AppliedToTxnRetList.GetAt(j).TxnID.GetValue, ENTxnVoidType.tvInventoryAdjustment, "as")
                     Next
                 End If
 
             Next
 
-            ERPDataManager.obj.EndSession()
-            ERPDataManager.obj.CloseConnection()
-
         Catch comException As COMException
             MsgBox("Error Code:" + comException.ErrorCode.ToString() + vbCrLf + "Message:" + comException.Message)
+        Finally
+            If sessionBegun Then ERPDataManager.obj.EndSession()
+            If connectionOpen Then ERPDataManager.obj.CloseConnection()
         End Try
     End Sub
 
