@@ -24,7 +24,7 @@ Public Class GetECHECKDATAvb
                     USB_String = USB_String.Replace("U", "")
                     ' Every "U" is removed and only the text before the first "T" is kept, e.g.
                     ' "U1234T567" gives "1234".
-                    txtCheckNo.Text = IIf(USB_String.Contains("T"), USB_String.Substring(0, USB_String.IndexOf("T")), USB_String)
+                    txtCheckNo.Text = If(USB_String.Contains("T"), USB_String.Substring(0, USB_String.IndexOf("T")), USB_String)
             End Select
 
         Catch objException As Exception
