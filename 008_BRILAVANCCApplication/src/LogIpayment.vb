@@ -282,7 +282,7 @@ Public Class LogIpayment
             End If
             Dim strTaxId As String
             If Not ePayComponent.TaxID = Nothing Then
-                strTaxId = "Tax Id :" & ePayComponent.TaxID.ToString
+                strTaxId = "Tax Id :" & MaskSecret(ePayComponent.TaxID.ToString, 4)
             Else
                 strTaxId = "Tax Id :" + String.Empty
             End If
