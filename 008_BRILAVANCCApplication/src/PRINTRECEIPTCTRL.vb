@@ -173,7 +173,7 @@ Public Class PRINTRECEIPTCTRL
         If Not Me.mySingleCreditCardSale Is Nothing Then
             ' Titles of 32 characters or more are split over two lines, at y 15 and y 30.
             If mySingleCreditCardSale.Title.Length >= 32 Then
-                e.Graphics.DrawString(Me.mySingleCreditCardSale.Title.Substring(0, 31), New Font("Arial", 9, FontStyle.Bold), Brushes.Black, 15, 15)
+                e.Graphics.DrawString(Me.mySingleCreditCardSale.Title.Substring(0, 32), New Font("Arial", 9, FontStyle.Bold), Brushes.Black, 15, 15)
                 e.Graphics.DrawString(Me.mySingleCreditCardSale.Title.Substring(32, Me.mySingleCreditCardSale.Title.Length - 32), New Font("Arial", 9, FontStyle.Bold), Brushes.Black, 15, 30)
             Else
                 e.Graphics.DrawString(Me.mySingleCreditCardSale.Title, New Font("Arial", 9, FontStyle.Bold), Brushes.Black, 15, 15)
@@ -190,7 +190,7 @@ Public Class PRINTRECEIPTCTRL
             ' Descriptions of 30 characters or more are split over two lines, at y 165 and y 180.
             ' The amount block starts at y 205, so it stays below both lines.
             If Me.mySingleCreditCardSale.Description.Length >= 30 Then
-                e.Graphics.DrawString("Description:" & Me.mySingleCreditCardSale.Description.Substring(0, 29), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
+                e.Graphics.DrawString("Description:" & Me.mySingleCreditCardSale.Description.Substring(0, 30), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
                 e.Graphics.DrawString((Me.mySingleCreditCardSale.Description.Substring(30, Me.mySingleCreditCardSale.Description.Length - 30)), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 180)
             Else
                 e.Graphics.DrawString("Description:" & Me.mySingleCreditCardSale.Description, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
@@ -243,7 +243,7 @@ Public Class PRINTRECEIPTCTRL
             e.Graphics.DrawString("AuthCode: " & Me.mySingleECheckSale.AuthCode, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 135)
             e.Graphics.DrawString("Reference#: " & Me.mySingleECheckSale.ReferenceNo, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 150)
             If Me.mySingleECheckSale.Description.Length >= 30 Then
-                e.Graphics.DrawString("Description:" & Me.mySingleECheckSale.Description.Substring(0, 29), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
+                e.Graphics.DrawString("Description:" & Me.mySingleECheckSale.Description.Substring(0, 30), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
                 e.Graphics.DrawString((Me.mySingleECheckSale.Description.Substring(30, Me.mySingleECheckSale.Description.Length - 30)), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 180)
             Else
                 e.Graphics.DrawString("Description:" & Me.mySingleECheckSale.Description, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
@@ -293,7 +293,7 @@ Public Class PRINTRECEIPTCTRL
             e.Graphics.DrawString("AuthCode: " & Me.mySingleTRCSale.AuthCode, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 135)
             e.Graphics.DrawString("Reference#: " & Me.mySingleTRCSale.ReferenceNo, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 150)
             If Me.mySingleTRCSale.Description.Length >= 30 Then
-                e.Graphics.DrawString("Description:" & Me.mySingleTRCSale.Description.Substring(0, 29), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
+                e.Graphics.DrawString("Description:" & Me.mySingleTRCSale.Description.Substring(0, 30), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
                 e.Graphics.DrawString(Me.mySingleTRCSale.Description.Substring(30, Me.mySingleTRCSale.Description.Length - 30), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 190)
             Else
                 e.Graphics.DrawString("Description:" & Me.mySingleTRCSale.Description, New Font("Arial", 8, FontStyle.Regular), Brushes.Black, 15, 165)
@@ -337,7 +337,7 @@ Public Class PRINTRECEIPTCTRL
         Dim currentPosition As Integer = startPosition + 60
         ' N2 always gives two decimals, so the digits after the point stay the same width on every
         ' row.
-        Dim strAmount As String = val.ToString("N2")
+        Dim strAmount As String = val.ToString("N2", System.Globalization.CultureInfo.InvariantCulture)
         Dim msParts() As String
         Dim startPos As Integer
         msParts = strAmount.Split(".")
