@@ -20,7 +20,7 @@ Public Class SendEmails
             ' ServicePointManager also use TLS 1.2 only.
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
             ApplicationLog.WriteToLog("Into SendEmail..")
-            Dim mailMessage As New MailMessage()
+            Using mailMessage As New MailMessage()
             service_mgr = New Servicemanager()
 
             ' Columns are read by position: 0 host, 1 port, 2 user name, 3 password. When the
@@ -52,7 +52,7 @@ Public Class SendEmails
                 End If
 
                 Dim MailFrom As New System.Net.Mail.MailAddress(UserName, CompName)
-                Dim attachment As New System.Net.Mail.Attachment(MailAttachment)
+                Using attachment As New System.Net.Mail.Attachment(MailAttachment)
 
                 mailMessage.From = MailFrom
                 mailMessage.To.Add(To_customerMailID)
@@ -63,7 +63,7 @@ Public Class SendEmails
                 mailMessage.IsBodyHtml = True
                 mailMessage.Attachments.Add(attachment)
 
-                Dim smtp As New System.Net.Mail.SmtpClient(SMTPHost, SMTPPort)
+                Using smtp As New System.Net.Mail.SmtpClient(SMTPHost, SMTPPort)
                 smtp.UseDefaultCredentials = False
                 smtp.Credentials = New System.Net.NetworkCredential(SMTPUserName, passwd)
                 smtp.EnableSsl = True
@@ -72,7 +72,10 @@ Public Class SendEmails
                 ' History stores the untrimmed subject and body, not the trimmed text that was
                 ' actually sent.
                 service_mgr.AddEmailToHistory(CompName, InvoiceNo, mailSubject, mailBody, UserName, To_customerMailID, "Invoice Email", "Success")
+                End Using
+                End Using
             End If
+            End Using
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.Error, ex.Message & ex.StackTrace)
             ' The failure is written to history before rethrowing, so the caller still receives
