@@ -84,7 +84,7 @@ Partial Public Class frmBatchSale
                     End If
                     If Not (cust.LastName Is Nothing) Then
 
-                        ePayComponent.Payermiddlename = cust.LastName.GetValue().ToString()
+                        ePayComponent.Payermiddlename = If(cust.MiddleName Is Nothing, String.Empty, cust.MiddleName.GetValue().ToString())
                     Else
                         lblSearchStatus.Text = "Please Ensure in CustomerDetail Middle Name is provided"
                         Exit Sub
@@ -136,7 +136,7 @@ Partial Public Class frmBatchSale
                 End If
             End If
             If chkSendEmailReceipt.Checked Then
-                If Not (cust.Email Is Nothing) Then
+                If Not cust Is Nothing AndAlso Not (cust.Email Is Nothing) Then
                     PayerEmail = cust.Email.GetValue()
                 End If
             End If
@@ -395,10 +395,12 @@ Partial Public Class frmBatchSale
                     Catch this_ex As System.Net.WebException
                         ApplicationLog.WriteToLog("Web Exception on payment sale (Creditcard - Group - 5319)")
                         ApplicationLog.WriteToLog(Enumerations.LogType.Exceptions, this_ex.Message & this_ex.StackTrace)
+                        saleResponse.TransactionId = String.Empty
                         Cursor = Cursors.Default
                     Catch ex As Exception
                         ApplicationLog.WriteToLog("Exception on payment sale (Creditcard - Group - 5323)")
                         ApplicationLog.WriteToLog(Enumerations.LogType.Exceptions, ex.Message & ex.StackTrace)
+                        saleResponse.TransactionId = String.Empty
                         Cursor = Cursors.Default
                     End Try
 
@@ -449,7 +451,7 @@ Partial Public Class frmBatchSale
 
                     End If
                     If Not cName Is Nothing Then
-                        tmp_chargtid = tmp_chargtid + cName.Substring(0, 2).ToString
+                        tmp_chargtid = tmp_chargtid + cName.Substring(0, Math.Min(2, cName.Length)).ToString
                     End If
 
                     If isProcessByTRC = False Then
@@ -513,8 +515,7 @@ Partial Public Class frmBatchSale
                         ApplicationLog.WriteToLog("Web Exception on payment sale (ECheck - Group - 5442)")
                         ApplicationLog.WriteToLog(Enumerations.LogType.Exceptions, this_ex.Message & this_ex.StackTrace)
                         ' Clearing the id sends a failed e-check sale down the declined branch
-                        ' below. The credit card catch does not do this, so that branch relies on
-                        ' whatever saleResponse already holds.
+                        ' below, as the credit card catch also does.
                         saleResponse.TransactionId = String.Empty
                         updateStatus(this_ex.Message, Color.Red, True)
                         Cursor = Cursors.Default
@@ -668,9 +669,12 @@ Partial Public Class frmBatchSale
                         Dim createRcvPmtResult As Boolean = erpDataManager.CreateReceivePaymentForGroupofTrans(invoiceNumbers, totalchargingValue, customerListID, strPayMethod, paymentComponent.GatewayName.Substring(0, 1), saleResponse.TransactionId, strPayLogMsg, last3digits, pmtMethod, isProcessByTRC)
 
                         invoiceNumbers = Nothing
-                        ' When posting fails, no stored reference is updated and nothing is added
-                        ' to processMessage.
+                        ' When posting fails, no stored reference is updated; the failure is
+                        ' logged and added to processMessage.
                         If Not createRcvPmtResult Then
+                            ApplicationLog.WriteToLog("Receive payment posting failed for grouped transactions (" & saleResponse.TransactionId & "): " & strPayLogMsg)
+                            processMessage &= "Grouped transactions charged but not posted to QB. " & strPayLogMsg & vbCrLf
+                            updateStatus("Charged, but posting the payment to QuickBooks failed.", Color.Red, True)
 
                         Else
                             processMessage &= errorMessageOfPaymentSale & vbCrLf & "Grouped transactions successfully posted to QB."
@@ -800,9 +804,9 @@ Partial Public Class frmBatchSale
                     tempRefNumber = txnArray(txnIndex).ToString
                     For intCount As Integer = 0 To grdResult.RowCount - 1
 
-                        ' Declined rows are matched on grid column 2 against the raw TxnID, not
+                        ' Declined rows are matched on the TxnID column against the raw TxnID, not
                         ' the RefNumber as on the approved path.
-                        If tempRefNumber = grdResult.Rows(intCount).Cells(2).Value.ToString Then
+                        If tempRefNumber = grdResult.Rows(intCount).Cells("TxnID").Value.ToString Then
                             grdResult.Rows(intCount).Cells(CHARGE_RESULT).Value = "Declined"
                             grdResult.Rows(intCount).Cells("Error Result").Value = saleResponse.ErrorMsg
                             grdResult.Rows(intCount).Cells("AVS Result").Value = saleResponse.AVSResult
@@ -829,7 +833,7 @@ Partial Public Class frmBatchSale
         End If
 
         ' Rebinds the grid to the updated table. The grid is cleared when the table has no rows.
-        invoiceresultdataTable.Rows(0)(0) = 0
+        If invoiceresultdataTable.Rows.Count > 0 Then invoiceresultdataTable.Rows(0)(0) = 0
         grdResult.DataSource = invoiceresultdataTable
         If invoiceresultdataTable.Rows.Count = 0 Then
             grdResult.DataSource = Nothing

@@ -524,7 +524,7 @@ Partial Public Class frmBatchSale
                         End If
 
                         If cName IsNot Nothing Then
-                            s = s + cName.Substring(0, 2).ToString
+                            s = s + cName.Substring(0, Math.Min(2, cName.Length)).ToString
                         End If
                         If isProcessByTRC = False Then
                             If echeck.BankRoutingNo IsNot Nothing Then

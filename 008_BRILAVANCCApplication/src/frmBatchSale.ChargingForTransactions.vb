@@ -368,7 +368,7 @@ Partial Public Class frmBatchSale
                                     conactTransID = CallBack.companyname.Substring(0, 2).ToString()
                                 End If
                                 If cName IsNot Nothing Then
-                                    conactTransID += cName.Substring(0, 2).ToString()
+                                    conactTransID += cName.Substring(0, Math.Min(2, cName.Length)).ToString()
                                 End If
                                 If Not isProcessByTRC Then
                                     If ccinfo.CardHolderName IsNot Nothing Then
@@ -517,7 +517,7 @@ Partial Public Class frmBatchSale
 
 
                                 If cName IsNot Nothing Then
-                                    contactCDID += cName.Substring(0, 2).ToString()
+                                    contactCDID += cName.Substring(0, Math.Min(2, cName.Length)).ToString()
                                 End If
 
 

@@ -158,7 +158,7 @@ Partial Public Class frmCCDetail
                         transactionid = companyname.Substring(0, 2).ToString
                     End If
                     If Not customerName Is Nothing Then
-                        transactionid += customerName.Substring(0, 2).ToString
+                        transactionid += customerName.Substring(0, Math.Min(2, customerName.Length)).ToString
                     End If
                     If Not String.IsNullOrEmpty(HolderName) Then
                         If HolderName.Length > 2 Then

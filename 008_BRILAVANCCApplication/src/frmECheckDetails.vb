@@ -718,7 +718,7 @@ Public Class frmECheckDetails
                         inputString = CallBack.companyname.Substring(0, 2).ToString()
                     End If
                     If Not String.IsNullOrEmpty(txtCustomerID.Text) Then
-                        inputString = inputString & txtCustomerID.Text.Substring(0, 2).ToString()
+                        inputString = inputString & txtCustomerID.Text.Substring(0, Math.Min(2, txtCustomerID.Text.Length)).ToString()
                     End If
                     If Not String.IsNullOrEmpty(txtBankRouteNo.Text) Then
                         If txtBankRouteNo.Text.Length > 2 Then
@@ -760,7 +760,7 @@ Public Class frmECheckDetails
                             Exit Sub
                         End If
                         If customerRet.LastName IsNot Nothing Then
-                            _iPayment.Payermiddlename = customerRet.LastName.GetValue().ToString()
+                            _iPayment.Payermiddlename = If(customerRet.MiddleName Is Nothing, String.Empty, customerRet.MiddleName.GetValue().ToString())
                         Else
                             lblStatus.Text = "Please Ensure in CustomerDetail Middle Name is provided"
                             Exit Sub
