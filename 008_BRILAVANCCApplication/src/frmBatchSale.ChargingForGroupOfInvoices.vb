@@ -148,7 +148,7 @@ Partial Public Class frmBatchSale
             End If
 
             If chkSendEmailReceipt.Checked Then
-                If qbCustomer.Email IsNot Nothing Then
+                If qbCustomer IsNot Nothing AndAlso qbCustomer.Email IsNot Nothing Then
                     CustomerEmail = qbCustomer.Email.GetValue()
                 End If
             End If
@@ -327,7 +327,7 @@ Partial Public Class frmBatchSale
                     End If
 
                     If cName IsNot Nothing Then
-                        CompName = CompName + cName.Substring(0, 2).ToString()
+                        CompName = CompName + cName.Substring(0, Math.Min(2, cName.Length)).ToString()
                     End If
 
                     If isProcessByTRC = False Then
@@ -457,7 +457,7 @@ Partial Public Class frmBatchSale
                     End If
 
                     If cName IsNot Nothing Then
-                        CompName = CompName + cName.Substring(0, 2).ToString()
+                        CompName = CompName + cName.Substring(0, Math.Min(2, cName.Length)).ToString()
                     End If
 
                     If isProcessByTRC = False Then

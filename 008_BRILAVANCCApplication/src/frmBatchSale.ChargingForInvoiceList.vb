@@ -146,7 +146,7 @@ Partial Public Class frmBatchSale
                 End If
                 If chkSendEmailReceipt.Checked Then
 
-                    If objCust.Email IsNot Nothing Then
+                    If objCust IsNot Nothing AndAlso objCust.Email IsNot Nothing Then
                         customerEmail = objCust.Email.GetValue()
                     End If
                 End If

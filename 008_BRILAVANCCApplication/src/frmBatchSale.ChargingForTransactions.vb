@@ -148,7 +148,7 @@ Partial Public Class frmBatchSale
             ' customerEmail stays empty when the receipt box is unchecked or the customer has no
             ' email. An empty value turns off the payer email for every row.
             If chkSendEmailReceipt.Checked Then
-                If Not objCust.Email Is Nothing Then
+                If Not objCust Is Nothing AndAlso Not objCust.Email Is Nothing Then
                     customerEmail = objCust.Email.GetValue
                 End If
             End If
