@@ -55,7 +55,7 @@ Partial Public Class frmBatchSale
                     selectedInvoices = New List(Of SelectedCustomerInvoiceClass)
                     checkedIndices = Nothing
                     For index = 0 To checkedIndices.Count - 1
-                        invoiceRet = invoiceList.GetAt(i)
+                        invoiceRet = invoiceList.GetAt(checkedIndices(index))
 
                         ' Documents are grouped by customer full name. The first document for a
                         ' name creates its list, and later ones are added to that same list.
@@ -91,13 +91,13 @@ Partial Public Class frmBatchSale
                     i = 0
                     checkedIndices = Nothing
                     For index = 0 To checkedIndices.Count - 1
-                        salesReceiptRet = salesReceiptList.GetAt(i)
+                        salesReceiptRet = salesReceiptList.GetAt(checkedIndices(index))
                         ' Sales receipts are grouped the same way, keyed by customer full name.
                         If groupedSalesReceipts.ContainsKey(salesReceiptRet.CustomerRef.FullName.GetValue) Then
                             selectedSalesReceipts = CType(groupedSalesReceipts.Item(salesReceiptRet.CustomerRef.FullName.GetValue), List(Of SelectedCustomerSalesReceiptClass))
                         Else
                             selectedSalesReceipts = New List(Of SelectedCustomerSalesReceiptClass)
-                            groupedSalesReceipts(salesReceiptRet.CustomerRef.FullName.GetValue) = selectedInvoices
+                            groupedSalesReceipts(salesReceiptRet.CustomerRef.FullName.GetValue) = selectedSalesReceipts
                         End If
                         selectedSalesReceipt = New SelectedCustomerSalesReceiptClass
                         selectedSalesReceipt.salesReceiptItem = salesReceiptRet
@@ -109,7 +109,7 @@ Partial Public Class frmBatchSale
                     While dEnumerator1.MoveNext()
                         Dim sreceiptData1 As DictionaryEntry = dEnumerator1.Current
                         selectedInvoices = Nothing : invoiceRet = Nothing
-                        selectedInvoices = CType(sreceiptData1.Value, List(Of SelectedCustomerInvoiceClass))
+                        selectedSalesReceipts = CType(sreceiptData1.Value, List(Of SelectedCustomerSalesReceiptClass))
                         customerName = sreceiptData1.Key.ToString
                         ' Called once per customer group. customerName holds that group's key only
                         ' during this call and is cleared right after.
@@ -274,7 +274,7 @@ Partial Public Class frmBatchSale
             GetccdatAvb1.cmbPayMethod.Items.Add(IPCommerceCardTypes.IPCommerceGoldCarte)
             GetccdatAvb1.cmbPayMethod.Items.Add(IPCommerceCardTypes.JCB)
         End If
-        GetccdatAvb1.cmbPayMethod.SelectedIndex = 0
+        If GetccdatAvb1.cmbPayMethod.Items.Count > 0 Then GetccdatAvb1.cmbPayMethod.SelectedIndex = 0
     End Sub
 
     Private Function AssignCustomerCreditCardInfo()
