@@ -265,7 +265,7 @@ Partial Public Class frmBatchSale
         Catch cmExp As COMException
             ApplicationLog.WriteToLog(Enumerations.LogType.Errors, cmExp.Message & cmExp.StackTrace)
             If (cmExp.ErrorCode.ToString = "-2146820276") Then
-                GetECHECKDATAvb1.lblECheckStatus.ForeColor = Drawing.Color.Green
+                GetECHECKDATAvb1.lblECheckStatus.ForeColor = Drawing.Color.Red
                 GetECHECKDATAvb1.lblECheckStatus.Text = "Device is disconnected."
             End If
         Catch ex As Exception
@@ -300,8 +300,8 @@ Partial Public Class frmBatchSale
 
             Dim mc As Short
 
-            ' Reads the single character at position 3 of the port name, so "COM3" gives 3.
-            mc = Convert.ToSByte(strPort.Substring(3, 1))
+            ' Reads the digits from position 3 of the port name, so "COM3" gives 3 and "COM12" gives 12.
+            mc = Convert.ToInt16(strPort.Substring(3))
 
             Try
                 ' MSComm does not allow CommPort to be changed while the port is open, so the port
@@ -482,10 +482,14 @@ Partial Public Class frmBatchSale
 
             Else
                 ' With TRC processing off and select-all checked, every row is rechecked,
-                ' including approved ones.
+                ' except approved ones.
                 If Me.chkSelectAll.Checked Then
                     For i = 0 To Me.grdResult.Rows.Count - 1
-                        Me.grdResult.Rows(i).Cells(1).Value = True
+                        If (Me.grdResult.Rows(i).Cells(Me.CHARGE_RESULT).Value = "Approved") Then
+                            Me.grdResult.Rows(i).Cells(1).Value = False
+                        Else
+                            Me.grdResult.Rows(i).Cells(1).Value = True
+                        End If
                     Next
                 End If
             End If
@@ -649,6 +653,9 @@ Partial Public Class frmBatchSale
                     prefix = Me.grdResult.Rows(e.RowIndex.ToString()).Cells(6).Value
                 End If
 
+                If frmgetpayguard IsNot Nothing Then
+                    frmgetpayguard.Dispose()
+                End If
                 frmgetpayguard = New BRILAVAN.CCApplication.frmMuliplePayGuard(customer_Job, Me.service_mgr, PaymentComponent.Databasename.ToString(), PaymentComponent.CompanyID.ToString(), True, True, prefix, "")
 
                 ' The picker is shown only when its constructor found a TRC for the customer.

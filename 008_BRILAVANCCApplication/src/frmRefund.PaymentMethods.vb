@@ -143,7 +143,7 @@ Partial Public Class frmRefund
 
             Dim mc As Short
 
-            mc = Convert.ToSByte(strPort.Substring(3, 1))
+            mc = Convert.ToInt16(strPort.Substring(3))
 
             Try
                 If (Me.GetECHECKDATAvb1.AxMSComm1.PortOpen) Then
