@@ -92,7 +92,7 @@ Partial Public Class frmBatchSale
                         cmbUserName.Items.Add(_encryption.decrypt(dsuserdetails.Tables(0).Rows(i)(0).ToString))
                     Next
                     cmbUserName.Sorted = True
-                    cmbUserName.SelectedIndex = 0
+                    cmbUserName.SelectedIndex = cmbUserName.Items.IndexOf("--Select--")
                 End If
             End If
         Else
@@ -128,7 +128,7 @@ Partial Public Class frmBatchSale
     ''' form, rebuilds headers, hides search progress and disables Charge.
     ''' </summary>
     Public Shared Sub GetInstance1()
-        obj = IIf(obj Is Nothing, New frmBatchSale(), obj)
+        obj = If(obj Is Nothing, New frmBatchSale(), obj)
         obj.SetDefault(True)
 
         obj.AddHeaders()
@@ -144,7 +144,7 @@ Partial Public Class frmBatchSale
     Public Shared Sub GetInstance2(ByVal erpDataMgr As ERPDataManager, ByVal servicemgr As Servicemanager, ByVal paymentComponent As PaymentComponent, ByVal paymentFactory As PaymentFactory)
         ' The arguments only shape a newly built form. When obj already exists, service_mgr is the
         ' only one applied to it.
-        obj = IIf(obj Is Nothing, New frmBatchSale(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj)
+        obj = If(obj Is Nothing, New frmBatchSale(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj)
         obj.SetDefault(True)
         obj.AddHeaders()
         obj.service_mgr = servicemgr
