@@ -540,6 +540,9 @@ Partial Public Class frmBatchSale
             cmbPaymentMethod.Enabled = False
         Else
             chkProcessByTRC.Enabled = True
+            cmbPaymentMethod.Enabled = (cmbCustomerJob.Items.Count > 0)
+            lnkSwipeCCReader.Enabled = cmbPaymentMethod.Enabled
+            lnkSwipeECheck.Enabled = cmbPaymentMethod.Enabled
         End If
         EnableSearchButton()
     End Sub
