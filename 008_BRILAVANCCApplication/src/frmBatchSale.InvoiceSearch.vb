@@ -68,8 +68,8 @@ Partial Public Class frmBatchSale
 
             If (countValue > 0) Then
                 ' For 4 invoices the step is 25, so the bar is full after the last PerformStep.
-                ' Step is an Integer, so fractional quotients are rounded.
-                pbSearchTransactions.Step = (100 / (countValue))
+                ' Step is an Integer, so fractional quotients are rounded up.
+                pbSearchTransactions.Step = CInt(Math.Ceiling(100 / (countValue)))
             Else
                 pbSearchTransactions.Step = 0
             End If
