@@ -92,6 +92,7 @@ Partial Public Class frmCCDetail
             End If
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.ApplicationLog, ex.Message + ex.StackTrace)
+            ValidationProcess.ShowInfoMsg("Deletion failed: " & ex.Message)
         End Try
     End Sub
 
@@ -112,6 +113,7 @@ Partial Public Class frmCCDetail
         Else
             isExist = False
         End If
+        form.Dispose()
         Return isExist
     End Function
 
