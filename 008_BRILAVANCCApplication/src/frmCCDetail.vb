@@ -125,6 +125,7 @@ Partial Public Class frmCCDetail
             Dim _psw As New System.Net.NetworkCredential
             Dim _email As New System.Net.Mail.MailMessage(FromAddress, _toAddress)
             Dim _smtp As New System.Net.Mail.SmtpClient
+            Try
             _psw.UserName = UserName
             _psw.Password = PWD
             _email.IsBodyHtml = True
@@ -140,9 +141,14 @@ Partial Public Class frmCCDetail
             _smtp.Port = PortNumber
             _smtp.Credentials = _psw
             _smtp.Send(_email)
+            _smtp.Dispose()
             _smtp = Nothing
             _email.Dispose()
             Return True
+            Finally
+                If _smtp IsNot Nothing Then _smtp.Dispose()
+                _email.Dispose()
+            End Try
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.Error, (ex.Message + ex.StackTrace))
             Return False
