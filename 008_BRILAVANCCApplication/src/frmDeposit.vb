@@ -4,8 +4,8 @@ Public Class frmDeposit
     Private Const CANCEL_CONFIRMATION As String = "Are you sure you want to cancel the deposit process?"
     Public ReadOnly Property GetAccountType() As String
         Get
-            ' Returns an empty string when the list has no items.
-            If cmbAccount.Items.Count > 0 Then
+            ' Returns an empty string when the list has no items or none is selected.
+            If cmbAccount.Items.Count > 0 AndAlso cmbAccount.SelectedItem IsNot Nothing Then
                 Return cmbAccount.SelectedItem.ToString()
             End If
             Return String.Empty
