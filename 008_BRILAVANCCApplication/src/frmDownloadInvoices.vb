@@ -237,9 +237,8 @@ Public Class frmDownloadInvoices
                 pbDownloadMatchTransactions.PerformStep()
                 Dim invoiceRefNo As String
 
-                ' A null field arrives as DBNull, which passes this test. CType then throws, and
-                ' the outer Catch ends the whole download.
-                If Not DownloadedInvoicesDataTable.Rows.Item(index).Item(1) Is Nothing Then
+                ' A null field arrives as DBNull and is treated as an empty ref no.
+                If Not DownloadedInvoicesDataTable.Rows.Item(index).Item(1) Is Nothing AndAlso Not IsDBNull(DownloadedInvoicesDataTable.Rows.Item(index).Item(1)) Then
 
                     invoiceRefNo = CType(DownloadedInvoicesDataTable.Rows.Item(index).Item(1), String)
                 Else
@@ -469,7 +468,7 @@ Public Class frmDownloadInvoices
 
     ''' <summary>
     ''' This adds seven subitems, 7 to 13, when invoiceRow is given. A field that cannot convert to
-    ''' text, such as DBNull, throws; the Catch then leaves the item short, and later fixed indexes
+    ''' text throws (DBNull shows blank); the Catch then leaves the item short, and later fixed indexes
     ''' point at other data.
     ''' </summary>
     Private Sub AddBrilaVanInvoiceAttributes(ByRef invoiceRow As DataRow, ByRef lvInvoice As ListViewItem)
@@ -477,7 +476,7 @@ Public Class frmDownloadInvoices
 
             If (invoiceRow IsNot Nothing) Then
 
-                If invoiceRow.Item(13) IsNot Nothing Then
+                If invoiceRow.Item(13) IsNot Nothing AndAlso Not IsDBNull(invoiceRow.Item(13)) Then
 
                     lvInvoice.SubItems.Add(invoiceRow.Item(13))
 
@@ -485,7 +484,7 @@ Public Class frmDownloadInvoices
                     lvInvoice.SubItems.Add(String.Empty)
 
                 End If
-                If invoiceRow.Item(2) IsNot Nothing Then
+                If invoiceRow.Item(2) IsNot Nothing AndAlso Not IsDBNull(invoiceRow.Item(2)) Then
 
                     lvInvoice.SubItems.Add(invoiceRow.Item(2))
 
@@ -494,7 +493,7 @@ Public Class frmDownloadInvoices
                     lvInvoice.SubItems.Add(String.Empty)
 
                 End If
-                If invoiceRow.Item(3) IsNot Nothing Then
+                If invoiceRow.Item(3) IsNot Nothing AndAlso Not IsDBNull(invoiceRow.Item(3)) Then
 
                     lvInvoice.SubItems.Add(invoiceRow.Item(3))
 
@@ -520,17 +519,17 @@ Public Class frmDownloadInvoices
 
                 End If
                 ' Field 7 is used when it has text, otherwise field 6.
-                If Not String.IsNullOrEmpty(invoiceRow.Item(7)) Then
+                If Not String.IsNullOrEmpty(Convert.ToString(invoiceRow.Item(7))) Then
 
-                    lvInvoice.SubItems.Add(invoiceRow.Item(7))
+                    lvInvoice.SubItems.Add(Convert.ToString(invoiceRow.Item(7)))
 
                 Else
 
-                    lvInvoice.SubItems.Add(invoiceRow.Item(6))
+                    lvInvoice.SubItems.Add(Convert.ToString(invoiceRow.Item(6)))
 
                 End If
 
-                If invoiceRow.Item(9) IsNot Nothing Then
+                If invoiceRow.Item(9) IsNot Nothing AndAlso Not IsDBNull(invoiceRow.Item(9)) Then
 
                     lvInvoice.SubItems.Add(invoiceRow.Item(9))
 
@@ -539,7 +538,7 @@ Public Class frmDownloadInvoices
                     lvInvoice.SubItems.Add(String.Empty)
 
                 End If
-                If invoiceRow.Item(8) IsNot Nothing Then
+                If invoiceRow.Item(8) IsNot Nothing AndAlso Not IsDBNull(invoiceRow.Item(8)) Then
 
                     lvInvoice.SubItems.Add(invoiceRow.Item(8))
 
@@ -705,10 +704,8 @@ Public Class frmDownloadInvoices
 
                             ' This becomes subitem 17, the A/R account name that btnPostManual
                             ' passes on. Some popup rows have no subitem 5: those without an A/R
-                            ' account and those put back by RevokeLvITem. For them this line
-                            ' throws, and the Catch logs it after columns 1 to 5 and the marker
-                            ' have already changed.
-                            itemAL.SubItems.Add(itemPOPUP.SubItems(5)) 'A/R account
+                            ' account. For them an empty account name is added.
+                            itemAL.SubItems.Add(If(itemPOPUP.SubItems.Count > 5, itemPOPUP.SubItems(5).Text, String.Empty)) 'A/R account
                             Qbopeninvoices1.lvQBOpenInvoices.Items.Remove(itemPOPUP)
 
                             itemAL.BackColor = Color.White
@@ -867,9 +864,11 @@ Public Class frmDownloadInvoices
                         Application.DoEvents()
                         UpdateStatus("Update the invoice posted status in BrilaVanEmail charging website " + customerName + "..", True, pbDownloadMatchTransactions.Value, True, Me.tcSearchResults.SelectedIndex)
 
-                        ' The value passed is the invoice number held in customerName. Its result
-                        ' is not checked, so a failed report leaves the posting in place.
-                        UpdateInvoiceInFisoftwebsite((customerName))
+                        ' The value passed is the invoice number held in customerName. A failed
+                        ' report leaves the posting in place and is shown to the user.
+                        If Not UpdateInvoiceInFisoftwebsite((customerName)) Then
+                            ValidationProcess.ShowInfoMsg("Payment posted to QuickBooks, but the posted status of invoice " + customerName + " could not be updated in BrilaVanEmail charging website.")
+                        End If
 
                         Try
                             Dim strCreditcardName As String = lvIsoftInvoicePost.SubItems(9).Text
@@ -1111,28 +1110,36 @@ Public Class frmDownloadInvoices
                     Dim item As New ListViewItem(invoice.TxnID.GetValue)
 
 
-                    ' Missing fields are skipped rather than added blank, so later values move
-                    ' left. MatchAmount and RevokeLvITem expect 0 TxnID, 1 ref no, 2 balance, 3
+                    ' Missing fields are added blank, so later values keep their place.
+                    ' MatchAmount and RevokeLvITem expect 0 TxnID, 1 ref no, 2 balance, 3
                     ' customer, 4 date and 5 A/R account.
                     If invoice.RefNumber IsNot Nothing Then
 
                         item.SubItems.Add(invoice.RefNumber.GetValue)
 
+                    Else
+                        item.SubItems.Add(String.Empty)
                     End If
                     If invoice.BalanceRemaining IsNot Nothing Then
 
                         item.SubItems.Add(invoice.BalanceRemaining.GetValue.ToString("N2"))
 
+                    Else
+                        item.SubItems.Add(String.Empty)
                     End If
                     If invoice.CustomerRef IsNot Nothing Then
 
                         item.SubItems.Add(invoice.CustomerRef.FullName.GetValue)
 
+                    Else
+                        item.SubItems.Add(String.Empty)
                     End If
                     If invoice.TxnDate IsNot Nothing Then
 
                         item.SubItems.Add(invoice.TxnDate.GetValue)
 
+                    Else
+                        item.SubItems.Add(String.Empty)
                     End If
                     If invoice.ARAccountRef IsNot Nothing Then
 
@@ -1307,7 +1314,7 @@ Public Class frmDownloadInvoices
             lvItem.SubItems(2).Text = String.Empty
             ' This reads the charge amount in subitem 10, not the cleared balance in subitem 3. A
             ' manual match required the two to be equal, so the restored popup row carries the
-            ' same figure. The restored row has only five columns and no A/R account.
+            ' same figure. The restored row takes back the A/R account from subitem 17 when present.
             Dim tmpInvoiceAmount As Double = CType(lvItem.SubItems(10).Text, Double)
             lvItem.SubItems(3).Text = String.Empty
             Dim tmpInvoiceCustomerName As String = lvItem.SubItems(4).Text
@@ -1326,6 +1333,10 @@ Public Class frmDownloadInvoices
                     tmpItem.SubItems.Add(tmpInvoiceAmount.ToString("N2"))
                     tmpItem.SubItems.Add(tmpInvoiceCustomerName)
                     tmpItem.SubItems.Add(tmpInvoiceDate)
+                    If lvItem.SubItems.Count > 17 Then
+                        tmpItem.SubItems.Add(lvItem.SubItems(17).Text)
+                        lvItem.SubItems.RemoveAt(17)
+                    End If
 
                     Qbopeninvoices1.lvQBOpenInvoices.Items.Add(tmpItem)
                 End If
@@ -1358,7 +1369,7 @@ Public Class frmDownloadInvoices
             UpdateStatus("Collecing checked invoices from the list.", True, 5, True, Me.tcSearchResults.SelectedIndex)
 
 
-            For index As Integer = 0 To noOfRefCheckedItems
+            For index As Integer = noOfRefCheckedItems To 0 Step -1
 
                 ' Only rows with a QuickBooks TxnID in subitem 1, which MatchAmount supplies, are
                 ' posted. Checked rows without one are unchecked and left out.
@@ -1368,7 +1379,7 @@ Public Class frmDownloadInvoices
 
                 Else
 
-                    postedCheckedItemCollection.Add(lvManualMatchInvoices.CheckedItems(index))
+                    postedCheckedItemCollection.Insert(0, lvManualMatchInvoices.CheckedItems(index))
 
                 End If
 
@@ -1392,9 +1403,8 @@ Public Class frmDownloadInvoices
 
             If (noOfRefCheckedItems < 0) Then
 
-                ' This call writes to the Matched tab's label (tab index 0). It shows the progress
-                ' bar only when a tab other than Matched is selected.
-                UpdateStatus("Please match at least one item from the list.", True, 0, Me.tcSearchResults.SelectedIndex <> 0, 0)
+                ' This call writes to the selected tab's label and hides the progress bar.
+                UpdateStatus("Please match at least one item from the list.", True, 0, False, Me.tcSearchResults.SelectedIndex)
                 Me.Update()
                 Exit Sub
 
