@@ -145,16 +145,21 @@ Public Class frmEMailInvoice
             lblStatus.Text = "Mail sending.."
             pbrMailSend.Value = 5
             Dim mailBody As String = MAIL_CONTENT
-            mailBody = mailBody.Replace(INVNO, txtInvoiceNo.Text)
-            mailBody = mailBody.Replace(CUST, txtCustomerName.Text)
+            mailBody = mailBody.Replace("=" & INVNO, "=" & WebUtility.HtmlEncode(Uri.EscapeDataString(txtInvoiceNo.Text)))
+            mailBody = mailBody.Replace(INVNO, WebUtility.HtmlEncode(txtInvoiceNo.Text))
+            mailBody = mailBody.Replace("=" & CUST, "=" & WebUtility.HtmlEncode(Uri.EscapeDataString(txtCustomerName.Text)))
+            mailBody = mailBody.Replace(CUST, WebUtility.HtmlEncode(txtCustomerName.Text))
             Try
                 mailBody = mailBody.Replace(TOTAMT, CDbl(txtTotalAmount.Text).ToString("N2"))
             Catch ex As Exception
                 mailBody = mailBody.Replace(TOTAMT, "0.0")
+                lblStatus.Text = "Please enter a valid invoice amount."
+                Return
             End Try
 
-            mailBody = mailBody.Replace(COMPNAME, txtCpmpanyName.Text)
-            mailBody = mailBody.Replace(QBTXNID, InvoiceTxnId)
+            mailBody = mailBody.Replace("=" & COMPNAME, "=" & WebUtility.HtmlEncode(Uri.EscapeDataString(txtCpmpanyName.Text)))
+            mailBody = mailBody.Replace(COMPNAME, WebUtility.HtmlEncode(txtCpmpanyName.Text))
+            mailBody = mailBody.Replace(QBTXNID, WebUtility.HtmlEncode(Uri.EscapeDataString(If(InvoiceTxnId, String.Empty))))
             Try
                 pbrMailSend.Value = 10
                 Dim hostIpAddress As String = CallBack.ipaddress.ToString()
@@ -207,6 +212,7 @@ Public Class frmEMailInvoice
             End If
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.Error, ex.Message + ex.StackTrace)
+            lblStatus.Text = "Status: Mail sending failed."
         Finally
             Me.Cursor = Cursors.Default
             pbrMailSend.Value = 0
@@ -221,19 +227,22 @@ Public Class frmEMailInvoice
 
             Dim client As System.Net.Mail.SmtpClient
             Dim m_NetworkCredential As New System.Net.NetworkCredential()
-            Dim mailMsg As New MailMessage(from, too)
-            client = New System.Net.Mail.SmtpClient()
-            m_NetworkCredential.UserName = userName
-            m_NetworkCredential.Password = password
-            mailMsg.Subject = [subject]
-            mailMsg.IsBodyHtml = isHtmlFormat
-            mailMsg.Body = body
-            mailMsg.Priority = MailPriority.Normal
-            client.DeliveryMethod = SmtpDeliveryMethod.Network
-            client.Host = hostname
-            client.Port = portVal
-            client.Credentials = m_NetworkCredential
-            client.Send(mailMsg)
+            Using mailMsg As New MailMessage(from, too)
+                client = New System.Net.Mail.SmtpClient()
+                Using client
+                    m_NetworkCredential.UserName = userName
+                    m_NetworkCredential.Password = password
+                    mailMsg.Subject = [subject]
+                    mailMsg.IsBodyHtml = isHtmlFormat
+                    mailMsg.Body = body
+                    mailMsg.Priority = MailPriority.Normal
+                    client.DeliveryMethod = SmtpDeliveryMethod.Network
+                    client.Host = hostname
+                    client.Port = portVal
+                    client.Credentials = m_NetworkCredential
+                    client.Send(mailMsg)
+                End Using
+            End Using
             statusMsg = "Mail successfully sent."
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.Error, ex.Message + ex.StackTrace)

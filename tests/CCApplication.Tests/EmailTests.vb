@@ -85,7 +85,7 @@ Public Class EmailTests
             Assert.Equal("ann@carterconsulting.example", Find(Of TextBox)(mail, "txtEmailAddress").Text)
             Click(mail, "btnSend")
             Assert.Equal("Mail successfully sent.", Find(Of Label)(mail, "lblStatus").Text)
-            Dim link = "http://127.0.0.1:8780/contosoonlinepayment/chargeforinvoice.aspx?invoiceNo=1004&customer=Carter Consulting&amount=400.00&cname=Session Test " & session.CompanyID & "&qbtxnid=I1004-1"
+            Dim link = "http://127.0.0.1:8780/contosoonlinepayment/chargeforinvoice.aspx?invoiceNo=1004&customer=Carter%20Consulting&amount=400.00&cname=Session%20Test%20" & session.CompanyID & "&qbtxnid=I1004-1"
             WaitFor(Function() Mails().Any(Function(m) m.Contains("To: ann@carterconsulting.example") AndAlso m.Contains(link)))
             mail.Dispose()
         End Using
