@@ -201,6 +201,7 @@ Public Class frmMuliplePayGuard
                             Else
                                 lstData.BackColor = Drawing.Color.White
                             End If
+                            lstcarddatatoken.Items.Add(lstData)
                         End If
                     End If
                 Else
@@ -297,9 +298,10 @@ Public Class frmMuliplePayGuard
                 changedstatus = False
                 Dim checkvalue As Boolean = True
                 If Me.lstcarddatatoken.Items(Selectedindex).Checked Then
-                    ' Only the shared value is cleared here. The temp values from an earlier check
-                    ' remain and are copied back on Ok.
+                    ' The shared value and the pending token are cleared here, so Ok does not copy
+                    ' back an unchecked token.
                     Multiple_Payguard = String.Empty
+                    tempMultiple_Payguard = String.Empty
                     '' Not Clearing the Expirationcheck value because the token is unchecked so it will still have the selected item expirationcheck value
                 Else
                     ' Joins sub-items 3, 2 and 1 with spaces, in that order. Trim removes the gap
