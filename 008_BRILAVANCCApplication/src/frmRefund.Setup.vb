@@ -104,9 +104,9 @@ Partial Public Class frmRefund
         ' _iPayment must exist before its EpayStatusEvent handler is attached below.
         _iPayment = paymentfactory.CreatePaymentComponent(paymentComponent)
 
-        If paymentComponent.KeyName IsNot String.Empty Then
+        If Not String.IsNullOrEmpty(paymentComponent.KeyName) Then
             txtSourceKey.Text = paymentComponent.KeyName.ToString
-        ElseIf paymentComponent.iipfSocketid IsNot String.Empty Then
+        ElseIf Not String.IsNullOrEmpty(paymentComponent.iipfSocketid) Then
             txtSourceKey.Text = paymentComponent.iipfSocketid.ToString
         End If
 
@@ -167,7 +167,7 @@ Partial Public Class frmRefund
 
         ' Only one form exists at a time. While myFrmRefund is set, the arguments of later calls
         ' are ignored. The closing handler clears it so that the next call builds a new form.
-        myFrmRefund = IIf(myFrmRefund Is Nothing, New frmRefund(erpDataMgr, servicemgr, paymentComponent, paymentfactory), myFrmRefund)
+        If myFrmRefund Is Nothing Then myFrmRefund = New frmRefund(erpDataMgr, servicemgr, paymentComponent, paymentfactory)
 
         ' This runs on every call, even when the form is reused. AddColumnHeaders clears the
         ' columns first, so the headers are not doubled.
@@ -366,6 +366,7 @@ Partial Public Class frmRefund
                 ' for firing the event
                 Me.Invoke(DisDelegate, New Object() {list})
 
+                mRunning = False
                 Exit Sub
 
             End If
