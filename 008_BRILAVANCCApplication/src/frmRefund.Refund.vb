@@ -31,6 +31,7 @@ Partial Public Class frmRefund
                 ProcessHistry += "Failed" & vbCrLf
                 Update()
             Next
+            Me.Cursor = Cursors.Default
             Return _flag
         End If
 
@@ -58,10 +59,12 @@ Partial Public Class frmRefund
             If Not String.IsNullOrEmpty(TRCValueSuffix) Then
                 If TRCValueSuffix.Substring(0, 1).ToString.Equals("E") = True Then
                     ValidationProcess.ShowInfoMsg("This option is not tested with test account. Please contact USAePay. Refer Mail - From: Sam Example [mailto:sam@mail.example], Sent: Saturday, March 06, 2010 12:22 AM")
+                    Me.Cursor = Cursors.Default
                     Return _flag
                 End If
                 If paymentMethod = Enumerations.PaymentMode.Check Then
                     ValidationProcess.ShowInfoMsg("ACH This option is not tested with test account. Please contact USAePay. Refer Mail - From: Sam Example [mailto:sam@mail.example], Sent: Saturday, March 06, 2010 12:22 AM")
+                    Me.Cursor = Cursors.Default
                     Return _flag
                 End If
                 paymentMethod = Enumerations.PaymentMode.CreditCard
@@ -123,7 +126,7 @@ Partial Public Class frmRefund
                         Exit Select
                     ' The token branch sends no card or bank fields. The customer's token and the
                     ' TRC prefix and suffix identify the payer.
-                    Case 1
+                    Case 1, True
                         _iPayment.TRCValue = isProcessByTRC
                         _iPayment.TRC = customerFieldValue
 
@@ -154,7 +157,7 @@ Partial Public Class frmRefund
                         _iPayment.DLState = echeck.LicenseState.Trim
                         Exit Select
 
-                    Case 1
+                    Case 1, True
                         _iPayment.TRCValue = isProcessByTRC
                         _iPayment.TRC = customerFieldValue
                         paymentRequest.prefix = TRCPRefixValue
@@ -276,6 +279,7 @@ Partial Public Class frmRefund
             Catch ex As Exception
                 ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, ex.Message() & ex.StackTrace)
                 SetErrorValue(ex)
+                successFlag = False
                 Me.Cursor = Cursors.Default
                 Return successFlag
             End Try
