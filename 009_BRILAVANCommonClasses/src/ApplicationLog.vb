@@ -147,7 +147,7 @@ Public Class ApplicationLog
         CreateDirectory(AppPath + LOG_FOLDERNAME)
         AppPath += LOG_FOLDERNAME + String.Format(LOG_FILENAME, String.Empty)
 
-        fs = New FileStream(AppPath, FileMode.Truncate, FileAccess.ReadWrite)
+        fs = New FileStream(AppPath, FileMode.Create, FileAccess.ReadWrite)
         fs.Close()
     End Sub
     ''' <summary>
@@ -161,6 +161,9 @@ Public Class ApplicationLog
         Dim lAssemblyFile As New FileInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
         Return lAssemblyFile.Directory.FullName
     End Function
+
+    <ThreadStatic()> Private Shared _loggingDirectoryError As Boolean
+
     ''' <summary>
     ''' Create dir on AppPath 
     ''' </summary>
@@ -172,7 +175,14 @@ Public Class ApplicationLog
                 Directory.CreateDirectory(dirName)
             End If
         Catch ex As Exception
-            WriteToLog(Enumerations.LogType.ERROR, ex.Message + vbLf + ex.StackTrace.ToString())
+            If Not _loggingDirectoryError Then
+                _loggingDirectoryError = True
+                Try
+                    WriteToLog(Enumerations.LogType.ERROR, ex.Message + vbLf + ex.StackTrace.ToString())
+                Finally
+                    _loggingDirectoryError = False
+                End Try
+            End If
         End Try
     End Sub
 
