@@ -177,7 +177,7 @@ Partial Public Class ERPDataManager
 
             tmpSessionMgr = New QBFC.QBSessionManagerClass
             tmpSessionMgr.OpenConnection("", MinorVer)
-            Dim supportedVersion() As String = sessionMgr.QBXMLVersionsForSubscription
+            Dim supportedVersion() As String = tmpSessionMgr.QBXMLVersionsForSubscription
             Dim versionNumber As String
             For Each versionNumber In supportedVersion
 
@@ -219,6 +219,8 @@ Partial Public Class ERPDataManager
                         Return Companyidret
                     End If
                 End If
+                tmpSessionMgr.EndSession()
+                tmpSessionMgr.CloseConnection()
             Else
                 tmpSessionMgr.EndSession()
                 tmpSessionMgr.CloseConnection()
@@ -508,10 +510,14 @@ Partial Public Class ERPDataManager
         Dim version As Double = 0
         Dim maxVersion As Double = 0
         Dim versionText As String = Nothing
+        Dim connectionOpen As Boolean = False
+        Dim sessionBegun As Boolean = False
         Try
             qbSessionManager = New QBFC.QBSessionManager
             qbSessionManager.OpenConnection("", applicationName)
+            connectionOpen = True
             qbSessionManager.BeginSession(qbFilePath, QBFC.ENOpenMode.omDontCare)
+            sessionBegun = True
 
             ' The host query is sent as qbXML 1.0, the lowest request version, so it can be built
             ' before the supported versions are known.
@@ -534,6 +540,13 @@ Partial Public Class ERPDataManager
 
         Catch ex As Exception
             Throw ex
+        Finally
+            If sessionBegun Then
+                qbSessionManager.EndSession()
+            End If
+            If connectionOpen Then
+                qbSessionManager.CloseConnection()
+            End If
         End Try
     End Function
 
@@ -676,8 +689,8 @@ Partial Public Class ERPDataManager
             Dim response As IResponse = responseList.GetAt(0)
             If response.StatusCode = 0 Then
                 invoiceRetList = IIf(TypeOf response.Detail Is IInvoiceRetList, response.Detail, Nothing)
-                If invoiceRetList IsNot Nothing Then
-                    Return invoiceRetList
+                If invoiceRetList IsNot Nothing AndAlso invoiceRetList.Count > 0 Then
+                    Return invoiceRetList.GetAt(0)
                 End If
             End If
             Return Nothing
@@ -1031,9 +1044,8 @@ Partial Public Class ERPDataManager
                     transcationMaster.Tables.Add(transcationdetail)
                     Try
                         insertres = servicemanger.insertTranscationdetail(transcationMaster)
-                        ' Success here only means insertTranscationdetail did not throw. Its
-                        ' Boolean result is not checked.
-                        Return True
+                        ' The Boolean result of insertTranscationdetail is returned.
+                        Return insertres
                     Catch ex As Exception
                         ApplicationLog.WriteToLog(LogType.ERROR, ex.Message & ex.StackTrace)
                         Return False
@@ -1654,7 +1666,7 @@ Partial Public Class ERPDataManager
                     transcationMaster.Tables.Add(transcationdetail)
                     Try
                         insertres = servicemanger.insertTranscationdetail(transcationMaster)
-                        Return True
+                        Return insertres
                     Catch ex As Exception
                         ApplicationLog.WriteToLog(LogType.ERROR, ex.Message & ex.StackTrace)
                         Return False
@@ -1846,7 +1858,7 @@ Partial Public Class ERPDataManager
             ' No status check is made before the result is read as a transaction list. The first
             ' match, if any, is returned.
             transactionRetList = response.Detail
-            If transactionRetList.Count > 0 Then
+            If transactionRetList IsNot Nothing AndAlso transactionRetList.Count > 0 Then
                 txnRet = transactionRetList.GetAt(0)
             End If
             Return txnRet
