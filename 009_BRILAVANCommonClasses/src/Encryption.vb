@@ -26,7 +26,7 @@ Public Class Encryption
             'Defines the cipher mode to use--ECB is Electronic Code Book.  
             'Take the start type which in this case is standard string and convert it to a byte array.  
             'In .NET all strings are UniCode and are not null terminated.  
-            Dim byteBuff As Byte() = ASCIIEncoding.ASCII.GetBytes(strToEncrypt)
+            Dim byteBuff As Byte() = Encoding.UTF8.GetBytes(strToEncrypt)
             'Return a base64 encoded string to the called  
             Return Convert.ToBase64String(des.CreateEncryptor().TransformFinalBlock(byteBuff, 0, byteBuff.Length))
         Catch e As Exception
@@ -48,18 +48,20 @@ Public Class Encryption
             Dim cellvalue As String
             Dim byteBuff As Byte()
             Dim encryptselectedstringcontent As String
-            For i = 0 To datasettocencrypt.Tables(0).Columns.Count - 1
-                cellvalue = datasettocencrypt.Tables(0).Rows(0)(i).ToString()
-                If cellvalue IsNot Nothing Then
-                    byteBuff = ASCIIEncoding.ASCII.GetBytes(cellvalue)
-                    encryptselectedstringcontent = Convert.ToBase64String(des.CreateEncryptor().TransformFinalBlock(byteBuff, 0, byteBuff.Length))
-                    datasettocencrypt.Tables(0).Rows(0)(i) = encryptselectedstringcontent
-                End If
+            For j = 0 To datasettocencrypt.Tables(0).Rows.Count - 1
+                For i = 0 To datasettocencrypt.Tables(0).Columns.Count - 1
+                    cellvalue = datasettocencrypt.Tables(0).Rows(j)(i).ToString()
+                    If cellvalue IsNot Nothing Then
+                        byteBuff = ASCIIEncoding.ASCII.GetBytes(cellvalue)
+                        encryptselectedstringcontent = Convert.ToBase64String(des.CreateEncryptor().TransformFinalBlock(byteBuff, 0, byteBuff.Length))
+                        datasettocencrypt.Tables(0).Rows(j)(i) = encryptselectedstringcontent
+                    End If
+                Next
             Next
             Return datasettocencrypt
         Catch e As Exception
             Call ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, e.Message & e.StackTrace)
-            Return datasettocencrypt
+            Return Nothing
         End Try
     End Function
 
@@ -72,7 +74,7 @@ Public Class Encryption
             des.Key = byteHash
             des.Mode = CipherMode.ECB
             Dim byteBuff As Byte() = Convert.FromBase64String(strTodecrypt)
-            Dim strDecrypted As String = ASCIIEncoding.ASCII.GetString(des.CreateDecryptor().TransformFinalBlock(byteBuff, 0, byteBuff.Length))
+            Dim strDecrypted As String = Encoding.UTF8.GetString(des.CreateDecryptor().TransformFinalBlock(byteBuff, 0, byteBuff.Length))
             Return strDecrypted
         Catch e As Exception
             Call ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, e.Message & e.StackTrace)
@@ -96,7 +98,7 @@ Public Class Encryption
                 For i = 0 To DatasettoDecrypt.Tables(0).Columns.Count - 1
                     If Not (TypeOf DatasettoDecrypt.Tables(0).Rows(j)(i) Is DBNull) Then
                         k = DatasettoDecrypt.Tables(0).Rows(j)(i).ToString()
-                        If k IsNot Nothing Then
+                        If k <> String.Empty Then
                             byteBuff = Convert.FromBase64String(k)
                             Dim strDecrypted As String = ASCIIEncoding.ASCII.GetString(des.CreateDecryptor().TransformFinalBlock(byteBuff, 0, byteBuff.Length))
                             DatasettoDecrypt.Tables(0).Rows(j)(i) = strDecrypted
@@ -107,7 +109,7 @@ Public Class Encryption
             Return DatasettoDecrypt
         Catch e As Exception
             Call ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, e.Message & e.StackTrace)
-            Return DatasettoDecrypt
+            Return Nothing
         End Try
     End Function
     Public Function decryptDatatable(DatatabletoDecrypt As DataTable) As DataTable
@@ -126,7 +128,7 @@ Public Class Encryption
                 For i = 0 To DatatabletoDecrypt.Columns.Count - 1
                     If Not (TypeOf DatatabletoDecrypt.Rows(j)(i) Is DBNull) Then
                         k = DatatabletoDecrypt.Rows(j)(i).ToString()
-                        If k IsNot Nothing Then
+                        If k <> String.Empty Then
                             byteBuff = Convert.FromBase64String(k)
                             Dim strDecrypted As String = ASCIIEncoding.ASCII.GetString(des.CreateDecryptor().TransformFinalBlock(byteBuff, 0, byteBuff.Length))
                             DatatabletoDecrypt.Rows(j)(i) = strDecrypted
@@ -137,7 +139,7 @@ Public Class Encryption
             Return DatatabletoDecrypt
         Catch e As Exception
             Call ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, e.Message & e.StackTrace)
-            Return DatatabletoDecrypt
+            Return Nothing
         End Try
     End Function
 
