@@ -60,19 +60,40 @@ Public Class ListViewSort
                             Dim yStringVal As String = sortY.sortItem.SubItems(sortY.sortColumn).Text
                             retVal = xStringVal.CompareTo(yStringVal) * IIf(ascending, 1, -1)
                         Case "DOUBLE"
-                            Dim xDoubleVal As Double = CDbl(sortX.sortItem.SubItems(sortX.sortColumn).Text)
-                            Dim yDoubleVal As Double = CDbl(sortY.sortItem.SubItems(sortY.sortColumn).Text)
-                            retVal = xDoubleVal.CompareTo(yDoubleVal) * IIf(ascending, 1, -1)
+                            Dim xDoubleVal As Double
+                            Dim yDoubleVal As Double
+                            Dim xIsDouble As Boolean = TryToDouble(sortX.sortItem.SubItems(sortX.sortColumn).Text, xDoubleVal)
+                            Dim yIsDouble As Boolean = TryToDouble(sortY.sortItem.SubItems(sortY.sortColumn).Text, yDoubleVal)
+                            If xIsDouble AndAlso yIsDouble Then
+                                retVal = xDoubleVal.CompareTo(yDoubleVal) * IIf(ascending, 1, -1)
+                            Else
+                                retVal = xIsDouble.CompareTo(yIsDouble) * IIf(ascending, 1, -1)
+                            End If
                         Case "DATE"
-                            Dim xDateVal As DateTime = DateTime.Parse(sortX.sortItem.SubItems(sortX.sortColumn).Text)
-                            Dim yDateVal As DateTime = DateTime.Parse(sortY.sortItem.SubItems(sortY.sortColumn).Text)
-                            retVal = xDateVal.CompareTo(yDateVal) * IIf(ascending, 1, -1)
+                            Dim xDateVal As DateTime
+                            Dim yDateVal As DateTime
+                            Dim xIsDate As Boolean = DateTime.TryParse(sortX.sortItem.SubItems(sortX.sortColumn).Text, xDateVal)
+                            Dim yIsDate As Boolean = DateTime.TryParse(sortY.sortItem.SubItems(sortY.sortColumn).Text, yDateVal)
+                            If xIsDate AndAlso yIsDate Then
+                                retVal = xDateVal.CompareTo(yDateVal) * IIf(ascending, 1, -1)
+                            Else
+                                retVal = xIsDate.CompareTo(yIsDate) * IIf(ascending, 1, -1)
+                            End If
                     End Select
                 Catch exp As Exception
                     ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, exp.Message & exp.StackTrace)
                 End Try
 
                 Return retVal
+            End Function
+
+            Private Shared Function TryToDouble(ByVal text As String, ByRef value As Double) As Boolean
+                Try
+                    value = CDbl(text)
+                    Return True
+                Catch
+                    Return False
+                End Try
             End Function
         End Class
 
