@@ -83,11 +83,13 @@ Public Class LogProcess
                     _writerTemp.WriteLine(message)
                     _writerTemp.Flush()
                     _writerTemp.Close()
+                Else
+                    Throw New IOException("The temporary file could not be opened.")
                 End If
                 CloseTemp()
             Catch ex As Exception
-
-
+                CloseTemp()
+                Throw
             End Try
         End SyncLock
     End Sub
