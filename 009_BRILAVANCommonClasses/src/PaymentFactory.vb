@@ -6,6 +6,7 @@ Public Class PaymentFactory
     Public Overloads Function CreatePaymentComponent(ByVal paymentCompnent As PaymentComponent) As IPayment
         If paymentCompnent Is Nothing Then
             MsgBox("Company Nothing")
+            Return Nothing
         End If
         Dim asm As Assembly = Assembly.Load(paymentCompnent.AssemblyName)
 
