@@ -153,9 +153,9 @@ Public Class SMTPClient
     Public Function SendMail(ByVal MailToSend As EMail) As Short
         Dim RawBytes() As Byte
         Dim ResponseString As String
-        ' Split keeps spaces and empty entries: "a@x; b@y;" gives "a@x", " b@y" and "", each sent
+        ' Split keeps spaces but drops empty entries: "a@x; b@y;" gives "a@x" and " b@y", each sent
         ' as its own RCPT TO.
-        Dim ts() As String = MailToSend.To.Split(";"c)
+        Dim ts() As String = MailToSend.To.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
         ' Any refusal before the body sends RSET and throws, so the session can take another mail.
         RawBytes = SendCommand("MAIL FROM:" + MailToSend.From)
         If Not (CorrectedResponse(RawBytes, ResponseString)) Then
@@ -173,7 +173,7 @@ Public Class SMTPClient
         Next i
         ' An empty Cc or Bcc skips its loop; otherwise each entry follows the same rule as To.
         If Not (MailToSend.Cc = "") Then
-            ts = MailToSend.Cc.Split(";"c)
+            ts = MailToSend.Cc.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             For i = 0 To ts.Length - 1
                 RawBytes = SendCommand("RCPT TO:" + ts(i))
                 If Not (CorrectedResponse(RawBytes, ResponseString)) Then
@@ -184,7 +184,7 @@ Public Class SMTPClient
         End If
 
         If Not (MailToSend.Bcc = "") Then
-            ts = MailToSend.Bcc.Split(";"c)
+            ts = MailToSend.Bcc.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             For i = 0 To ts.Length - 1
                 RawBytes = SendCommand("RCPT TO:" + ts(i))
                 If Not (CorrectedResponse(RawBytes, ResponseString)) Then
