@@ -328,7 +328,7 @@ Public Class ValidationProcess
         Dim ch As Char
         Dim i As Integer
         For i = 0 To size - 1
-            ch = Convert.ToChar(Convert.ToInt32(26 * random.NextDouble() + 65))
+            ch = Convert.ToChar(random.Next(0, 26) + 65)
             builder.Append(ch)
         Next
         If lowerCase Then
@@ -345,8 +345,8 @@ Public Class ValidationProcess
         Dim RandomChars As String = String.Empty
         Dim random As New Random()
 
-        For index = 0 To count
-            RandomChars += Convert.ToString(random.[Next](0, 9))
+        For index = 0 To count - 1
+            RandomChars += Convert.ToString(random.[Next](0, 10))
         Next
         Return RandomChars
 
@@ -380,7 +380,7 @@ Public Class ValidationProcess
             replacedPmtMethod = replacedPmtMethod.Replace(" ", "")
             replacedPmtMethod = replacedPmtMethod.Replace("-", "")
             Dim regX As Regex = New Regex("\s")
-            regX.Replace(replacedPmtMethod, String.Empty)
+            replacedPmtMethod = regX.Replace(replacedPmtMethod, String.Empty)
 
             paymentTypeLetter = String.Empty
             Select Case replacedPmtMethod
@@ -581,8 +581,8 @@ Public Class ValidationProcess
     Public Shared Function GetMACAddress() As String
 
         Dim result As String = ""
-        Dim objCIMOSQuery As ManagementObjectSearcher
-        Dim objCIMOSQueryCollective As ManagementObjectCollection
+        Dim objCIMOSQuery As ManagementObjectSearcher = Nothing
+        Dim objCIMOSQueryCollective As ManagementObjectCollection = Nothing
         Dim objCIMOSQueryItem As ManagementObject
 
         Try
@@ -601,6 +601,15 @@ Public Class ValidationProcess
 
             ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, ex.Message & ex.StackTrace)
             result = String.Empty
+
+        Finally
+
+            If Not objCIMOSQueryCollective Is Nothing Then
+                objCIMOSQueryCollective.Dispose()
+            End If
+            If Not objCIMOSQuery Is Nothing Then
+                objCIMOSQuery.Dispose()
+            End If
 
         End Try
 
