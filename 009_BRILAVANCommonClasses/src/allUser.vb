@@ -51,13 +51,14 @@ Public Class allUser
                 row("id") = id
                 row("name") = name
                 row("value") = value
-                row("PARRENT_TABLE") = reader.GetString(2)
-                row("PARENT_ID") = reader.GetString(3)
+                row("PARRENT_TABLE") = reader.GetValue(2)
+                row("PARENT_ID") = reader.GetValue(3)
 
 
                 dt.Rows.Add(row)
 
             End While
+            reader.Close()
 
             Dim reader2 As SqlDataReader
             .Parameters.Add("@parentName", SqlDbType.Text, 50).Value = "AuthenticationSystem"
@@ -147,12 +148,12 @@ Public Class allUser
             .Connection = connection
             .CommandType = CommandType.Text
 
-            .Parameters.Add("@Type", SqlDbType.Text, 50).Value = "PAYROLL"
+            .Parameters.Add("@Type", SqlDbType.NVarChar, 50).Value = "PAYROLL"
 
 
             .CommandText = "SELECT Value FROM control_company WHERE ( Type = @Type) and (Name = @name )"
             Dim search As New SqlParameter
-            search = .Parameters.Add("@name", SqlDbType.Text, 50)
+            search = .Parameters.Add("@name", SqlDbType.NVarChar, 50)
             search.Value = name
 
             Try
@@ -196,7 +197,7 @@ Public Class allUser
         mtd = ex.TargetSite.ToString
         line = sd.GetFrame(0).GetFileLineNumber().ToString
         cmdprofiles.Parameters.Add("@AppName", SqlDbType.Text).Value = "Northwind Apps"
-        cmdprofiles.Parameters.Add("@NO", SqlDbType.Int).Value = ex.Message
+        cmdprofiles.Parameters.Add("@NO", SqlDbType.Int).Value = System.Runtime.InteropServices.Marshal.GetHRForException(ex)
         cmdprofiles.Parameters.Add("@Descr", SqlDbType.Text).Value = ex.Source + " (line " + line + ")" + " StackTrace: " + ex.StackTrace.ToString
 
 
