@@ -1356,7 +1356,7 @@ Public Class IPCommerceComponents
                                             MsgBox("Please delete PayGuard values for this customer")
                                         End If
                                     Catch ex As Exception
-                                        Throw ex
+                                        ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, "Error in Uploading to DB: " & ex.Message & ex.StackTrace)
                                     End Try
                                 End If
 
@@ -1768,7 +1768,7 @@ Public Class IPCommerceComponents
                             mystring(2) = ValidationProcess.username.ToString
                             isInserted = onlineservice.InsertsalesDetailsforcompany(datasetdetails, mystring)
                         Catch ex As Exception
-                            Throw ex
+                            ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, "Error in Uploading to DB: " & ex.Message & ex.StackTrace)
                         End Try
                     End If
                 Else
@@ -1840,7 +1840,7 @@ Public Class IPCommerceComponents
                                 mystring(2) = ValidationProcess.username.ToString
                                 Dim isInserted As Boolean = onlineservice.InsertsalesDetailsforcompany(datasetdetails, mystring)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, "Error in Uploading to DB: " & ex.Message & ex.StackTrace)
                             End Try
                         End If
 

@@ -779,6 +779,7 @@ Public Class IPCommerceComponentsChase
         If System.IO.File.Exists(filePath) Then
             reader = New StreamReader(filePath)
             ipAddress = reader.ReadToEnd()
+            reader.Close()
         End If
         Try
             If String.IsNullOrEmpty(ipAddress) Then
@@ -1098,7 +1099,7 @@ Public Class IPCommerceComponentsChase
                             valMessage += item.Key + " - " + msg + Environment.NewLine
                         Next
                     Next
-
+                    Throw New Exception(valMessage)
                 End If
                 DataSetupProcessor.SaveConfigurationData(_commonConfigData, Framework.Configuration.DataType.Merchant, txnClass, actualTransactionsSupported, _paymentSolution, "")
 
@@ -1361,6 +1362,7 @@ Public Class IPCommerceComponentsChase
 
                                 Dim Seqnovalue As String = _paymentComponent.lngptlsseqnum.ToString
                                 Dim Seconseqnovalue As String = _paymentComponent.sequencenum.ToString
+                                seqNo = CLng(Seconseqnovalue) + 1
                                 If (seqNo > (creditvalue.Item(0).BankcardConfiguration.NumberRanges.SeqNumRange)) Then
                                     Seconseqnovalue = 1L
                                     Seqnovalue = (CDbl(Seqnovalue + 1))
@@ -1416,7 +1418,7 @@ Public Class IPCommerceComponentsChase
                                             MsgBox("Please delete PayGuard values for this customer")
                                         End If
                                     Catch ex As Exception
-                                        Throw ex
+                                        ApplicationLog.WriteToLog(Enumerations.LogType.ErrorLog, "Error in Uploading to DB: " + ex.Message.ToString)
                                     End Try
                                 End If
                                 Return _paymentresponse
@@ -1459,6 +1461,7 @@ Public Class IPCommerceComponentsChase
 
                             Dim Seqnovalue As String = _paymentComponent.lngptlsseqnum.ToString
                             Dim Seconseqnovalue As String = _paymentComponent.sequencenum.ToString
+                            seqNo = CLng(Seconseqnovalue) + 1
                             If (seqNo > (creditvalue.Item(0).BankcardConfiguration.NumberRanges.SeqNumRange)) Then
                                 Seconseqnovalue = 1L
                                 Seqnovalue = (CDbl(Seqnovalue + 1))
@@ -1850,6 +1853,7 @@ Public Class IPCommerceComponentsChase
 
                         Dim Seqnovalue As String = _paymentComponent.lngptlsseqnum.ToString
                         Dim Seconseqnovalue As String = _paymentComponent.sequencenum.ToString
+                        seqNo = CLng(Seconseqnovalue) + 1
                         If (seqNo > (creditvalue.Item(0).BankcardConfiguration.NumberRanges.SeqNumRange)) Then
                             Seconseqnovalue = 1L
                             Seqnovalue = (CDbl(Seqnovalue + 1))
@@ -1904,7 +1908,7 @@ Public Class IPCommerceComponentsChase
                                 array(2) = ValidationProcess.username.ToString
                                 onlineconnectionstatus = onlineservice.InsertsalesDetailsforcompany(dataseton, array)
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(Enumerations.LogType.ErrorLog, "Error in Uploading to DB: " + ex.Message.ToString)
                             End Try
 
                         End If
@@ -1937,6 +1941,7 @@ Public Class IPCommerceComponentsChase
 
                         Dim Seqnovalue As String = _paymentComponent.lngptlsseqnum.ToString
                         Dim Seconseqnovalue As String = _paymentComponent.sequencenum.ToString
+                        seqNo = CLng(Seconseqnovalue) + 1
                         If (seqNo > (creditvalue.Item(0).BankcardConfiguration.NumberRanges.SeqNumRange)) Then
                             Seconseqnovalue = 1L
                             Seqnovalue = (CDbl(Seqnovalue + 1))
@@ -1990,7 +1995,7 @@ Public Class IPCommerceComponentsChase
 
 
                             Catch ex As Exception
-                                Throw ex
+                                ApplicationLog.WriteToLog(Enumerations.LogType.ErrorLog, "Error in Uploading to DB: " + ex.Message.ToString)
                             End Try
 
                         End If
@@ -2003,6 +2008,9 @@ Public Class IPCommerceComponentsChase
                 Return _paymentresponse
             End Try
         Else
+            'Connection failed.  The user must sign in
+            _paymentresponse.ChargeResult = Enumerations.ChargeResult.Failed
+            _paymentresponse.ErrorMsg = "Connection not established with IPCommerce."
             Return _paymentresponse
         End If
     End Function
@@ -2195,8 +2203,8 @@ Public Class IPCommerceComponentsChase
             End If
 
         Catch ex As Exception
-
-
+            ApplicationLog.WriteToLog(Enumerations.LogType.ErrorLog, "Applying configuration updates failed: " + ex.Message.ToString)
+            Throw
         End Try
 
     End Function
