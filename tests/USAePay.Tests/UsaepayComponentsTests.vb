@@ -1,3 +1,6 @@
+Imports System.IO
+Imports System.Xml.Linq
+
 ' The USAePay plug-in as the program loads it (PaymentFactory with the company's USAePay settings),
 ' against the gateway stand-in: sales, refunds and voids, the open batch and the settled ones, the
 ' customer's stored token, and the settings form the company's keys come from.
@@ -100,6 +103,9 @@ Public Class UsaepayComponentsTests
         Dim sale = ApprovedSale()
         Assert.Equal(ChargeResult.Approved, Gateway().VoidTransaction(Request(sale.TransactionId)).ChargeResult)
         Assert.Equal(ChargeResult.Declined, Gateway().VoidTransaction(Request(sale.TransactionId)).ChargeResult)
+        ' Only the approved void is recorded with the online service.
+        Dim voids = XElement.Load(Path.Combine(Environment.GetEnvironmentVariable("ONLINE_SERVICE_DATA"), "OnlineService.xml")).Elements("VoidTransactions")
+        Assert.Single(voids, Function(v) v.Element("TxnID").Value = sale.TransactionId)
     End Sub
 
     <Fact>
