@@ -46,20 +46,20 @@ Public Class Installer
         ' user closes it.
         Dim objFrm As New Registration_Process
         Try
-        objFrm.btnRegister.Enabled = True
-        objFrm.btnUnRegister.Enabled = False
-        objFrm.chkCreateCustomField.Enabled = False
-        objFrm.rbAdmin.Visible = True
-        objFrm.rbUser.Visible = True
-        objFrm.ClearErrorMessage()
-        objFrm.setTabPage = 0
-        objFrm.BringToFront()
-        objFrm.ShowDialog()
-        ' True here means the form reported a failure. Throwing makes the installer stop and roll
-        ' back.
-        If objFrm.GetInstallStatus = True Then
-            Throw New Exception("Cannot continue installation process. " & vbCrLf & " Reason: " & objFrm.GetErrorMessage)
-        End If
+            objFrm.btnRegister.Enabled = True
+            objFrm.btnUnRegister.Enabled = False
+            objFrm.chkCreateCustomField.Enabled = False
+            objFrm.rbAdmin.Visible = True
+            objFrm.rbUser.Visible = True
+            objFrm.ClearErrorMessage()
+            objFrm.setTabPage = 0
+            objFrm.BringToFront()
+            objFrm.ShowDialog()
+            ' True here means the form reported a failure. Throwing makes the installer stop and roll
+            ' back.
+            If objFrm.GetInstallStatus = True Then
+                Throw New Exception("Cannot continue installation process. " & vbCrLf & " Reason: " & objFrm.GetErrorMessage)
+            End If
         Finally
             objFrm.Dispose()
             objFrm = Nothing
@@ -72,18 +72,18 @@ Public Class Installer
         MyBase.Uninstall(savedState)
         Dim objFrm As New Registration_Process
         Try
-        objFrm.chkCreateCustomField.Enabled = False
-        objFrm.btnRegister.Enabled = False
-        objFrm.btnUnRegister.Enabled = True
-        objFrm.rbAdmin.Visible = False
-        objFrm.rbUser.Visible = False
-        objFrm.setTabPage = 6
-        objFrm.ClearErrorMessage()
-        objFrm.BringToFront()
-        objFrm.ShowDialog()
-        If objFrm.GetInstallStatus = True Then
-            Throw New Exception("Cannot continue installation process. " & vbCrLf & " Reason: " & objFrm.GetErrorMessage)
-        End If
+            objFrm.chkCreateCustomField.Enabled = False
+            objFrm.btnRegister.Enabled = False
+            objFrm.btnUnRegister.Enabled = True
+            objFrm.rbAdmin.Visible = False
+            objFrm.rbUser.Visible = False
+            objFrm.setTabPage = 6
+            objFrm.ClearErrorMessage()
+            objFrm.BringToFront()
+            objFrm.ShowDialog()
+            If objFrm.GetInstallStatus = True Then
+                Throw New Exception("Cannot continue installation process. " & vbCrLf & " Reason: " & objFrm.GetErrorMessage)
+            End If
         Finally
             objFrm.Dispose()
             objFrm = Nothing
