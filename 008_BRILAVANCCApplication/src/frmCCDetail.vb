@@ -126,27 +126,24 @@ Partial Public Class frmCCDetail
             Dim _email As New System.Net.Mail.MailMessage(FromAddress, _toAddress)
             Dim _smtp As New System.Net.Mail.SmtpClient
             Try
-            _psw.UserName = UserName
-            _psw.Password = PWD
-            _email.IsBodyHtml = True
-            _email.Body = _body
-            _email.Priority = Net.Mail.MailPriority.Normal
+                _psw.UserName = UserName
+                _psw.Password = PWD
+                _email.IsBodyHtml = True
+                _email.Body = _body
+                _email.Priority = Net.Mail.MailPriority.Normal
 
-            If _Attachments IsNot Nothing Then
-                _email.Attachments.Add(_Attachments)
-            End If
+                If _Attachments IsNot Nothing Then
+                    _email.Attachments.Add(_Attachments)
+                End If
 
-            _smtp.DeliveryMethod = Net.Mail.SmtpDeliveryMethod.Network
-            _smtp.Host = mailserver
-            _smtp.Port = PortNumber
-            _smtp.Credentials = _psw
-            _smtp.Send(_email)
-            _smtp.Dispose()
-            _smtp = Nothing
-            _email.Dispose()
-            Return True
+                _smtp.DeliveryMethod = Net.Mail.SmtpDeliveryMethod.Network
+                _smtp.Host = mailserver
+                _smtp.Port = PortNumber
+                _smtp.Credentials = _psw
+                _smtp.Send(_email)
+                Return True
             Finally
-                If _smtp IsNot Nothing Then _smtp.Dispose()
+                _smtp.Dispose()
                 _email.Dispose()
             End Try
         Catch ex As Exception
