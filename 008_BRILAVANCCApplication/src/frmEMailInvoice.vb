@@ -152,7 +152,6 @@ Public Class frmEMailInvoice
             Try
                 mailBody = mailBody.Replace(TOTAMT, CDbl(txtTotalAmount.Text).ToString("N2"))
             Catch ex As Exception
-                mailBody = mailBody.Replace(TOTAMT, "0.0")
                 lblStatus.Text = "Please enter a valid invoice amount."
                 Return
             End Try
