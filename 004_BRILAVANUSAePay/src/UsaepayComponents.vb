@@ -1024,14 +1024,7 @@ Public Class UsaepayComponents
                             dr(12) = GatewayTxnType.Sale.ToString()
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            RecordTransaction(ds)
                         End If
                     Catch ex As Exception
                         ApplicationLog.WriteToLog("Exception on USAePay Credit card Sale transaction (Creditcard - 1108)")
@@ -1128,14 +1121,7 @@ Public Class UsaepayComponents
                             ApplicationLog.WriteToLog("PayGuard row added")
                             ds.Tables.Add(dt)
                             ApplicationLog.WriteToLog("PayGuard table added")
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            RecordTransaction(ds)
                         End If
                     Catch ex As Exception
                         ApplicationLog.WriteToLog("Exception on USAePay Credit card Quick Sale transaction (Creditcard - 1194)")
@@ -1218,16 +1204,10 @@ Public Class UsaepayComponents
                             dr(12) = GatewayTxnType.Sale.ToString()
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
+                            If Not RecordTransaction(ds) Then
                                 Dim jsonTxnX As String = Newtonsoft.Json.JsonConvert.SerializeObject(TranResponse)
                                 ApplicationLog.WriteToLog("E-Check Exception: " & jsonTxnX & "")
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            End If
 
                         Else
                             response.ChargeResult = ChargeResult.Declined
@@ -1286,14 +1266,7 @@ Public Class UsaepayComponents
                             dr(12) = GatewayTxnType.Sale.ToString()
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            RecordTransaction(ds)
                         End If
                     Catch ex As Exception
                         ApplicationLog.WriteToLog("Exception on USAePay PayGuard Sale transaction (PayGuard - 1386)")
@@ -1422,6 +1395,20 @@ Public Class UsaepayComponents
         response.ErrorMsg = ex.Message
     End Sub
 
+    ' Records an approved transaction with the online service. A failed upload is logged and
+    ' False returned; it is not thrown, so the approved charge is still reported as approved.
+    Private Function RecordTransaction(ds As DataSet) As Boolean
+        Try
+            Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
+            Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
+            onlineservice.InsertsalesDetailsforcompany(ds, param)
+            Return True
+        Catch ex As Exception
+            ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
+            Return False
+        End Try
+    End Function
+
     Private Shared Function MaskValue(value As String) As String
         If String.IsNullOrEmpty(value) Then Return value
         If value.Length <= 4 Then Return New String("*"c, value.Length)
@@ -1533,14 +1520,7 @@ Public Class UsaepayComponents
                             dr(12) = GatewayTxnType.Credit.ToString()
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            RecordTransaction(ds)
                         End If
                     Catch ex As Exception
                         Throw ex
@@ -1586,14 +1566,7 @@ Public Class UsaepayComponents
                             dr(12) = GatewayTxnType.Credit.ToString()
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            RecordTransaction(ds)
                         End If
                     Catch ex As Exception
                         ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
@@ -1647,14 +1620,7 @@ Public Class UsaepayComponents
                             dr(12) = GatewayTxnType.Credit.ToString()
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            RecordTransaction(ds)
                         End If
                     Catch ex As Exception
                         ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
@@ -1699,14 +1665,7 @@ Public Class UsaepayComponents
                             dr(12) = GatewayTxnType.Credit.ToString()
                             dt.Rows.Add(dr)
                             ds.Tables.Add(dt)
-                            Dim insertingtransaction As Boolean
-                            Try
-                                Dim DbDate As String = onlineservice.GateCurrentDateFromServer(QRY_FETCHCURRENTSERVERTIME)
-                                Dim param As String() = {DbDate, Actions.Insert.ToString(), ValidationProcess.username.ToString(), ValidationProcess.staticIP.ToString(), ValidationProcess.serverIP.ToString()}
-                                insertingtransaction = onlineservice.InsertsalesDetailsforcompany(ds, param)
-                            Catch ex As Exception
-                                ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
-                            End Try
+                            RecordTransaction(ds)
                         End If
                     Catch ex As Exception
                         ApplicationLog.WriteToLog(LogType.Error, ex.Message & ex.StackTrace)
