@@ -145,10 +145,8 @@ Public Class frmEMailInvoice
             lblStatus.Text = "Mail sending.."
             pbrMailSend.Value = 5
             Dim mailBody As String = MAIL_CONTENT
-            mailBody = mailBody.Replace("=" & INVNO, "=" & WebUtility.HtmlEncode(Uri.EscapeDataString(txtInvoiceNo.Text)))
-            mailBody = mailBody.Replace(INVNO, WebUtility.HtmlEncode(txtInvoiceNo.Text))
-            mailBody = mailBody.Replace("=" & CUST, "=" & WebUtility.HtmlEncode(Uri.EscapeDataString(txtCustomerName.Text)))
-            mailBody = mailBody.Replace(CUST, WebUtility.HtmlEncode(txtCustomerName.Text))
+            mailBody = FillPlaceholder(mailBody, INVNO, txtInvoiceNo.Text)
+            mailBody = FillPlaceholder(mailBody, CUST, txtCustomerName.Text)
             Try
                 mailBody = mailBody.Replace(TOTAMT, CDbl(txtTotalAmount.Text).ToString("N2"))
             Catch ex As Exception
@@ -156,9 +154,8 @@ Public Class frmEMailInvoice
                 Return
             End Try
 
-            mailBody = mailBody.Replace("=" & COMPNAME, "=" & WebUtility.HtmlEncode(Uri.EscapeDataString(txtCpmpanyName.Text)))
-            mailBody = mailBody.Replace(COMPNAME, WebUtility.HtmlEncode(txtCpmpanyName.Text))
-            mailBody = mailBody.Replace(QBTXNID, WebUtility.HtmlEncode(Uri.EscapeDataString(If(InvoiceTxnId, String.Empty))))
+            mailBody = FillPlaceholder(mailBody, COMPNAME, txtCpmpanyName.Text)
+            mailBody = FillPlaceholder(mailBody, QBTXNID, If(InvoiceTxnId, String.Empty))
             Try
                 pbrMailSend.Value = 10
                 Dim hostIpAddress As String = CallBack.ipaddress.ToString()
@@ -217,6 +214,13 @@ Public Class frmEMailInvoice
             pbrMailSend.Value = 0
         End Try
     End Sub
+
+    ' A placeholder that follows "=" in the payment link gets the value URL-escaped; anywhere else
+    ' it gets the value HTML-encoded.
+    Private Shared Function FillPlaceholder(body As String, placeholder As String, value As String) As String
+        body = body.Replace("=" & placeholder, "=" & WebUtility.HtmlEncode(Uri.EscapeDataString(value)))
+        Return body.Replace(placeholder, WebUtility.HtmlEncode(value))
+    End Function
 
     Private Function SendMail(ByVal from As String, ByVal too As String, ByVal [subject] As String, ByVal body As String, ByVal isHtmlFormat As Boolean, ByVal hostname As String, ByVal portVal As Integer, _
      ByVal userName As String, ByVal password As String, ByRef statusMsg As String) As Boolean
