@@ -171,9 +171,11 @@ Partial Public Class frmBatchSale
             Client.Port = _port
 
             Client.Credentials = mcredentials
+            Client.EnableSsl = True
             Client.Send(MessageObj)
             Client = Nothing
             MessageObj.Dispose()
+            Return True
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.Err_Log, ex.Message & ex.StackTrace)
             Return False

@@ -140,6 +140,7 @@ Partial Public Class frmCCDetail
                 _smtp.Host = mailserver
                 _smtp.Port = PortNumber
                 _smtp.Credentials = _psw
+                _smtp.EnableSsl = True
                 _smtp.Send(_email)
                 Return True
             Finally

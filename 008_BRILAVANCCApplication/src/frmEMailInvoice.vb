@@ -243,6 +243,7 @@ Public Class frmEMailInvoice
                     client.Host = hostname
                     client.Port = portVal
                     client.Credentials = m_NetworkCredential
+                    client.EnableSsl = True
                     client.Send(mailMsg)
                 End Using
             End Using

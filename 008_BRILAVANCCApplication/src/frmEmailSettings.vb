@@ -240,6 +240,7 @@ Public Class frmEmailSettings
             Dim smtpClient As New Net.Mail.SmtpClient(txtSMTPServer.Text.Trim, CInt(txtServerPort.Text.Trim))
             ' Credentials are always sent, whatever the checkbox holds.
             smtpClient.Credentials = New System.Net.NetworkCredential(txtUserName.Text.Trim, txtPassword.Text.Trim)
+            smtpClient.EnableSsl = True
             ProgressBar1.Value = 60
             smtpClient.Send(mailMessage)
             ProgressBar1.Value = 100

@@ -42,7 +42,7 @@ Public Class EmailTests
             Dim saved As String = Nothing, shown As String() = Nothing, tested As String = Nothing
             Answering(openSettings, Sub(form)
                                         If Not TypeOf form Is frmEmailSettings Then Return
-                                        Type(form, "txtSMTPServer", "127.0.0.1")
+                                        Type(form, "txtSMTPServer", "localhost")
                                         Type(form, "txtServerPort", Port)
                                         Type(form, "txtUserName", user)
                                         Type(form, "txtPassword", "secret")
@@ -58,7 +58,7 @@ Public Class EmailTests
                                         tested = Find(Of Label)(form, "lblStatus").Text
                                         Click(form, "btnCancel")
                                     End Sub)
-            Assert.Equal({"127.0.0.1", Port, user, "secret"}, shown)
+            Assert.Equal({"localhost", Port, user, "secret"}, shown)
             Assert.Equal("Test mail has successfully sent.", tested)
             WaitFor(Function() Mails().Any(Function(m) m.Contains("To: " & user) AndAlso m.Contains("Test Mail from " & user)))
             mail.Dispose()
@@ -72,7 +72,7 @@ Public Class EmailTests
             For i = 0 To 5
                 settings.Columns.Add()
             Next
-            settings.Rows.Add("127.0.0.1", Port, "billing@samplecompany.example", "", "False", session.CompanyID)
+            settings.Rows.Add("localhost", Port, "billing@samplecompany.example", "", "False", session.CompanyID)
             Dim sent As New DataSet()
             sent.Tables.Add(settings)
             session.Online.InsertEmailSettings(sent)
