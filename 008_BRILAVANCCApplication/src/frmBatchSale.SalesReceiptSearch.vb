@@ -265,7 +265,7 @@ Partial Public Class frmBatchSale
                     ' The filter picks up every row with the same four values, including rows
                     ' further down the table, so each group is built once, from its first selected
                     ' row.
-                    Dim invoiceSelected As DataRow() = invoiceresultdataTable.Select((String.Format("Customer='{0}' and TRCValue='{1}' and ARAccount='{2}' and [Transaction Type]='{3}'", BRILAVAN.CommonClasses.ValidationProcess.FormatText(customerName), trcValue, arAccount, TransactionType)))
+                    Dim invoiceSelected As DataRow() = invoiceresultdataTable.Select((String.Format("Customer='{0}' and TRCValue='{1}' and ARAccount='{2}' and [Transaction Type]='{3}'", BRILAVAN.CommonClasses.ValidationProcess.FormatText(customerName), ValidationProcess.FormatText(trcValue), ValidationProcess.FormatText(arAccount), ValidationProcess.FormatText(TransactionType))))
                     InvoiceIDList = New List(Of Interop.QBFC8.IInvoiceRet)
 
                     For counter As Integer = 0 To invoiceSelected.Length - 1 Step 1

@@ -82,6 +82,12 @@ Public Class BatchSaleTests
     <Fact>
     Public Sub ReadAll_ChargesTwoCustomersWithTheirPaymentDetails_PostsThePaymentsAndSendsTheReceipts()
         Using session As New Session()
+            ' The company's A/R account has an apostrophe in its name.
+            Dim company = XElement.Load(session.Company.Path)
+            For Each name In company.Descendants().Where(Function(e) e.Value = "Accounts Receivable" AndAlso Not e.HasElements)
+                name.Value = "Owner's Receivables"
+            Next
+            company.Save(session.Company.Path)
             Dim form = Open(session)
             Press(form, "chkSendEmailReceipt")
             Click(form, "btnSearch")
