@@ -137,7 +137,7 @@ Partial Public Class frmBatchSale
 
             ElseIf (rbSalesReceipt.Checked) Then
 
-                SearchAndLoadSalesReceiptTrans(cmbCustomerJob.SelectedItem, chkReallAll.Checked)
+                SearchAndLoadSalesReceiptTrans(customername, chkReallAll.Checked)
 
                 If (Not salesReceiptList Is Nothing) Then
                     iFlagAddRequest = salesReceiptList.Count()
@@ -310,7 +310,7 @@ Partial Public Class frmBatchSale
                                     ' Both sides are two-character strings, so the comparison is
                                     ' textual. For example, "27" > "25".
                                     If createddate > Date.Now.Year.ToString().Substring(2, 2) Then
-                                        If (String.IsNullOrEmpty(ValETRC)) Then
+                                        If (String.IsNullOrEmpty(_VALTRCETRC)) Then
                                             _TRC_PROMO = ValidationProcess.GetParsedTRCValue(dtPayGaurd.Rows(0)(iColIndex).ToString(), paymentComponent.GatewayName, 2)
                                             _VALTRCETRC = dtPayGaurd.Rows(0)(iColIndex).ToString()
                                         End If
