@@ -399,10 +399,12 @@ Partial Public Class frmBatchSale
                     Catch ex As WebException
                         ApplicationLog.WriteToLog("Web Exception on payment sale (Creditcard - Group Selected - 6253)")
                         ApplicationLog.WriteToLog(Enumerations.LogType.Error, ex.Message & ex.StackTrace)
+                        paymentResp.TransactionId = String.Empty
                         Me.Cursor = Cursors.Default
                     Catch ex As Exception
                         ApplicationLog.WriteToLog("Exception on payment sale (Creditcard - Group Selected - 6257)")
                         ApplicationLog.WriteToLog(Enumerations.LogType.Error, ex.Message & ex.StackTrace)
+                        paymentResp.TransactionId = String.Empty
                         Me.Cursor = Cursors.Default
                     End Try
 

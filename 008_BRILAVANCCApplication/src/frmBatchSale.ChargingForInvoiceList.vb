@@ -444,17 +444,19 @@ Partial Public Class frmBatchSale
                         Try
                             'Call the Sale WebMethod to charge the invoice by credit card
                             ApplicationLog.WriteToLog("Payment sale started (Creditcard - Individual Selected - 4267)")
-                            ' Gateway failures are logged and the loop moves on to the next
-                            ' invoice. The cursor is reset here.
+                            ' Gateway failures are logged and clear the transaction id, so the
+                            ' invoice is counted as declined. The cursor is reset here.
                             chargeResponse = ePayComponent.Sale(sale, erpDataManager)
                             ApplicationLog.WriteToLog("Payment sale completed (Creditcard - Individual Selected - 4269)")
                         Catch wbe As WebException
                             ApplicationLog.WriteToLog("Web Exception on payment sale (Creditcard - Individual Selected - 4296)")
                             ApplicationLog.WriteToLog(CommonClasses.Enumerations.LogType.Desktop_Log, wbe.Message & wbe.StackTrace)
+                            chargeResponse.TransactionId = String.Empty
                             Me.Cursor = Cursors.Default
                         Catch ex As Exception
                             ApplicationLog.WriteToLog("Web Exception on payment sale (Creditcard - Individual Selected - 4300)")
                             ApplicationLog.WriteToLog(CommonClasses.Enumerations.LogType.Desktop_Log, ex.Message & ex.StackTrace)
+                            chargeResponse.TransactionId = String.Empty
 
                             Me.Cursor = Cursors.Default
                         End Try

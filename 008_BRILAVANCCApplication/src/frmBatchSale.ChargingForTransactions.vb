@@ -432,10 +432,12 @@ Partial Public Class frmBatchSale
                                 Catch wex As Net.WebException
                                     ApplicationLog.WriteToLog("Web Exception on payment sale (Creditcard - Individual - 3208)")
                                     ApplicationLog.WriteToLog(LogType.ERROR_LOG, wex.Message & wex.StackTrace)
+                                    paymentresponse.TransactionId = String.Empty
                                     Me.Cursor = Cursors.Default
                                 Catch ex As Exception
                                     ApplicationLog.WriteToLog("Exception on payment sale (Creditcard - Individual - 3212)")
                                     ApplicationLog.WriteToLog(LogType.ERROR_LOG, ex.Message & ex.StackTrace)
+                                    paymentresponse.TransactionId = String.Empty
                                     Me.Cursor = Cursors.Default
                                 End Try
 
