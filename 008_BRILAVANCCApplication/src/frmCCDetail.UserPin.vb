@@ -389,11 +389,12 @@ Partial Public Class frmCCDetail
                                         If Not BRILAVAN.CommonClasses.ERPDataManager.obj.PostAndUpdateSalesReceipt(_iSalesReceiptRet, paymentComponent.GatewayName.Substring(0, 1),
                                                                      paymentReponse.TransactionId, pymntd, pymntmethd, returnValue, gatewaycardnumber,
                                                                      lstparametervalue, chkProcessByTRC.Checked) Then
-
+                                            ValidationProcess.ShowErrMsg("The card was charged, but QuickBooks did not record the payment. " & returnValue)
                                         End If
                                     Case TransactionType.ReceivePayment
                                         If Not BRILAVAN.CommonClasses.ERPDataManager.obj.PostAndUpdateReceivePayment(_iReceivePaymentRet, paymentComponent.GatewayName.Substring(0, 1),
                                                                       paymentReponse.TransactionId, pymntd, pymntmethd, gatewaycardnumber, lstparametervalue, chkProcessByTRC.Checked) Then
+                                            ValidationProcess.ShowErrMsg("The card was charged, but QuickBooks did not record the payment.")
                                         End If
 
                                 End Select

@@ -931,8 +931,14 @@ Public Class frmECheckDetails
                             Select Case FrmSelections
                                 Case TransactionType.SalesReceipt
                                     Dim PaymentTypeCharacter As String = ERPDataManager.obj.PostAndUpdateSalesReceipt(_iSalesReceiptRet, paymentComponent.GatewayName.Substring(0, 1), paymentReponse.TransactionId, CreditCardTypes.ECheck.ToString(), String.Empty, _iSalesReceiptRet.CustomerRef.FullName.GetValue().ToString(), pin, Lineid, False)
+                                    If Not CBool(PaymentTypeCharacter) Then
+                                        ValidationProcess.ShowErrMsg("The check was charged, but QuickBooks did not record the payment.")
+                                    End If
                                 Case TransactionType.ReceviedPayment
                                     Dim customerName As String = ERPDataManager.obj.PostAndUpdateReceivePayment(_iReceivePaymentRet, paymentComponent.GatewayName.Substring(0, 1), paymentReponse.TransactionId, CreditCardTypes.ECheck.ToString, String.Empty, pin, Lineid, False)
+                                    If Not CBool(customerName) Then
+                                        ValidationProcess.ShowErrMsg("The check was charged, but QuickBooks did not record the payment.")
+                                    End If
 
                             End Select
                         Catch ex As Exception

@@ -5,9 +5,11 @@ Imports COMEventHandler
 ' method (frmPaymentMethod), then the card or e-check form charges it and posts it back.
 Public Class SinglePaymentTests
 
-    ' QuickBooks' data event for the transaction, answered with the payment method chosen; returns
-    ' the card or e-check form it opens.
+    ' QuickBooks' data event for the transaction, answered with the payment method chosen, for a
+    ' company with the user clerk (PIN 4321); returns the card or e-check form it opens.
     Private Shared Function Announce(session As Session, kind As String, txnId As String, method As Integer) As Form
+        session.AddUser("clerk", "4321")
+        ValidationProcess.userselection = False
         Answering(Sub() Call New EventHandlerObj().inform(New XElement("QBXML", New XElement("QBXMLEvents", New XElement("DataEventList",
                       New XElement("TxnEvent", New XElement("CompanyFilePath", session.Company.Path), New XElement("TxnEventType", kind),
                       New XElement("TxnEventOperation", "Add"), New XElement("TxnID", txnId))))).ToString()),
@@ -30,6 +32,14 @@ Public Class SinglePaymentTests
         Return result.Split(":"c)(2).Split(","c)(0).Trim()
     End Function
 
+    Private Shared Sub TypeCard(form As Form)
+        Type(form, "txtCreditCardNumber", "4111111111111111")
+        Type(form, "txtCardHolderName", "Jane Adams")
+        Find(Of NumericUpDown)(form, "nudExpMonth").Value = 12
+        Find(Of NumericUpDown)(form, "nudExpYear").Value = 2030
+        Find(Of ComboBox)(form, "cmbCreditCardType").SelectedItem = "VISA"
+    End Sub
+
     Private Shared Function Record(session As Session, kind As String, txnId As String) As XElement
         Return session.Company.Records(kind).SingleOrDefault(Function(r) r.Element("TxnID").Value = txnId)
     End Function
@@ -37,15 +47,9 @@ Public Class SinglePaymentTests
     <Fact>
     Public Sub SalesReceiptAnnounced_ChargedByCard_IsPostedWithTheGatewaysTransactionInItsMemo()
         Using session As New Session()
-            session.AddUser("clerk", "4321")
-            ValidationProcess.userselection = False
             Dim form = Announce(session, "SalesReceipt", "S2001-1", 0)
             Assert.Equal("45.00", Find(Of TextBox)(form, "txtChargeAmount").Text)
-            Type(form, "txtCreditCardNumber", "4111111111111111")
-            Type(form, "txtCardHolderName", "Jane Adams")
-            Find(Of NumericUpDown)(form, "nudExpMonth").Value = 12
-            Find(Of NumericUpDown)(form, "nudExpYear").Value = 2030
-            Find(Of ComboBox)(form, "cmbCreditCardType").SelectedItem = "VISA"
+            TypeCard(form)
             Find(Of CheckBox)(form, "chkEmailReceipt").Checked = True
             Dim txn = Charge(form)
 
@@ -59,11 +63,27 @@ Public Class SinglePaymentTests
         End Using
     End Sub
 
+    ' Someone changed the receipt in QuickBooks while the form was open, so QuickBooks refuses the
+    ' update after the card was charged; the clerk is told.
+    <Fact>
+    Public Sub SalesReceiptChangedMeanwhile_ChargedByCard_SaysQuickBooksDidNotRecordIt()
+        Using session As New Session()
+            Dim form = Announce(session, "SalesReceipt", "S2001-1", 0)
+            Dim file = XElement.Load(session.Company.Path)
+            file.Descendants("SalesReceiptRet").Single(Function(r) r.Element("TxnID").Value = "S2001-1").SetElementValue("EditSequence", "changed")
+            file.Save(session.Company.Path)
+            TypeCard(form)
+            Dialogs.Clear()
+            Answering(Sub() Charge(form))
+            Assert.StartsWith("The card was charged, but QuickBooks did not record the payment.", Dialogs.Single())
+            Assert.Equal("true", Record(session, "SalesReceiptRet", "S2001-1").Element("IsPending").Value)
+            Answering(Sub() Click(form, "btnCancel"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ReceivedPaymentAnnounced_ChargedByECheck_CarriesTheGatewaysTransactionInItsReference()
         Using session As New Session()
-            session.AddUser("clerk", "4321")
-            ValidationProcess.userselection = False
             Dim form = Announce(session, "ReceivePayment", "R3001-1", 1)
             Type(form, "txtBankRouteNo", "021000021")
             Type(form, "txtAccountNo", "123456789")
