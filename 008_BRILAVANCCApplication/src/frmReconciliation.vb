@@ -671,7 +671,7 @@ Public Class frmReconciliation
                             If paymentTxn IsNot Nothing Then
                                 'Get the payment to deposit for the received payment
                                 qbTransactions = erpDataManager.ReceivedPaymentsToDepositList(paymentTxn.TxnID.GetValue.ToString())
-                                If paymentTxn.PaymentMethodRef IsNot Nothing Then
+                                If qbTransactions IsNot Nothing AndAlso paymentTxn.PaymentMethodRef IsNot Nothing Then
                                     paymentMethod = paymentTxn.PaymentMethodRef.FullName.GetValue
 
                                     If paymentTxn.RefNumber IsNot Nothing Then

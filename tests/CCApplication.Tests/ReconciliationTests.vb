@@ -33,6 +33,14 @@ Public Class ReconciliationTests
         Return id
     End Function
 
+    ' Charges the open invoice and receives its payment in QuickBooks as the batch sale does.
+    Private Shared Function PayInvoice(session As Session, refNumber As String) As String
+        Dim invoice = session.Erp.GetINvoiceForGivenRefNo(refNumber)
+        Dim sale = Charge(session, refNumber, invoice.BalanceRemaining.GetValue(), invoice.CustomerRef.FullName.GetValue())
+        Assert.True(session.Erp.CreateReceivePaymentForTransaction(invoice, DbList(session), "Visa", "U", sale, String.Empty, "111", String.Empty, "Visa"))
+        Return sale
+    End Function
+
     ' The menu's form; one a failed test left open is closed first.
     Private Shared Function OpenForm(session As Session) As frmReconciliation
         frmReconciliation.obj?.Dispose()
@@ -83,14 +91,33 @@ Public Class ReconciliationTests
     <Fact>
     Public Sub Search_MatchesASettledInvoicePaymentWithItsReceivedPayment()
         Using session As New Session()
-            Dim invoice = session.Erp.GetINvoiceForGivenRefNo("1001")
-            Dim sale = Charge(session, "1001", invoice.BalanceRemaining.GetValue(), invoice.CustomerRef.FullName.GetValue())
-            Assert.True(session.Erp.CreateReceivePaymentForTransaction(invoice, DbList(session), "Visa", "U", sale, String.Empty, "111", String.Empty, "Visa"))
+            Dim sale = PayInvoice(session, "1001")
             session.Factory.CreatePaymentComponent(session.Gateway).CloseBatch()
             Dim form = OpenForm(session)
             Click(form, "btnSearch")
             Dim row = Find(Of ListView)(form, "lvResult").Items.Cast(Of ListViewItem)().Single()
             Assert.Equal({"ReceivePayment", sale}, {row.Text, row.SubItems(1).Text})
+            Close(form)
+        End Using
+    End Sub
+
+    ' The payment's reference was changed in QuickBooks and it is deposited there already: it is
+    ' neither matched nor pending, and the search goes on to the next sale.
+    <Fact>
+    Public Sub Search_PassesOverAReceivedPaymentAlreadyDeposited()
+        Using session As New Session()
+            PayInvoice(session, "1001")
+            Dim file = XElement.Load(session.Company.Path)
+            Dim payment = file.Descendants("ReceivePaymentRet").Last()
+            payment.SetElementValue("RefNumber", "Check 55")
+            payment.SetElementValue("DepositTxnID", "D1")
+            file.Save(session.Company.Path)
+            Dim receipt = ChargeReceipt(session, "2001")
+            session.Factory.CreatePaymentComponent(session.Gateway).CloseBatch()
+            Dim form = OpenForm(session)
+            Click(form, "btnSearch")
+            Assert.Equal({receipt}, Ids(form, "lvResult", 1))
+            Assert.Empty(Ids(form, "lvPending", 0))
             Close(form)
         End Using
     End Sub
