@@ -102,6 +102,7 @@ Partial Public Class frmRefund
                     ' loader leaves.
                     If mCancel Then
                         Me.Invoke(mDisDelegate, CreditMemoList)
+                        mRunning = False
                         Exit Sub
                     End If
 
@@ -122,7 +123,7 @@ Partial Public Class frmRefund
 
                 Catch ex As Exception
                     ApplicationLog.WriteToLog(Enumerations.LogType.QBVBEX, ex.Message + ex.StackTrace)
-                    UpdateStats(ex.Message, Color.Red, True)
+                    Me.Invoke(New SearchStatusDelegate(AddressOf UpdateStats), ex.Message, Color.Red, True)
                 End Try
 
             Next
@@ -134,7 +135,6 @@ Partial Public Class frmRefund
             Me.Invoke(mDisProgressStatus, False)
 
         End SyncLock
-        ' mRunning is cleared only on the normal path. The mCancel exit above leaves earlier.
         mRunning = False
         If lvRefundResult.Items.Count <= 0 Then
             ' BeginInvoke is used because this runs on the worker thread. The status update is
