@@ -327,14 +327,16 @@ Public Class SampleFunctions
                 DepositListItem = DepositList.GetAt(i)
                 R = ERPDataManager.obj.GetReceivedPaymentsGivenTransactionID(DepositListItem.TxnID.GetValue, True)
 
-                ' A payment with no applied transactions has no applied list. This check skips it
-                ' instead of indexing into Nothing.
-                If R.AppliedToTxnRetList IsNot Nothing Then
+                ' A deposit that is no received payment (a sales receipt) finds none, and a payment
+                ' with no applied transactions has no applied list. This check skips both instead
+                ' of indexing into Nothing.
+                If R IsNot Nothing AndAlso R.AppliedToTxnRetList IsNot Nothing Then
                     For j = 0 To R.AppliedToTxnRetList.Count - 1
                         ' If a void raises a COMException, control jumps to the catch and the loop
                         ' stops. Transactions voided earlier in this pass stay voided, and
                         ' the Finally ends the session and closes the connection.
-                        ERPDataManager.obj.VoidTransaction(R.AppliedToTxnRetList.GetAt(j).TxnID.GetValue, ENTxnVoidType.tvInventoryAdjustment, "as")
+                        ' Each is voided as its own type, so ttInvoice becomes tvtInvoice.
+                        ERPDataManager.obj.VoidTransaction(R.AppliedToTxnRetList.GetAt(j).TxnID.GetValue, [Enum].Parse(GetType(ENTxnVoidType), "tvt" & R.AppliedToTxnRetList.GetAt(j).TxnType.GetValue().ToString().Substring(2)), "as")
                     Next
                 End If
 

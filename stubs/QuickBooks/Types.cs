@@ -239,7 +239,7 @@ namespace Interop.QBFC8
         IQBAmountType TotalAmount { get; }
     }
     public interface ISalesReceiptRetList : IQBBase { int Count { get; } ISalesReceiptRet GetAt(int index); }
-    public interface IAppliedToTxnRet : IQBBase { IQBIDType TxnID { get; } IQBStringType RefNumber { get; } }
+    public interface IAppliedToTxnRet : IQBBase { IQBIDType TxnID { get; } IQBENTxnTypeType TxnType { get; } IQBStringType RefNumber { get; } }
     public interface IAppliedToTxnRetList : IQBBase { int Count { get; } IAppliedToTxnRet GetAt(int index); }
     public interface IReceivePaymentRet : IQBBase
     {
@@ -299,7 +299,7 @@ namespace Interop.QBFC8
     public enum ENListDataExtType { ldetAccount, ldetCustomer, ldetEmployee, ldetItem, ldetOtherName, ldetVendor }
     public enum ENAccountType { atAccountsPayable, atAccountsReceivable, atBank, atCostOfGoodsSold, atCreditCard, atEquity, atExpense, atFixedAsset, atIncome, atLongTermLiability, atOtherAsset, atOtherCurrentAsset, atOtherCurrentLiability, atOtherExpense, atOtherIncome }
     public enum ENTxnDelType { tdtCreditMemo, tdtDeposit, tdtInvoice, tdtReceivePayment, tdtSalesReceipt }
-    public enum ENTxnVoidType { tvtCreditMemo, tvtDeposit, tvtInventoryAdjustment, tvtInvoice, tvtSalesReceipt, tvInventoryAdjustment = tvtInventoryAdjustment }
+    public enum ENTxnVoidType { tvtCreditMemo, tvtDeposit, tvtInventoryAdjustment, tvtInvoice, tvtSalesReceipt }
     public enum ENTxnType { ttCreditMemo, ttDeposit, ttInvoice, ttReceivePayment, ttSalesReceipt }
     public enum ENResponseType { rtUnknown, rtCustomerQueryRs, rtPaymentMethodQueryRs, rtReceivePaymentQueryRs }
     public enum ENSubscriptionType { stData, stUI, stUIExtension, stQBEventNotification = stData, stUIEventNotification = stUI, stUIExtensionNotification = stUIExtension }

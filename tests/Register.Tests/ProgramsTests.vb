@@ -61,11 +61,13 @@ Public Class ProgramsTests
             form.Show()
             Click(form, "btnCreateInstance")
             Dim dialogs = Desktop.Dialogs.Count
-            ' Not "Get Invoices list" and Button6: on this company their lookups find nothing and
-            ' they end in a NullReferenceException (SampleFunctions.vb:139, :307).
+            ' Not "Get Invoices list": on this company its lookup finds nothing and it ends in a
+            ' NullReferenceException (SampleFunctions.vb:139).
             Answering(Sub() Array.ForEach({"btnGetInvoice", "btnGetSalesReceipt", "btnGetCreditMemo", "btnGetInvoiceTxn", "btnGetCustomer", "btnGetCustomerTxn", "btnGetSalesReceipts",
-                                           "btnGetReceivePayments", "btnReceivepmtDateRange", "Button1", "Button2", "Button3", "Button4", "Button5", "Button7", "Button8"}, Sub(b) Click(form, b)))
+                                           "btnGetReceivePayments", "btnReceivepmtDateRange", "Button1", "Button2", "Button3", "Button4", "Button5", "Button6", "Button7", "Button8"}, Sub(b) Click(form, b)))
             Assert.Equal(dialogs, Desktop.Dialogs.Count)
+            ' Button6 voids the invoice that the undeposited payment 3001 paid.
+            Assert.StartsWith("VOID:", company.Records("InvoiceRet").Single(Function(i) i.Element("TxnID").Value = "I1000-1").Element("Memo").Value)
             ' The buttons keep what they fetch to themselves; the instance they set up answers so.
             Dim erp = ERPDataManager.obj
             erp.OpenConnection()
