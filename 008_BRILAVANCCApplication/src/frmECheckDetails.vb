@@ -464,26 +464,24 @@ Public Class frmECheckDetails
 
     Private Function ValidaitonFields() As Boolean
         If Not chkProcessByTRC.Checked Then ' If not Process by TRC Then
-            If lblPayGuard.Text.Contains("E") Then
-                If Not chkProcessByTRC.Checked Then
-                    If cmbTransactionTypes.SelectedValue = "0" Then
-                        ValidationProcess.ShowErrMsg("Please select transaction type")
-                        cmbTransactionTypes.Focus()
-                        Return False
-                    End If
-                End If
-
-                If txtBankRouteNo.Text.Length = 0 Then
-                    ValidationProcess.ShowErrMsg("Bank routing number is mandatory")
-                    txtBankRouteNo.Focus()
+            If Not chkProcessByTRC.Checked Then
+                If cmbTransactionTypes.SelectedValue = "0" Then
+                    ValidationProcess.ShowErrMsg("Please select transaction type")
+                    cmbTransactionTypes.Focus()
                     Return False
                 End If
+            End If
 
-                If txtAccountNo.Text.Length = 0 Then
-                    ValidationProcess.ShowErrMsg("Account number is mandatory")
-                    txtAccountNo.Focus()
-                    Return False
-                End If
+            If txtBankRouteNo.Text.Length = 0 Then
+                ValidationProcess.ShowErrMsg("Bank routing number is mandatory")
+                txtBankRouteNo.Focus()
+                Return False
+            End If
+
+            If txtAccountNo.Text.Length = 0 Then
+                ValidationProcess.ShowErrMsg("Account number is mandatory")
+                txtAccountNo.Focus()
+                Return False
             End If
 
             If paymentComponent.GatewayName.ToString() = GatewayName.BillTrust.ToString() Then
@@ -821,6 +819,7 @@ Public Class frmECheckDetails
                     Catch ex As Net.WebException
 
                         ApplicationLog.WriteToLog(Enumerations.LogType.Exceptions, ex.Message & ex.StackTrace)
+                        lblStatus.Text = "Status:" & ex.Message
                         isError = True
                         btnCancel.Text = "&Cancel"
                         Me.Cursor = Cursors.Default
@@ -830,6 +829,7 @@ Public Class frmECheckDetails
                     Catch ex As Exception
 
                         ApplicationLog.WriteToLog(Enumerations.LogType.Exceptions, ex.Message & ex.StackTrace)
+                        lblStatus.Text = "Status:" & ex.Message
                         isError = True
                         btnCancel.Text = "&Cancel"
                         Me.Cursor = Cursors.Default

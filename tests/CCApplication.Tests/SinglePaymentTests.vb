@@ -85,6 +85,11 @@ Public Class SinglePaymentTests
     Public Sub ReceivedPaymentAnnounced_ChargedByECheck_CarriesTheGatewaysTransactionInItsReference()
         Using session As New Session()
             Dim form = Announce(session, "ReceivePayment", "R3001-1", 1)
+            ' A typed e-check needs its transaction type, routing and account numbers.
+            Find(Of ComboBox)(form, "cmbTransactionTypes").SelectedValue = "5"
+            Dialogs.Clear()
+            Answering(Sub() Click(form, "btnCharge"))
+            Assert.Equal({"Bank routing number is mandatory"}, Dialogs)
             Type(form, "txtBankRouteNo", "021000021")
             Type(form, "txtAccountNo", "123456789")
             Type(form, "txtCheckNo", "1001")
