@@ -56,7 +56,7 @@ Public Class frmEmailSettings
         If Not ds Is Nothing Then
             ' Reads the first row by position in the order server, port, user, password,
             ' credential flag.
-            If Not ds.Tables(0) Is Nothing Then
+            If ds.Tables.Count > 0 Then
                 If ds.Tables(0).Rows.Count > 0 Then
                     If Not ds.Tables(0).Rows(0) Is Nothing Then
                         txtSMTPServer.Text = ds.Tables(0).Rows(0).Item(0).ToString
@@ -86,7 +86,7 @@ Public Class frmEmailSettings
     Public Shared Sub GetInstance(ByVal erpDataMgr As ERPDataManager, ByVal servicemgr As Servicemanager, ByVal paymentComponent As PaymentComponent, ByVal paymentFactory As PaymentFactory)
         ' Keeps one shared form. An existing instance is returned as is, and the new arguments are
         ' ignored.
-        obj = CType(IIf(obj Is Nothing, New frmEmailSettings(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj), frmEmailSettings)
+        obj = CType(If(obj Is Nothing, New frmEmailSettings(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj), frmEmailSettings)
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click

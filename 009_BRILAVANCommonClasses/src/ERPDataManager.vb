@@ -54,16 +54,12 @@ Partial Public Class ERPDataManager
         ApplicationID = String.Empty
     End Sub
     Public Shared Sub GetInstance1()
-        ' IIf evaluates both arguments before choosing, so a new ERPDataManager, and with it a new
-        ' QBSessionManagerClass and Servicemanager, is built on every call even when obj already
-        ' exists. Only the first instance is kept.
-        obj = IIf(obj Is Nothing, New ERPDataManager, obj)
+        obj = If(obj Is Nothing, New ERPDataManager, obj)
     End Sub
 
     Public Shared Sub GetInstance2(ByVal sessionMgr As QBFC.QBSessionManager, ByVal majorVer As Short, ByVal minorVer As Short, ByVal country As String)
-        ' IIf evaluates both arguments here too, and once obj is set, the session manager,
-        ' versions and country passed in are ignored.
-        obj = IIf(obj Is Nothing, New ERPDataManager(sessionMgr, majorVer, minorVer, country), obj)
+        ' Once obj is set, the session manager, versions and country passed in are ignored.
+        obj = If(obj Is Nothing, New ERPDataManager(sessionMgr, majorVer, minorVer, country), obj)
     End Sub
 #End Region
 
