@@ -66,10 +66,9 @@ Public Class frmReconciliation
         _servicemanager = servicemgr
         'Set keyname or socket id
         If Me.paymentComponent IsNot Nothing Then
-            ' IsNot compares references, not string content.
-            If Me.paymentComponent.KeyName IsNot String.Empty Then
+            If Not String.IsNullOrEmpty(Me.paymentComponent.KeyName) Then
                 txtSourceKey.Text = Me.paymentComponent.KeyName.ToString
-            ElseIf paymentComponent.iipfSocketid IsNot String.Empty Then
+            ElseIf Not String.IsNullOrEmpty(paymentComponent.iipfSocketid) Then
                 txtSourceKey.Text = Me.paymentComponent.iipfSocketid.ToString
             End If
         End If
@@ -96,9 +95,7 @@ Public Class frmReconciliation
 #Region "Public method Implementation"
 
     Public Shared Sub GetInstance1()
-        ' IIf evaluates both arguments, so a new form is constructed on every call even when obj
-        ' already exists. Only the first instance is kept in obj.
-        obj = IIf(obj Is Nothing, New frmReconciliation, obj)
+        obj = If(obj Is Nothing, New frmReconciliation, obj)
         obj.SetDefault()
         obj.AddHeaders()
         ' Each call attaches the handlers again. With a reused obj, select-all and column sorting
@@ -114,7 +111,7 @@ Public Class frmReconciliation
     End Sub
 
     Public Shared Sub GetInstance2(ByVal erpDataMgr As ERPDataManager, ByVal servicemgr As Servicemanager, ByVal paymentComponent As PaymentComponent, ByVal paymentFactory As PaymentFactory)
-        obj = IIf(obj Is Nothing, New frmReconciliation(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj)
+        obj = If(obj Is Nothing, New frmReconciliation(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj)
         obj.SetDefault()
         obj.AddHeaders()
         obj.AddHandlers()
@@ -496,11 +493,11 @@ Public Class frmReconciliation
                 UpdateProgress(0, err, Color.Red, True, False)
             End If
 
-            ' When the Settled list is empty, this message replaces whatever text the branch above
-            ' just set, including an error.
+            ' When the Settled list is empty after a search without an error, this message replaces
+            ' the text the branch above just set.
             If lvResult.Items.Count > 0 Then
                 btnDeposit.Enabled = True
-            Else
+            ElseIf Not IsExceptionDuringProcess Then
                 UpdateProgress(0, "No matching transactions found. Please try Search again?", Color.Red, True, False)
             End If
             ' The source tables are dropped after every search, so the list views hold the only

@@ -160,6 +160,8 @@ Public Class ReconciliationTests
             IO.File.WriteAllLines(file, {"TransactionID,TranDate,AuthCode,Amount,CardHolder", sales(0) & ",01/05/2027,123456,45.00,Adams Hardware", sales(1) & ",01/05/2027,654321,60.00,Baker Bakery"})
             Dim form = OpenForm(session)
             Click(form, "rbManual")
+            Click(form, "btnSearch")
+            Assert.Equal("Error:Please select choose file.", Find(Of Label)(form, "lblSearchStatus").Text)
             Type(form, "txtFilePath", file)
             Click(form, "btnSearch")
             Assert.Equal(sales, Ids(form, "lvResult", 1))
