@@ -448,11 +448,10 @@ Partial Public Class frmRefund
                         Case Enumerations.TransactionType.SalesReceipt.ToString
                             _ISalesReceiptRet = erpDataManager.GetSalesReceiptGivenTxnID(strQBTxnID)
                             ' A sales receipt is listed for voiding only if it exists, has a
-                            ' positive total when one is present, and has a memo.
+                            ' positive total, and has a memo.
                             If _ISalesReceiptRet Is Nothing Then Continue For
-                            If (_ISalesReceiptRet.TotalAmount IsNot Nothing) Then
-                                If _ISalesReceiptRet.TotalAmount.GetValue <= 0 Then Continue For
-                            End If
+                            If (_ISalesReceiptRet.TotalAmount Is Nothing) Then Continue For
+                            If _ISalesReceiptRet.TotalAmount.GetValue <= 0 Then Continue For
                             If _ISalesReceiptRet.Memo Is Nothing Then Continue For
                             Dim _StrPaymentMode As String = String.Empty
                             If Not _ISalesReceiptRet.Memo Is Nothing Then
