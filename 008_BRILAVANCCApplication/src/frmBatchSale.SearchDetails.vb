@@ -422,11 +422,9 @@ Partial Public Class frmBatchSale
                 ' to a Boolean on read.
                 isTrcAvailable = returnedItem.Value
             Else
-                ' The table is shared. It is filled here only when no earlier call has left one
-                ' loaded.
-                If (dtcarddatatokendefault Is Nothing) Then
-                    FetchCardDataTokenDefault(pCustomerName)
-                End If
+                ' The table is shared, so it is filled here with this customer's tokens even when
+                ' an earlier search left another customer's loaded.
+                FetchCardDataTokenDefault(pCustomerName)
 
                 If (dtcarddatatokendefault IsNot Nothing AndAlso dtcarddatatokendefault.Rows.Count > 0) Then
                     For i = 1 To dtcarddatatokendefault.Columns.Count() - 2 Step +1
