@@ -24,7 +24,8 @@ Public Class Servicemanager
         ApplicationLog.WriteToLog(Enumerations.LogType.INFO, "rootpath - " + ipaddress)
         If System.IO.File.Exists(ipaddress) Then
             inputFile = New System.IO.StreamReader(ipaddress)
-            ipaddressstring = inputFile.ReadToEnd()
+            ipaddressstring = inputFile.ReadToEnd().Trim()
+            inputFile.Close()
             ApplicationLog.WriteToLog(Enumerations.LogType.INFO, "ipaddress - " + ipaddressstring)
         Else
             ApplicationLog.WriteToLog(Enumerations.LogType.INFO, "ipaddress not found")

@@ -783,7 +783,8 @@ Public Class IPCommerceComponents
             ipaddress = reader.ReadToEnd
         End If
         Try
-            onlineservice.Url = "http://<IP>/AcmeOnLineServicenew/Service.asmx".Replace("<IP>", ipaddress)
+            If String.IsNullOrWhiteSpace(ipaddress) Then Throw New InvalidOperationException("IP address not found")
+            onlineservice.Url = "http://<IP>/AcmeOnLineServicenew/Service.asmx".Replace("<IP>", ipaddress.Trim())
         Catch ex As Exception
             onlineservice.Url = "http://<IP>/AcmeOnLineServicenew/Service.asmx".Replace("<IP>", "203.0.113.10")
         End Try
@@ -1308,6 +1309,7 @@ Public Class IPCommerceComponents
                                 PaymentComponent.sequenceNumber = PaymentComponent.sequenceNumber.ToString + 1
                                 Dim checkcsequence As String = _paymentComponent.lngptlsseqnum.ToString()
                                 Dim checkssequence As String = _paymentComponent.sequencenum.ToString()
+                                Seq = CLng(checkssequence) + 1
                                 If Seq > Creditservices(0).BankcardConfiguration.NumberRanges.SeqNumRange Then
                                     checkssequence = 1
                                     checkcsequence = checkcsequence + 1
@@ -1723,7 +1725,7 @@ Public Class IPCommerceComponents
 
                     Dim checkcsequence As String = _paymentComponent.lngptlsseqnum.ToString()
                     Dim checkssequence As String = _paymentComponent.sequencenum.ToString()
-                    Dim Seq As Long
+                    Dim Seq As Long = CLng(checkssequence) + 1
                     If Seq > Creditservices(0).BankcardConfiguration.NumberRanges.SeqNumRange Then
                         checkssequence = 1
                         checkcsequence = checkcsequence + 1
@@ -1796,7 +1798,7 @@ Public Class IPCommerceComponents
 
                         Dim checkcsequence As String = _paymentComponent.lngptlsseqnum.ToString()
                         Dim checkssequence As String = _paymentComponent.sequencenum.ToString()
-                        Dim Seq As Long
+                        Dim Seq As Long = CLng(checkssequence) + 1
                         If Seq > Creditservices(0).BankcardConfiguration.NumberRanges.SeqNumRange Then
                             checkssequence = 1
                             checkcsequence = checkcsequence + 1

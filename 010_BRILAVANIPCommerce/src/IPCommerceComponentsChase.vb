@@ -778,7 +778,7 @@ Public Class IPCommerceComponentsChase
         filePath = assemblyFile.Directory.FullName + "\" + fileName
         If System.IO.File.Exists(filePath) Then
             reader = New StreamReader(filePath)
-            ipAddress = reader.ReadToEnd()
+            ipAddress = reader.ReadToEnd().Trim()
             reader.Close()
         End If
         Try

@@ -28,7 +28,16 @@ Public Class OnlineServiceTests
     Public Sub RegisteredCompany_GetsItsGatewayBackIntoAPaymentComponent()
         Dim name = "Gateway Test " & Guid.NewGuid().ToString("N").Substring(0, 6)
         Dim companyID = RegisterCompany(name, "USAePay", "BRILAVAN.USAePay", "BRILAVAN.USAePay.UsaepayComponents")
-        Dim service As New Servicemanager()
+        ' The address file as a text editor saves it, ending in a line break.
+        Dim ipFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "IPaddress.ini")
+        Dim address = File.ReadAllText(ipFile)
+        File.WriteAllText(ipFile, address & Environment.NewLine)
+        Dim service As Servicemanager
+        Try
+            service = New Servicemanager()
+        Finally
+            File.WriteAllText(ipFile, address)
+        End Try
         Assert.Equal(companyID, New Encryption().decrypt(service.fetchcompanyid(name)))
         Dim component = service.GetAssemblyFile(Nothing, companyID)
         Assert.Equal("BRILAVAN.USAePay", component.AssemblyName)

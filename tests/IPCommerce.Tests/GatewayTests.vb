@@ -17,8 +17,12 @@ Public Class GatewayTests
 
     <Fact>
     Public Sub CardSale_ApprovedIsStoredOnTheOnlineService()
-        Dim response = Card("4111111111111111").Sale(Request("SR-101", 25.5D), Nothing)
+        Dim gateway = Card("4111111111111111")
+        ' The system sequence number starts again at 1 after the last of its range.
+        Settings.sequencenum = "999999"
+        Dim response = gateway.Sale(Request("SR-101", 25.5D), Nothing)
         Assert.Equal(ChargeResult.Approved, response.ChargeResult)
+        Assert.Equal("1", Settings.sequencenum)
         Dim row = Sales().Select("processtxnid='" & response.TransactionId & "'").Single()
         Assert.Equal("25.50", row("Amount"))
         Assert.Equal("Kim Lee", row("CardHolder"))
