@@ -760,10 +760,7 @@ Partial Public Class frmBatchSale
                             UpdateAuthCodetoInvoiceMemoField(selectedList(i), chargeResponse.TransactionId, chargeResponse.AuthorizationCode)
                         Case CommonClasses.Enumerations.TransactionTypes.SalesReceipt
 
-                            ' processRow is sRefNo, which stays 0 throughout this method. Every
-                            ' sales receipt iteration therefore reads the first entry of
-                            ' salesReceiptList, not selectedList(i).
-                            Dim salereceipt As ISalesReceiptRet = salesReceiptList.GetAt(processRow)
+                            Dim salereceipt As ISalesReceiptRet = erpDataManager.GetSalesReceiptGivenTxnID(selectedList(i).TxnID.GetValue)
                             customerName = salereceipt.CustomerRef.FullName.GetValue
                             trnsresult = "Sales Receipt: " & salereceipt.RefNumber.GetValue() & " Status :Approved"
                             Invoicecharged = Invoicecharged + 1
@@ -899,11 +896,10 @@ Partial Public Class frmBatchSale
                     Declinedtransaction = Declinedtransaction + 1
 
 
-                    ' A decline marks every selected invoice of this customer whose grid row has
-                    ' column 1 set, not just the current invoice. It also adds a message for each
-                    ' marked row. Column 3 holds the customer name and column 2 the invoice
+                    ' A decline marks the current invoice's grid row, when column 1 is set, and
+                    ' adds its message. Column 3 holds the customer name and column 2 the invoice
                     ' number.
-                    For selectedinvoice As Integer = 0 To selectedList.Count() - 1
+                    For selectedinvoice As Integer = i To i
                         For DeclinedtransResult As Integer = 0 To grdResult.Rows.Count() - 1
                             If cName = grdResult.Rows(DeclinedtransResult).Cells(3).Value.ToString Then
                                 ' The cell value is converted to Boolean, so its text must read

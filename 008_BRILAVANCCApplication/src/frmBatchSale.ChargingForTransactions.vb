@@ -769,7 +769,7 @@ Partial Public Class frmBatchSale
                                 Case TransactionTypes.SalesReceipt
                                     Dim salesReceiptRet As ISalesReceiptRet
 
-                                    salesReceiptRet = salesReceiptList.GetAt(rowCount)
+                                    salesReceiptRet = erpDataManager.GetSalesReceiptGivenTxnID(txnID)
                                     custName = salesReceiptRet.CustomerRef.FullName.GetValue()
                                     receiptDetails = "Sales Receipt: " + salesReceiptRet.RefNumber.GetValue() + " Status :" + "Approved"
                                     canceledCount += 1
