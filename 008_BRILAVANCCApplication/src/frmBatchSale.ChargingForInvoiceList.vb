@@ -17,7 +17,6 @@ Partial Public Class frmBatchSale
     Private Sub ChargingForTransactions(ByVal selectedList As List(Of IInvoiceRet), ByVal isProcessByTRC As Boolean, ByVal paymentMethod As CommonClasses.Enumerations.PaymentMode, ByVal transType As CommonClasses.Enumerations.TransactionTypes, ByVal ccinfo As CommonClasses.CreditCardInformation, ByVal echeck As CommonClasses.ECheckInformation, ByVal customFieldValue As String, ByVal customerPaymentRef As String, ByVal isAllRecurringInvoices As Boolean, ByVal TRCSuffix As String, Optional ByVal cName As String = "")
         Dim debug As Boolean = True
 
-        Dim sRefNo As Integer = 0
         Dim createReceivePayment As Boolean = True
         Dim colTransId As New List(Of String)
         Dim TotalRowCount As Integer = grdResult.Rows.Count() - 1
@@ -618,7 +617,6 @@ Partial Public Class frmBatchSale
                 ' A non-empty TransactionId is the only test for approval. Every response without
                 ' one goes to the decline branch below.
                 If chargeResponse.TransactionId.Length > 0 Then
-                    Dim processRow As Integer = sRefNo
                     Dim strErrorMessage As String = String.Empty
                     Dim customerPaymentMethod As String = String.Empty
                     Dim customerName As String = String.Empty
@@ -899,24 +897,22 @@ Partial Public Class frmBatchSale
                     ' A decline marks the current invoice's grid row, when column 1 is set, and
                     ' adds its message. Column 3 holds the customer name and column 2 the invoice
                     ' number.
-                    For selectedinvoice As Integer = i To i
-                        For DeclinedtransResult As Integer = 0 To grdResult.Rows.Count() - 1
-                            If cName = grdResult.Rows(DeclinedtransResult).Cells(3).Value.ToString Then
-                                ' The cell value is converted to Boolean, so its text must read
-                                ' True or False.
-                                If grdResult.Rows(DeclinedtransResult).Cells(1).Value.ToString Then
-                                    If selectedList(selectedinvoice).RefNumber.GetValue = grdResult.Rows(DeclinedtransResult).Cells(2).Value.ToString Then
-                                        grdResult.Rows(DeclinedtransResult).Cells(CHARGE_RESULT).Value = "Declined"
-                                        grdResult.Rows(DeclinedtransResult).Cells("Error Result").Value = chargeResponse.ErrorMsg
-                                        grdResult.Rows(DeclinedtransResult).Cells("AVS Result").Value = chargeResponse.AVSResult
-                                        grdResult.Rows(DeclinedtransResult).Cells("Expirationstatus").Value = "5"
-                                        grdResult.Rows(DeclinedtransResult).DefaultCellStyle.BackColor = Color.LightSalmon
-                                        processMessage = processMessage & "Invoice:" & selectedList(selectedinvoice).RefNumber.GetValue().ToString & " Status :Declined" & vbCrLf
-                                        processMessage = processMessage & "Reason:" & chargeResponse.ErrorMsg & vbCrLf
-                                    End If
+                    For DeclinedtransResult As Integer = 0 To grdResult.Rows.Count() - 1
+                        If cName = grdResult.Rows(DeclinedtransResult).Cells(3).Value.ToString Then
+                            ' The cell value is converted to Boolean, so its text must read
+                            ' True or False.
+                            If grdResult.Rows(DeclinedtransResult).Cells(1).Value.ToString Then
+                                If selectedList(i).RefNumber.GetValue = grdResult.Rows(DeclinedtransResult).Cells(2).Value.ToString Then
+                                    grdResult.Rows(DeclinedtransResult).Cells(CHARGE_RESULT).Value = "Declined"
+                                    grdResult.Rows(DeclinedtransResult).Cells("Error Result").Value = chargeResponse.ErrorMsg
+                                    grdResult.Rows(DeclinedtransResult).Cells("AVS Result").Value = chargeResponse.AVSResult
+                                    grdResult.Rows(DeclinedtransResult).Cells("Expirationstatus").Value = "5"
+                                    grdResult.Rows(DeclinedtransResult).DefaultCellStyle.BackColor = Color.LightSalmon
+                                    processMessage = processMessage & "Invoice:" & selectedList(i).RefNumber.GetValue().ToString & " Status :Declined" & vbCrLf
+                                    processMessage = processMessage & "Reason:" & chargeResponse.ErrorMsg & vbCrLf
                                 End If
                             End If
-                        Next
+                        End If
                     Next
                     Me.Update()
                 End If

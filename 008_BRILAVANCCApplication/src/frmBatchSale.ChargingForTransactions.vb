@@ -614,7 +614,6 @@ Partial Public Class frmBatchSale
                         ' empty one sends the row to the declined branch.
                         If paymentresponse.TransactionId.Length > 0 Then
 
-                            Dim rowCount = selectedTransactions
                             Dim rowCountCC = 0
                             Dim receiptRefNo As String = String.Empty
 

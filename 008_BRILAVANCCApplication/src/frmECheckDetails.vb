@@ -464,12 +464,10 @@ Public Class frmECheckDetails
 
     Private Function ValidaitonFields() As Boolean
         If Not chkProcessByTRC.Checked Then ' If not Process by TRC Then
-            If Not chkProcessByTRC.Checked Then
-                If cmbTransactionTypes.SelectedValue = "0" Then
-                    ValidationProcess.ShowErrMsg("Please select transaction type")
-                    cmbTransactionTypes.Focus()
-                    Return False
-                End If
+            If cmbTransactionTypes.SelectedValue = "0" Then
+                ValidationProcess.ShowErrMsg("Please select transaction type")
+                cmbTransactionTypes.Focus()
+                Return False
             End If
 
             If txtBankRouteNo.Text.Length = 0 Then

@@ -86,7 +86,7 @@ Public Class frmEmailSettings
     Public Shared Sub GetInstance(ByVal erpDataMgr As ERPDataManager, ByVal servicemgr As Servicemanager, ByVal paymentComponent As PaymentComponent, ByVal paymentFactory As PaymentFactory)
         ' Keeps one shared form. An existing instance is returned as is, and the new arguments are
         ' ignored.
-        obj = CType(If(obj Is Nothing, New frmEmailSettings(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj), frmEmailSettings)
+        obj = If(obj Is Nothing, New frmEmailSettings(erpDataMgr, servicemgr, paymentComponent, paymentFactory), obj)
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
