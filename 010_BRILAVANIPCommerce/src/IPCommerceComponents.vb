@@ -1930,9 +1930,9 @@ Public Class IPCommerceComponents
     End Function
 
     Public Function VoidTransaction(ByVal request As PaymentRequest) As PaymentResponse Implements BRILAVAN.CommonClasses.IPayment.VoidTransaction
+        Dim response As PaymentResponse = Nothing
         Try
             SaveCommonConfigData()
-            Dim response As PaymentResponse = Nothing
             response.TransactionId = String.Empty
             If Not String.IsNullOrEmpty(PaymentComponent.sequenceNumber) Then
                 txn_no = PaymentComponent.sequenceNumber.ToString
@@ -1959,10 +1959,16 @@ Public Class IPCommerceComponents
                 End If
 
                 Return response
-
+            Else
+                response.ChargeResult = ChargeResult.Declined
+                response.ErrorMsg = "Connection not established with IPCommerce."
+                Return response
             End If
         Catch ex As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.ERROR, ex.Message.ToString & ex.StackTrace)
+            response.ChargeResult = ChargeResult.Declined
+            response.ErrorMsg = ex.Message
+            Return response
         End Try
     End Function
     Public Sub RotateKey()

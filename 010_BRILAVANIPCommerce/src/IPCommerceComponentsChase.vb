@@ -2091,9 +2091,9 @@ Public Class IPCommerceComponentsChase
     End Function
 
     Public Function VoidTransaction(ByVal [request] As PaymentRequest) As PaymentResponse Implements IPayment.VoidTransaction
+        Dim void As New PaymentResponse
         Try
             SaveCommonConfigData()
-            Dim void As New PaymentResponse
 
             void.TransactionId = String.Empty
             If String.IsNullOrEmpty(PaymentComponent.sequenceNumber) = False Then
@@ -2123,12 +2123,18 @@ Public Class IPCommerceComponentsChase
                     _servicemanager.InsertVoidTxn(_paymentComponent.CompanyID.ToString, _paymentComponent.Databasename.ToString, request.TransactionId.ToString, ValidationProcess.username.ToString, __successArgs.ApprovalCode.ToString)
                 End If
                 Return void
-
+            Else
+                void.ChargeResult = Enumerations.ChargeResult.Failed
+                void.ErrorMsg = "Connection not established with IPCommerce."
+                Return void
             End If
 
         Catch exc As Exception
             ApplicationLog.WriteToLog(Enumerations.LogType.ErrorLog, "Creditvoid Process Failed:")
             ApplicationLog.WriteToLog(Enumerations.LogType.ErrorLog, exc.Message.ToString)
+            void.ChargeResult = Enumerations.ChargeResult.Failed
+            void.ErrorMsg = exc.Message.ToString()
+            Return void
         End Try
     End Function
 

@@ -58,6 +58,10 @@ Public Class GatewayTests
         Assert.Equal(ChargeResult.Approved, voided.ChargeResult)
         Assert.Empty(OpenBatch().Select("TransactionID='" & sale.TransactionId & "'"))
         Assert.Equal(ChargeResult.Failed, Gateway().VoidTransaction(voidRequest).ChargeResult)
+        ' A void without the sale's transaction details fails with its reason.
+        Dim noDetails = Gateway().VoidTransaction(Request("SR-106", 12D))
+        Assert.Equal(ChargeResult.Declined, noDetails.ChargeResult)
+        Assert.NotEmpty(noDetails.ErrorMsg)
     End Sub
 
     <Fact>
